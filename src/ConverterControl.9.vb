@@ -1,0 +1,196 @@
+Imports System.IO
+Imports VideoConverterPro.MediaTools
+
+Partial Public Class ConverterControl
+    Inherits System.EventArgs
+    Implements IDisposable
+
+    ''' <summary>
+    ''' Builds the encoder arguments for the pass in _ConvertPassCurrent. On any exception it shows
+    ''' and logs the message and returns an empty string.
+    ''' </summary>
+    Private Function Get_FFMpegParameter() As String
+        Dim _ffmpeg_parameter_str As String = ""
+
+        Try
+            'Pass 1
+            If _ConvertPassCurrent = 1 Then
+                ' Only pass 1 picks a new temp output name: the TempFolder setting, "vide" and 10
+                ' random lowercase characters under the system temp path.
+                _Output_FileName = System.IO.Path.Combine(System.IO.Path.GetTempPath(), My.Settings.TempFolder & "vide" & LCase(MakeRandomeName(10)))
+                _ConvertPass1_FileName = _Output_FileName
+            End If
+
+            'Pass 3
+            If _ConvertPassCurrent = 3 Then
+                ' Pass 3 keeps whatever name _Output_FileName holds at this point as the pass 2
+                ' file.
+                _ConvertPass2_FileName = _Output_FileName   'Output_Convert
+            End If
+
+            Dim _V_Bitrate_Quality As VideoBitrateQuality = VideoBitrateQuality.VideoQuality_Standard
+
+            ' Both sides must exceed SD for High quality. For example, 1280x720 qualifies, but
+            ' 720x576 does not because its width is not above 720.
+            If _Output_VideoWidth > 720 And _Output_VideoHeight > 480 Then _V_Bitrate_Quality = VideoBitrateQuality.VideoQuality_High
+
+            ' -1 leaves the bitrate untouched. CLng rounds the FPS, so 29.97 becomes 30. Val
+            ' yields 0 when the format info is not numeric.
+            If _Output_VideoBitrate <> -1 Then
+                _Output_VideoBitrate = Calc_VideoBitrate(_Input_VideoWidth, _Input_VideoHeight, CStr(CLng(_Output_VideoFPS)), _V_Bitrate_Quality, VideoBitrateUnit.UnitShow_kbps, CLng(Val(GetFormatInfo(_Output_Format, "VCodec=" & _Output_VideoCodec))))
+            End If
+
+            If _ConvertPassCurrent = 1 Then
+                ' On pass 1, the bitrate just computed also becomes the input bitrate.
+                _Input_VideoBitrate = _Output_VideoBitrate
+            End If
+
+            Dim _rfilter As String = ""
+            Dim _rotation As String = ""
+            Dim _cropfilter As String = ""
+            Dim _afilter_audio_add As String = ""
+            Dim _afilter_mix As String = ""
+            Dim _afilter As String = ""
+            Dim _vfilter1 As String = ""
+            Dim _vfilter2 As String = ""
+            Dim _vfilter As String = ""
+            Dim _srate As String = ""
+            Dim _chan As String = ""
+            Dim _vrate As String = ""
+
+            Dim _add As String = ""
+
+            Dim _input As String = ""
+            Dim _output As String = ""
+
+            Dim _Audio_Volume As Double = 0
+
+            Dim _Vd3dp3 As String = ""
+            Dim _Vm2_Bf7 As String = ""
+            Dim _Vaspect_Force As String = ""
+            Dim _Voversample As String = ""
+
+            Dim _Audio_Normalize_Filter As String = ""
+            Dim _Audio_Noise_Reduce_Filter As String = ""
+
+            ' When the key is missing, _rfilter becomes Nothing, which concatenates as empty.
+            MediaTools.Dictionary_FilterValue.TryGetValue(_Edit_VideoFilter, _rfilter)
+
+            'Rotation Filter
+            Select Case _Edit_Rotation
+                ' transpose=1 turns clockwise and transpose=2 counterclockwise. 180 degrees is
+                ' both flips. Any other value adds no rotation.
+                Case RotationDegree.Rotate90
+                    _add = PostSync & "transpose=1"
+                Case RotationDegree.Rotate180
+                    _add = PostSync & "vflip,hflip"
+                Case RotationDegree.Rotate270
+                    _add = PostSync & "transpose=2"
+                Case RotationDegree.Flip
+                    _add = PostSync & "vflip"
+                Case RotationDegree.Mirror
+                    _add = PostSync & "hflip"
+            End Select
+
+            ' The order of this concatenation is the filter order, so rotation runs after the
+            ' mapped filter.
+            _cropfilter = AddVideoFilter(_rotation & _rfilter & _Vaspect_Force & _Vd3dp3 & _Vm2_Bf7 & _add & _Voversample)
+
+            'Audio Filter (AFilter)
+            If _Edit_Audio_Add <> "0" And
+                _Output_FormatType <> "vfw" And
+                _Output_Format <> "adoc" And _Output_Format <> "opendivx" Then
+
+                ' The percentage becomes a multiplier, so 50 gives volume=1.5. Zero or negative
+                ' values add no volume filter.
+                If _Edit_Audio_Volume > 0 Then
+                    _Audio_Volume = _Edit_Audio_Volume + 100
+                    _Audio_Volume /= 100
+                Else
+                    _Audio_Volume = 0
+                End If
+
+                If _Audio_Volume <> 0 Then
+                    _afilter_audio_add = "volume="
+                    _afilter_audio_add &= _Audio_Volume.ToString
+                End If
+
+                _afilter_mix = AddAudioFilter(_Audio_Normalize_Filter & _Audio_Noise_Reduce_Filter & _afilter_audio_add)
+
+                _input = ""
+                Select Case _Input_FormatType
+                    Case InputTypeName.IsDVD, InputTypeName.IsBluray, InputTypeName.IsVideo
+                        _input = ""
+                    Case InputTypeName.IsVCD
+                        ' Only VCD input gets the pre-input sync.
+                        _input = PreSync '[-ss sync -i]
+                End Select
+
+                _output = ""
+                Select Case _Output_VideoCodec
+                    Case "copy" 'audio copy with video copy
+                        _output = ""
+                    Case Else
+                        _output = SequenceSync
+                        If _Output_FormatType = "video" Then _output = PostSync
+                        If _Output_FormatType = "vfw" Or _Output_Format = "adoc" Or _Output_Format = "opendivx" Then _output = ""
+                End Select
+
+            End If
+
+            _vfilter = CType(_vfilter1 & _vfilter2, String)
+
+            'Audio Filter Preset, Use For Multichannel and Normalize Output Channels
+            If Replace(_Output_AudioCodec, Quote, "") = "aac" Or
+               _Output_AudioCodec = "libmp3lame" Or
+               _Output_AudioCodec = "mp2" Or
+               _Output_AudioCodec = "aacplus" Then
+                Dim _Channel_Selected As String
+
+                _Channel_Selected = _Edit_Audio_Channels
+                ' An empty value or "2" falls back to the input channel count. One preset entry is
+                ' appended per channel, so 6 appends entries 0 to 5.
+                If _Channel_Selected = "" Or _Channel_Selected = "2" Then _Channel_Selected = _Input_AudioChannels 'Don't Resize Channel When input channel <> output channel.
+                For _n As Integer = 1 To CInt(_Channel_Selected)
+                    _Audio_Preset_ChannelPP1 &= _Audio_Preset_ChannelPP_List(_n - 1)
+                Next
+            End If
+
+            'SubTitle Filter
+            If _Edit_Subtitle_Add <> "" Then
+                Dim _Path_To_File As String = ""
+
+                ' For example, C:\subs\a.srt becomes "C:/subs/a.srt", with any embedded quotes
+                ' escaped.
+                _Path_To_File = Replace(_Edit_Subtitle_Add, "\", "/", 1, -1, CompareMethod.Text)
+                _Path_To_File = Replace(_Path_To_File, Quote, EscapeQuote, 1, -1, CompareMethod.Text)
+                _Path_To_File = CType(Quote & _Path_To_File & Quote, String)
+
+                _vfilter &= CType(PostSync & SubtitleEx & _Path_To_File, String)
+            End If
+
+            ' A zero dimension means keep the input size.
+            If _Output_VideoHeight = 0 Then Output_VideoHeight = Input_VideoHeight
+            If _Output_VideoWidth = 0 Then Output_VideoWidth = Input_VideoWidth
+
+            'Create Parameter For ConvertPass
+            Select Case _ConvertPassCurrent
+                Case 1
+                    _ffmpeg_parameter_str &= _Ass & _Vs & _input & _Vpre & _Acc2 & _V2p & _A2p & _scale & _Vmotion & _Vrate & _output & _Srate & _afilter & _Chan & _Scd & _Fff
+                Case 2
+                    _ffmpeg_parameter_str &= _Ass & _Vs & _input & _Vrate & _Vpre2 & _Acc2 & _A2p & _Vmotion & _V2p & _scale & _Sequence_Sync & _Srate & _afilter & _Chan & _Scd & _Fff
+                ' This pass differs from pass 2 only in using _Acc3 in place of _Acc2.
+                Case 3
+                    _ffmpeg_parameter_str &= _Ass & _Vs & _input & _Vrate & _Vpre2 & _Acc3 & _A2p & _Vmotion & _V2p & _Scale & _Sequence_Sync & _Srate & _afilter & _Chan & _Scd & _Fff
+            End Select
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            LogsForm_Add(ex.Message & vbNewLine & _ffmpeg_parameter_str & vbNewLine, LogsSection.ErrorMsg)
+            _ffmpeg_parameter_str = ""
+        End Try
+
+        Return _ffmpeg_parameter_str
+    End Function
+
+End Class

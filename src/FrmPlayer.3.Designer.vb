@@ -1,0 +1,4 @@
+Partial Class FrmPlayer
+    Inherits System.Windows.Forms.Form
+
+End Class

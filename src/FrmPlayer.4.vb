@@ -1,0 +1,37 @@
+Imports System.Windows.Forms.VisualStyles.VisualStyleElement
+
+Partial Public Class FrmPlayer
+#Region "~~~ VARIABLES ~~~"
+
+    ' STANDARD PLAYER 
+
+    ' FILE VARIABLES
+#End Region
+    ''' <summary>
+    ''' Toggles full screen, treating a borderless window as the full-screen state.
+    ''' </summary>
+    Private Sub FullSizeScreen()
+        Try
+            If Me.FormBorderStyle = FormBorderStyle.None Then
+                Me.FormBorderStyle = FormBorderStyle.FixedSingle
+                Button_FullScreen.Image = My.Resources.player_fullscreen
+                MenuPlayerFullScreen.Text = My.Resources.GlobalString.frmPlayer_frmPlayer_Load_FullScreen
+                Me.WindowState = FormWindowState.Normal
+                ' Only paused non-image media hides the canvas; images stay shown.
+                If (Player.Status = PlayerControl.PlayStatus.Paused) And (Not (MediaTools.GetMediaType(FileList.GetFileData(MediaFileIndex)) = MediaTools.M_MediaType.MediaType_IMAGE)) Then
+                    PlayCanvas.Visible = False
+                End If
+            Else
+                ' Remove the border before maximizing so the maximized window fills the screen
+                ' without a frame.
+                Me.FormBorderStyle = FormBorderStyle.None
+                Me.WindowState = FormWindowState.Maximized
+                Button_FullScreen.Image = My.Resources.player_exit_fullscreen
+                MenuPlayerFullScreen.Text = My.Resources.GlobalString.frmPlayer_FullSizeScreen_ExitFullScreen
+            End If
+        Catch ex As Exception
+            LogsForm_Add(ex.Message & ": ", LogsSection.ErrorMsg)
+        End Try
+    End Sub
+
+End Class
