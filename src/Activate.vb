@@ -107,6 +107,19 @@ Module Activate
         Return False
     End Function
 
+    ''' <summary>
+    ''' Activated only when the stored licence value decrypts to the signed code and this
+    ''' machine's code; an empty or unreadable value is not activated.
+    ''' </summary>
+    Public Function IsAppActivated() As LicenseReportType
+        Dim Info() As String = Split(GetActivationInfo(), be(Of String)(1637966289))
+        Dim MachineCode As String = GetDriveSerialNumber()
+        If Info.Length = 2 AndAlso Left(Info(0), 3) = App_Sign AndAlso MachineCode <> "" AndAlso Info(1) = MachineCode Then
+            Return LicenseReportType.Activated
+        End If
+        Return LicenseReportType.NotActivated
+    End Function
+
     Public Function GetActivationInfo() As String
         Try
             Dim Key As String = Trim(CStr(My.Computer.Registry.GetValue(My.MySettings.Default.RegistryPath, bc(Of String)(2510636988), "")))

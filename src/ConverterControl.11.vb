@@ -56,8 +56,8 @@ Partial Public Class ConverterControl
             ' TVSystem and AspectRatio go into the XML verbatim and unescaped, so they must
             ' already be values the authoring tool accepts.
             outFile.WriteLine("<video format=" _
-                              & Constants.vbQuote & Format & Constants.vbQuote & " aspect=" _
-                              & Constants.vbQuote & aspect & Constants.vbQuote & " />")
+                              & ControlChars.Quote & Format & ControlChars.Quote & " aspect=" _
+                              & ControlChars.Quote & aspect & ControlChars.Quote & " />")
             outFile.WriteLine("<stream>")
             outFile.WriteLine("</stream>")
             outFile.WriteLine("<pgc>")
@@ -70,15 +70,15 @@ Partial Public Class ConverterControl
             ' This text is written into the generated script, not into this code.
             outFile.WriteLine("<!-- root menu must include pgc -->")
             outFile.WriteLine("<video")
-            outFile.WriteLine("aspect=" & Constants.vbQuote & aspect2 & Constants.vbQuote)
-            outFile.WriteLine("format=" & Constants.vbQuote & TVSystem & Constants.vbQuote)
+            outFile.WriteLine("aspect=" & ControlChars.Quote & aspect2 & ControlChars.Quote)
+            outFile.WriteLine("format=" & ControlChars.Quote & TVSystem & ControlChars.Quote)
             ' When DVDAuthor is "6", nopanscan is written even for 4:3. Otherwise it is written
             ' only for 16:9.
             If DVDAuthor = "6" Then
-                outFile.WriteLine("widescreen=" & Constants.vbQuote & "nopanscan" & Constants.vbQuote)
+                outFile.WriteLine("widescreen=" & ControlChars.Quote & "nopanscan" & ControlChars.Quote)
             Else
                 If aspect2 = "16:9" Then
-                    outFile.WriteLine("widescreen=" & Constants.vbQuote & "nopanscan" & Constants.vbQuote)
+                    outFile.WriteLine("widescreen=" & ControlChars.Quote & "nopanscan" & ControlChars.Quote)
                 End If
             End If
             outFile.WriteLine("/>")
@@ -95,14 +95,14 @@ Partial Public Class ConverterControl
             outFile.WriteLine("<titles>")
             ' This video tag is left open, so every branch below must end it with " />".
             outFile.WriteLine("<video")
-            outFile.WriteLine("aspect=" & Constants.vbQuote & aspect2 & Constants.vbQuote)
-            outFile.WriteLine("format=" & Constants.vbQuote & TVSystem & Constants.vbQuote)
+            outFile.WriteLine("aspect=" & ControlChars.Quote & aspect2 & ControlChars.Quote)
+            outFile.WriteLine("format=" & ControlChars.Quote & TVSystem & ControlChars.Quote)
 
             If DVDAuthor = "6" Then
-                outFile.WriteLine("widescreen=" & Constants.vbQuote & "nopanscan" & Constants.vbQuote & " />")
+                outFile.WriteLine("widescreen=" & ControlChars.Quote & "nopanscan" & ControlChars.Quote & " />")
             Else
                 If aspect2 = "16:9" Then
-                    outFile.WriteLine("widescreen=" & Constants.vbQuote & "nopanscan" & Constants.vbQuote & " />")
+                    outFile.WriteLine("widescreen=" & ControlChars.Quote & "nopanscan" & ControlChars.Quote & " />")
                 Else
                     outFile.WriteLine(" />")
                 End If
@@ -116,22 +116,22 @@ Partial Public Class ConverterControl
                 If i = 0 And TotalTitle <> 1 Then
                     outFile.WriteLine("    <pgc>")
                     outFile.WriteLine("        <vob file=" & _
-                                      Constants.vbQuote & System.IO.Path.Combine(TempFolder, "title" & (i + 1).ToString & _
-                                                                                 ".mpg") & Constants.vbQuote & " /> <!-- chapterrs here -->")
+                                      ControlChars.Quote & System.IO.Path.Combine(TempFolder, "title" & (i + 1).ToString & _
+                                                                                 ".mpg") & ControlChars.Quote & " /> <!-- chapterrs here -->")
                     outFile.WriteLine("    </pgc>")
                 Else
                     If i <> TotalTitle - 1 Then
                         outFile.WriteLine("    <pgc>")
                         outFile.WriteLine("        <vob file=" & _
-                                          Constants.vbQuote & System.IO.Path.Combine(TempFolder, "title" & (i + 1).ToString & _
-                                                                                     ".mpg") & Constants.vbQuote & " /> <!-- chapterrs here -->")
+                                          ControlChars.Quote & System.IO.Path.Combine(TempFolder, "title" & (i + 1).ToString & _
+                                                                                     ".mpg") & ControlChars.Quote & " /> <!-- chapterrs here -->")
                         outFile.WriteLine("        <post> call vmgm menu 1; </post>")
                         outFile.WriteLine("    </pgc>")
                     Else
                         outFile.WriteLine("    <pgc>")
                         outFile.WriteLine("        <vob file=" & _
-                                          Constants.vbQuote & System.IO.Path.Combine(TempFolder, "title" & (i + 1).ToString & _
-                                                                                     ".mpg") & Constants.vbQuote & " /> <!-- chapterrs here -->")
+                                          ControlChars.Quote & System.IO.Path.Combine(TempFolder, "title" & (i + 1).ToString & _
+                                                                                     ".mpg") & ControlChars.Quote & " /> <!-- chapterrs here -->")
                         If TotalTitle = 1 Then
                             outFile.WriteLine("        <post> call vmgm menu 1; </post>")
                         End If

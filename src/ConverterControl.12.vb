@@ -156,6 +156,7 @@ Partial Public Class ConverterControl
         IsBluray = 4
         IsSlideShow = 5
         IsAnimatedGIF = 6
+        IsVCD = 7
     End Enum
 
     ''' <summary>

@@ -5,15 +5,15 @@ Partial Public Class ConverterControl
     Inherits EventArgs
     Implements IDisposable
 
-    Private MPlayer As String = My.Application.Info.DirectoryPath & ""
-    Private MPlayerBD As String = My.Application.Info.DirectoryPath & ""
-    Private MEncoder As String = My.Application.Info.DirectoryPath & ""
-    Private MEncoderBD As String = My.Application.Info.DirectoryPath & ""
-    Private FFmpeg As String = My.Application.Info.DirectoryPath & ""
-    Private FFProbe As String = My.Application.Info.DirectoryPath & ""
-    Private DVDAuthor As String = My.Application.Info.DirectoryPath & ""
-    Private Spumux As String = My.Application.Info.DirectoryPath & ""
-    Private BlurayMux As String = My.Application.Info.DirectoryPath & ""
+    Private MPlayer As String = My.Application.Info.DirectoryPath & "\mplayer.exe"
+    Private MPlayerBD As String = My.Application.Info.DirectoryPath & "\mplayer_bd.exe"
+    Private MEncoder As String = My.Application.Info.DirectoryPath & "\mencoder.exe"
+    Private MEncoderBD As String = My.Application.Info.DirectoryPath & "\mencoder_bd.exe"
+    Private FFmpeg As String = My.Application.Info.DirectoryPath & "\ffmpeg.exe"
+    Private FFProbe As String = My.Application.Info.DirectoryPath & "\ffprobe.exe"
+    Private DVDAuthor As String = My.Application.Info.DirectoryPath & "\dvdauthor.exe"
+    Private Spumux As String = My.Application.Info.DirectoryPath & "\spumux.exe"
+    Private BlurayMux As String = My.Application.Info.DirectoryPath & "\bluraymux.exe"
 
     'Background process
                     'Process PS (.e.g. Check for update)

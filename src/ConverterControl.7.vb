@@ -4,6 +4,80 @@ Partial Public Class ConverterControl
     Inherits EventArgs
     Implements IDisposable
 
+    Private Const QuoteChar As String = """"
+    Private Const CmdLineEnd As String = """"
+    Private Const CmdLineSep As String = "|"
+    Private Const VideoArgs_Start As String = " -identify -vo null -ao null -frames 0 """
+    Private Const AudioArgs_Start As String = " -identify -vo null -ao null -frames 0 """
+    Private Const AudioArgs_End As String = """"
+    Private Const DvdArgs_Start As String = " -identify -vo null -ao null -dvd-device """
+    Private Const DvdArgs_Mid As String = """ dvd://"
+    Private Const DvdQuoteReplace As String = ""
+    Private Const BlurayArgs_Start As String = " -identify -vo null -ao null -bluray-device """
+    Private Const BlurayArgs_Mid As String = """ bd://"
+    Private Const BlurayPathFind As String = """"
+    Private Const BlurayPathReplace As String = ""
+    Private Const FramesZeroArg As String = " -frames 0"
+    Private Const VideoProbe_Start As String = "-v error -select_streams v:0 -show_entries stream=codec_name,width,height,r_frame_rate,display_aspect_ratio,bit_rate:format=duration,start_time -of default=noprint_wrappers=1 """
+    Private Const AudioStreamProbe_Start As String = "-v error -select_streams a -show_entries stream=index,codec_name,sample_rate,channels,bit_rate:stream_tags=language -of default=noprint_wrappers=1 """
+    Private Const AudioProbe_Start As String = "-v error -select_streams a:0 -show_entries stream=codec_name,sample_rate,channels,bit_rate:format=duration,start_time -of default=noprint_wrappers=1 """
+    Private Const SubtitleProbe_Start As String = "-v error -select_streams s -show_entries stream=index:stream_tags=language -of default=noprint_wrappers=1 """
+    Private Const SubtitleProbe_End As String = """"
+    Private Const TempVideoProbe_Start As String = VideoProbe_Start
+    Private Const TempAudioProbe_Start As String = AudioStreamProbe_Start
+    Private Const TempSubtitleProbe_Start As String = SubtitleProbe_Start
+    Private Const TempSubtitleProbe_End As String = SubtitleProbe_End
+    Private Const AudioFileTag As String = "Length"
+    Private Const VideoTag As String = "Video"
+    Private Const AudioTag As String = "Audio"
+    Private Const SubtitleTag As String = "Subtitle"
+    Private Const TempVideoTag As String = "Video"
+    Private Const Convert_Ext As String = ".SWF"
+    Private Const Convert_ExtLower As String = ".swf"
+    Private Const NoMPlayer_Ext As String = ".nomplayer"
+    Private Const TempConvert_Ext As String = ".mp4"
+    Private Const FFmpegArgs_Fps As String = " -y -r "
+    Private Const FFmpegArgs_Input As String = " -i """
+    Private Const FFmpegArgs_Output As String = """ """
+    Private Const FFmpegArgs_End As String = """"
+    Private Const NoneInfoStr As String = "N/A"
+    Private Const DefaultErrorStr As String = "N/A"
+    Private Const NoTrackIdStr As String = "N/A"
+    Private Const DvdNoStartTimeStr As String = "N/A"
+    Private Const BlurayNoStartTimeStr As String = "N/A"
+    Private Const DRM_Tag As String = "Yes"
+    Private Const DvdDRM_Tag As String = "Yes"
+    Private Const ProtectedMp4_ext As String = "drms"
+    Private Const ErrorInfoCannotFindTrackInfoStr As String = "ERROR"
+    Private Const ErrorInfoShortTitleStr As String = "SHORT_TITLE"
+    Private Const DefaultFontPath As String = ""
+    Private Const FontFileName As String = "\arial.ttf"
+    Private Const InfoTag_Input As String = "SOURCE_MEDIA_PATH "
+    Private Const InfoTag_Name As String = vbCrLf & "ORIGINAL_MEDIA_PATH "
+    Private Const InfoTag_Font As String = vbCrLf & "ASubfont "
+    Private Const InfoTag_FontEnd As String = vbCrLf
+    Private Const InfoTag_Raw As String = ""
+    Private Const InfoTag_RawEnd As String = vbCrLf
+    Private Const InfoTag_NoAudioTrack As String = ""
+    Private Const InfoTag_AudioStart As String = ""
+    Private Const InfoTag_AudioSep As String = vbCrLf
+    Private Const InfoTag_AudioEnd As String = vbCrLf
+    Private Const InfoTag_AddAudioStart As String = ""
+    Private Const InfoTag_SubtitleStart As String = ""
+    Private Const InfoTag_SubtitleSep As String = vbCrLf
+    Private Const InfoTag_ItemEnd As String = vbCrLf
+    Private Const GifInfo_Start As String = "Width/Height: "
+    Private Const GifInfo_Frames As String = vbCrLf & "Frames: "
+    Private Const GifInfo_Path As String = vbCrLf & "Path: "
+    Private Const GifInfo_End As String = vbCrLf
+    Private Const LogLeadIn As String = "Can not open: """
+    Private Const LogsForm_IsItDVD As String = "DVD with DRM: "
+    Private Const LogsForm_IsItBluray As String = "No Blu-ray titles in: "
+    Private Const LogsForm_NoLength As String = "Blu-ray title without length: """
+    Private Const LogsForm_NoStartTime As String = "Blu-ray title without start time: "
+    Private Const LogsForm_LeadOut As String = ""
+    Private Const LogsForm_PathLeadOut As String = ""
+
     ''' <summary>
     ''' Returns the info text on success. Failures return different marker strings: NoneInfoStr for
     ''' a missing file, an empty string for a wrong audio format, ErrorInfoShortTitleStr,

@@ -9,8 +9,19 @@ Partial Public Class ConverterControl
     ''' Builds the encoder arguments for the pass in _ConvertPassCurrent. On any exception it shows
     ''' and logs the message and returns an empty string.
     ''' </summary>
+    Private Const Quote As String = """"
+    Private Const EscapeQuote As String = "\"""
+    Private Const PostSync As String = ","
+    Private Const PreSync As String = " -itsoffset 0 -i "
+    Private Const SequenceSync As String = " -vsync 1"
+    Private Const SubtitleEx As String = "subtitles="
+
     Private Function Get_FFMpegParameter() As String
         Dim _ffmpeg_parameter_str As String = ""
+        Dim _Ass As String = "", _Vs As String = "", _Vpre As String = "", _Vpre2 As String = "", _Acc2 As String = "", _Acc3 As String = ""
+        Dim _V2p As String = "", _A2p As String = "", _scale As String = "", _Vmotion As String = "", _Sequence_Sync As String = "", _Scd As String = "", _Fff As String = ""
+        Dim _Audio_Preset_ChannelPP1 As String = ""
+        Dim _Audio_Preset_ChannelPP_List() As String = {"c0=FL", "|c1=FR", "|c2=FC", "|c3=LFE", "|c4=BL", "|c5=BR", "|c6=SL", "|c7=SR"}
 
         Try
             'Pass 1

@@ -624,7 +624,7 @@ Partial Public Class ConverterControl
     ''' and FileIndex. Set ignores FileIndex and appends under the lowest index not yet used with
     ''' TagInfo.
     ''' </summary>
-    Public Property ConvertedFileInfoList(Optional ByVal FileIndex As Long = 0, Optional ByVal TagInfo As String = "") As String
+    Default Public Property ConvertedFileInfoList(ByVal FileIndex As Long, ByVal TagInfo As String) As String
         Get
             ' An empty or unset list splits into one empty item, so the result is "". The CRLF
             ' that ends the last record also leaves one empty item at the end, which never

@@ -815,9 +815,9 @@ Public Class CropControl
 
 #Region "Crop Control Public functions"
     Public Sub ResizePoint_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs)
-        ' Draws only when the sender's type name matches that of Util.PictureBox. The dashed pen
+        ' Draws only on a PictureBox. The dashed pen
         ' is 4 wide, so on a 1-pixel line only part of the pattern shows.
-        If sender.GetType.Name = Util.PictureBox.GetType.Name Then
+        If TypeOf sender Is PictureBox Then
             Dim g As Graphics = e.Graphics
             Dim pn As Pen = New Pen(Color.Red, 4)
             pn.DashPattern = New Single() {3.0F, 2.0F}

@@ -1,4 +1,7 @@
 Module DataMod
+    Private Const LogMsg033 As String = " : the preset file can't be read."
+    Private Const LogMsg024 As String = " : the preset file can't be written."
+
     Function OpenPreset(DataSet As DataSet, TableName As String, MainPresetFile As String, UserPresetFile As String) As Boolean
         Try
 

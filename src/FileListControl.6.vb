@@ -214,6 +214,18 @@ Partial Public Class FileListControl
         End If
     End Sub
 
+    Private Sub FilePanelLeftSide_Click(sender As Object, e As EventArgs)
+        FilePanelRow_Click(sender, e)
+    End Sub
+
+    Private Sub FilePanelRightSide_Click(sender As Object, e As EventArgs)
+        FilePanelRow_Click(sender, e)
+    End Sub
+
+    Private Sub FilePanelCenterSide_Click(sender As Object, e As EventArgs)
+        FilePanelRow_Click(sender, e)
+    End Sub
+
     Private Sub FilePanelScreenShot_Click(sender As Object, e As EventArgs)
         If Not CanvasIsLock Then
             If Count() > 1 Then

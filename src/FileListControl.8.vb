@@ -73,7 +73,7 @@ Partial Public Class FileListControl
 
     Public Sub SetRowBackColor(RowIndex As Integer, Color As Color)
         Try
-            FilePanelRow.Item(RowIndex).DXGradientBackColor = Color
+            FilePanelRow.Item(RowIndex).BackColor = Color
         Catch ex As Exception
             MainModule.LogsForm_Add(ex.Message & "Can't set background color of row index: " & RowIndex.ToString & " while count is: " & Count.ToString & BlankLine, LogsSection.ErrorMsg)
             ' Falls back to a plain BackColor when the gradient colour cannot be set.

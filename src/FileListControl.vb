@@ -1,4 +1,29 @@
 Partial Public Class FileListControl
+    Private Const Text1 As String = " Row index: "
+    Private Const Text3 As String = " (remove)"
+    Private Const Text4 As String = " (remove row)"
+    Private Const Text5 As String = " (remove all)"
+    Private Const Text6 As String = " (select all)"
+    Private Const Text7 As String = " (select none)"
+    Private Const Text8 As String = " (set title)"
+    Private Const BlankLine As String = vbCrLf
+    ''' <summary>
+    ''' Separators of the title and ID lists a row is added with.
+    ''' </summary>
+    Private Const GStrSeparatorItem As String = DarkRedTm
+    Private Const GStrSeparatorItemID As String = DarkRedTm
+    ''' <summary>
+    ''' ItemData of the entries added to a row's audio and subtitle lists from a file.
+    ''' </summary>
+    Private Const Audio As String = "-10"
+    Private Const Subtitles As String = "-30"
+
+    Private NotInheritable Class Language
+        Public Const DuplicateTitleVideoFilesCurrentlyAddedToList As String = " (duplicate title)"
+        Public Const ErrorMovingVideoInVideoListToNewPosition As String = " Moving row "
+        Public Const IndexCountOfVideoListAtIndexIs As String = " failed, row count: "
+    End Class
+
     Dim HostPanelName As Panel
     Dim FilePanelRow As ThumbListView_Panel
     Dim FilePanelRightSide As ThumbListView_Panel
@@ -75,6 +100,15 @@ Partial Public Class FileListControl
     Public PulseColorDirection As Boolean = False
     Public ImageWidth As Integer = 140
     Public ImageHeight As Integer = 100
+    ''' <summary>
+    ''' Turns on the panel's protected DoubleBuffered and keeps the row margins below and beside
+    ''' the last row when it scrolls.
+    ''' </summary>
+    Private Sub MakeDoubleBuffered(Canvas As Panel, MarginRight As Integer, MarginTop As Integer)
+        GetType(Panel).GetProperty("DoubleBuffered", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(Canvas, True, Nothing)
+        Canvas.AutoScrollMargin = New Size(MarginRight, MarginTop)
+    End Sub
+
     Public Sub New(CanvasControl As Panel)
         Try
             HostPanelName = CanvasControl

@@ -144,11 +144,11 @@ Public Class FrmDownload
 
             ' The licence prompt runs only for the first item; playlist items started from
             ' Download_Completed pass StartAt > 0 and skip it.
-            If Activate.App_IsActivated <> Activate.LicenseReportType.Activated And StartAt = 0 Then
+            If VideoConverterPro.Activate.App_IsActivated <> VideoConverterPro.Activate.LicenseReportType.Activated And StartAt = 0 Then
                 result = New FrmTrialReminder().ShowDialog(Me)
                 If result = DialogResult.OK Then
                     My.Forms.FrmActivate.ShowDialog(Me)
-                    If Activate.IsAppActivated() <> Activate.LicenseReportType.Activated Then
+                    If VideoConverterPro.Activate.IsAppActivated() <> VideoConverterPro.Activate.LicenseReportType.Activated Then
                         Exit Sub
                     End If
                 ElseIf result = DialogResult.Cancel Then

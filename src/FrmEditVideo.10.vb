@@ -68,7 +68,7 @@ Partial Public Class FrmEditVideo
             sender.Enabled = True
 
         Catch ex As Exception
-            MessageBoxEx.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogsForm_Add(ex.Message & " - " & sender.Name, LogsSection.ErrorMsg)
         End Try
     End Sub
@@ -202,7 +202,7 @@ Partial Public Class FrmEditVideo
                         Dim FilePath As String = FileList.GetFileData(i)
 
                         If Not (CInt(MediaTools.GetMediaInfo(FilePath, MediaTools.MediaInfoType.VIDEO_WIDTH, "")) = FileVideoWidth) Or Not (CInt(MediaTools.GetMediaInfo(FilePath, MediaTools.MediaInfoType.VIDEO_HEIGHT, "")) = FileVideoHeight) Then
-                            MessageBoxEx.Show(My.Resources.GlobalString.frmEditVideo_Button_CropReset_Click_TheResolutionOfTheSourceFileIsNotSameAsOtherFilesInTheListAndCannotBeUsedToApplyToAll, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            MessageBox.Show(My.Resources.GlobalString.frmEditVideo_Button_CropReset_Click_TheResolutionOfTheSourceFileIsNotSameAsOtherFilesInTheListAndCannotBeUsedToApplyToAll, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             ' Re-enabled here because Exit Sub skips the end of the handler.
                             sender.Enabled = True
                             Exit Sub

@@ -5,6 +5,24 @@ Partial Public Class FrmEditVideo
 #End Region
 
     Dim MediaFileIndex As Integer
+    Dim MediaTrim_Start As String = "00:00:00"
+    Dim MediaTrim_End As String = "00:00:00"
+    Private Const cEQ_PresetTable As String = "Preset_EQ"
+    Private Const cEQ_PresetName As String = "Name"
+    Private ReadOnly DataTables As New DataSet
+
+    ''' <summary>
+    ''' The logs window's filter tab: previews mplayer's eq2 with the given "=..." parameters,
+    ''' and reads the filter back.
+    ''' </summary>
+    Public Sub TmpApplyFilter(Filter As String)
+        Player.VideoFilter = "eq2" & Filter
+        Player.Refresh()
+    End Sub
+
+    Public Sub TmpGetFilter()
+        frmLogs.TextBox_Apply.Text = Replace(Player.VideoFilter, "eq2", "", 1, 1)
+    End Sub
 
     Private Sub Button_PlayPause_Click(sender As Object, e As EventArgs)
         Try

@@ -120,7 +120,7 @@ Partial Public Class FrmEditVideo
             Crop = New CropControl(MainCanvas, PlayCanvas)
 
             'Assign Crop SizeChanged
-            AddHandler Crop.CropSizeChanged, New EventHandler(AddressOf Crop_CropSizeChanged)
+            AddHandler Crop.CropSizeChanged, New EventHandler(AddressOf Crop_SizeChanged)
             ' The crop box stays hidden until it is needed.
             Crop.Hide()
 

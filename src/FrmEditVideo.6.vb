@@ -11,6 +11,13 @@ Partial Public Class FrmEditVideo
 
     Dim MediaType As MediaTools.M_MediaType
 
+    Private Enum ApplyMode
+        AllSettings
+        CropOnly
+        EffectOnly
+        AudioOnly
+    End Enum
+
     ''' <summary>
     ''' Rewrites only the keys that belong to Mode in this file's record. Saving an empty string
     ''' clears a key, which marks that setting as unedited.
@@ -90,7 +97,7 @@ Partial Public Class FrmEditVideo
 
                 ' Aspect ratio and rotation are written in CropOnly mode as well as AllSettings.
                 FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_ASPECT_RATIO, Player.AspectRatio.ToString)
-                FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_ROTATE, Player.Rotate.ToString)
+                FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_ROTATION, Player.Rotate.ToString)
             End If
 
             If Mode = ApplyMode.AllSettings Or Mode = ApplyMode.EffectOnly Then
@@ -179,11 +186,11 @@ Partial Public Class FrmEditVideo
                 FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_AUDIO_CHANNELS, Player.Channels.ToString)
 
                 If TrackBar_EQ_0.Value >= 0 Then
-                    FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_0, TrackBar_EQ_0.Value.ToString)
+                    FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_AUDIO_VOLUME, TrackBar_EQ_0.Value.ToString)
                 Else
                     ' Negative values of the first equaliser band are scaled by 5 and non-negative
                     ' ones are kept as they are. For example, -3 is saved as "-15" and 3 as "3".
-                    FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_0, (TrackBar_EQ_0.Value * 5).ToString)
+                    FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_AUDIO_VOLUME, (TrackBar_EQ_0.Value * 5).ToString)
                 End If
             End If
 

@@ -29,7 +29,7 @@ Partial Public Class FrmEditVideo
                         PlayCanvas.BackgroundImage = Nothing
                     End If
 
-                    Label_PlayTime.Text = GetString(170) & " " & MediaTools.Convert_TimeSecToHHMMSS(Player.Length, False)
+                    Label_PlayTime.Text = "OF " & MediaTools.Convert_TimeSecToHHMMSS(Player.Length, False)
                     Button_PlayPause.Image = My.Resources.edit_player_pause
 
                     Button_Mute.Enabled = True

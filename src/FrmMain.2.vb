@@ -15,7 +15,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Main con even su controllo
     ''' </summary>
-    Private Sub FrmMain_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FrmMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Dim strCulture As String
         Try
             Me.DoubleBuffered = True
@@ -36,7 +36,7 @@ Partial Public Class FrmMain
                     Timer_CommandLine.Enabled = True
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
-                    MainModule.LogsForm_Add(ex.Message & "LOG_SUFFIX", LogsSection.ErrorMsg)
+                    MainModule.LogsForm_Add(ex.Message & " (FrmMain_Load)", LogsSection.ErrorMsg)
                 End Try
             End If
 
@@ -45,9 +45,9 @@ Partial Public Class FrmMain
             FileList = New FileListControl(Panel_FileListMain)
 
             'Event Click Controller
-            AddHandler FileList.FileImage_Click, AddressOf FileListImageBox_Click
-            AddHandler FileList.FileInfo_Click, AddressOf FileList_ShowMediaInfo
-            AddHandler FileList.FileEdit_Click, AddressOf MKVGUI_Btn_Click
+            AddHandler FileList.FileImage_Click, AddressOf FileList_Image_Click
+            AddHandler FileList.FileInfo_Click, AddressOf FileList_Info_Click
+            AddHandler FileList.FileEdit_Click, AddressOf FileList_Edit_Click
 
             'FileList Table Events
             AddHandler FileList.FileRow_Changed, AddressOf FileList_Row_Changed
@@ -60,7 +60,7 @@ Partial Public Class FrmMain
             Converter = New ConverterControl()
 
             'Event Converter Controller
-            AddHandler Converter.Converter_Progress, AddressOf Converter_Progress
+            AddHandler Converter.Converter_Progress, AddressOf Converter_ProgressChanged
             AddHandler Converter.Converter_Completed, AddressOf Converter_Completed
             AddHandler Converter.Converter_Log, AddressOf Converter_Log
 
@@ -72,51 +72,51 @@ Partial Public Class FrmMain
             Original_OS_Language = My.Application.Culture.Name
             Original_OS_LanguageName = Replace(My.Application.Culture.EnglishName, "FIND_TEXT", "REPLACE_TEXT")
             ' Kept when the registry value is empty, missing or matches no case below.
-            strCulture = "DEFAULT_CULTURE"
+            strCulture = "en-US"
 
             ' A missing key or value yields an empty string, which falls through to the default
             ' culture.
-            Dim strValue As String = Trim(CStr(My.Computer.Registry.GetValue(My.Settings.RegistryPath, "VALUE_NAME", "")))
+            Dim strValue As String = Trim(CStr(My.Computer.Registry.GetValue(My.Settings.RegistryPath, "Language", "")))
 
             Select Case strValue
-                Case "LANGUAGE_01"
-                    strCulture = "CULTURE_01"
+                Case "Български (Bulgarian)"
+                    strCulture = "bg-BG"
 
-                Case "LANGUAGE_02"
-                    strCulture = "CULTURE_02"
+                Case "čeština (Czech)"
+                    strCulture = "cs-CZ"
 
-                Case "LANGUAGE_03"
-                    strCulture = "CULTURE_03"
+                Case "Nederlands (Dutch)"
+                    strCulture = "nl-NL"
 
-                Case "LANGUAGE_04"
-                    strCulture = "CULTURE_04"
+                Case "Suomalainen (Finnish)"
+                    strCulture = "fi-FI"
 
-                Case "LANGUAGE_05"
-                    strCulture = "CULTURE_05"
+                Case "Français (French)"
+                    strCulture = "fr-FR"
 
-                Case "LANGUAGE_06"
-                    strCulture = "CULTURE_06"
+                Case "Deutsch (German)"
+                    strCulture = "de-DE"
 
-                Case "LANGUAGE_07"
-                    strCulture = "CULTURE_07"
+                Case "עברית (Hebrew)"
+                    strCulture = "he-IL"
 
-                Case "LANGUAGE_08"
-                    strCulture = "CULTURE_08"
+                Case "Italiano (Italian)"
+                    strCulture = "it-IT"
 
-                Case "LANGUAGE_09"
-                    strCulture = "CULTURE_09"
+                Case "Lietuvių (Lithuanian)"
+                    strCulture = "lt-LT"
 
-                Case "LANGUAGE_10"
-                    strCulture = "CULTURE_10"
+                Case "Português (Portuguese)"
+                    strCulture = "pt-PT"
 
-                Case "LANGUAGE_11"
-                    strCulture = "CULTURE_11"
+                Case "русский (Russian)"
+                    strCulture = "ru-RU"
 
-                Case "LANGUAGE_12"
-                    strCulture = "CULTURE_12"
+                Case "Español (Spanish)"
+                    strCulture = "es-ES"
 
-                Case "LANGUAGE_13"
-                    strCulture = "CULTURE_13"
+                Case "Ελληνική (Greek)"
+                    strCulture = "el-GR"
 
             End Select
 
@@ -132,7 +132,7 @@ Partial Public Class FrmMain
 
         Catch ex As Exception
             ' Any failure ends setup at that step and is only logged, so the form still opens.
-            MainModule.LogsForm_Add(ex.Message & "LOG_SUFFIX", LogsSection.ErrorMsg)
+            MainModule.LogsForm_Add(ex.Message & " (FrmMain_Load)", LogsSection.ErrorMsg)
         End Try
 
 
@@ -141,7 +141,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Change size Main-Panel se cambia le dimensioni
     ''' </summary>
-    Private Sub FrmMain_SizeChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FrmMain_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.SizeChanged
         Me.Refresh()
     End Sub
 

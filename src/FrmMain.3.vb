@@ -128,7 +128,7 @@ Partial Public Class FrmMain
             StripMenu_Properties.Text = My.Resources.GlobalString.frmMain_frmMain_Load_Properties
 
             'App title
-            If Activate.App_IsActivated = Activate.LicenseReportType.Activated Then
+            If VideoConverterPro.Activate.App_IsActivated = VideoConverterPro.Activate.LicenseReportType.Activated Then
                 Me.Text = My.Settings.App_Activated_Title
                 ActivateToolStripMenuItem.Visible = False
             Else

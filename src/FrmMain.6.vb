@@ -25,7 +25,7 @@ Partial Public Class FrmMain
 		' Several buttons and menu items share this handler, so it branches on the sender's
 		' control name. The late-bound sender.Name needs Option Strict Off.
 		Select Case sender.Name
-			Case ToolStripMenuItem_AddVideo.Name, Button_VideoAddMore.Name, Button_DeskMenu.Name
+			Case AddVideoMenu.Name, Button_AddFiles.Name
 				Try
 					TrainingMotion.Hide()
 
@@ -74,7 +74,7 @@ Partial Public Class FrmMain
 					LogsForm_Add(ex.Message & My.Resources.GlobalString.frmMain_Result_ & sender.Name, LogsSection.ErrorMsg)
 
 				End Try
-			Case ToolStripMenuItem_AddAudio.Name, ToolStripMenuItem_AddMusic.Name
+			Case AddAudioMenu.Name, Button_AddMusic.Name
 				Try
 					TrainingMotion.Hide()
 
@@ -118,9 +118,9 @@ Partial Public Class FrmMain
 
 				End Try
 
-			Case ToolStripMenuItem_VCDSize.Name
+			Case "ToolStripMenuItem_VCDSize"
 
-			Case ToolStripMenuItem_AddDVD.Name, Button_NavMenu.Name
+			Case AddDVDMenu.Name, Button_AddDVD.Name
 				TrainingMotion.Hide()
 
 				Dim x As New FrmBrowseDisc
@@ -138,7 +138,7 @@ Partial Public Class FrmMain
 
 				End If
 
-			Case ToolStripMenuItem_AddPhoto.Name, Button_UtilMenu.Name
+			Case AddPhotoMenu.Name, Button_AddPhoto.Name
 				Try
 					TrainingMotion.Hide()
 
@@ -182,7 +182,7 @@ Partial Public Class FrmMain
 
 				End Try
 
-			Case ToolStripMenuItem_AddURL.Name, Button_LaptopMenu.Name
+			Case AddURLMenu.Name, Button_AddURL.Name
 				TrainingMotion.Hide()
 
 				' Outside admin mode the download form is modal. In admin mode it opens modeless,
@@ -197,7 +197,7 @@ Partial Public Class FrmMain
 
 				End If
 
-			Case ToolStripMenuItem_AddMovieTrailers.Name
+			Case AddFolderMenu.Name
 
 				Dim Browse As New FolderBrowserDialog
 
@@ -252,13 +252,13 @@ Partial Public Class FrmMain
 					MediaTools.AddFile(Content.ToArray, False)
 				End If
 
-			Case ToolStripMenuItem_GoogleplusUs.Name
+			Case Button_GPlus.Name
 				Process.Start(My.Settings.URL_GPlus)
 
-			Case ToolStripMenuItem_TwitterUs.Name
+			Case Button_Twitter.Name
 				Process.Start(My.Settings.URL_Twitter)
 
-			Case ToolStripMenuItem_FacebookUs.Name
+			Case Button_FaceBook.Name
 				Process.Start(My.Settings.URL_Facebook)
 
 			Case Button_Pause.Name
@@ -275,10 +275,10 @@ Partial Public Class FrmMain
 
 				End If
 
-			Case ToolStripMenuItem_VCEHomepage.Name
+			Case Button_CompanyLogo.Name
 				Process.Start(My.Settings.URL_Home)
 
-			Case Button_StopNow.Name
+			Case Button_Convert.Name
 				' Stop does nothing when the converter is idle. The user-cancel flag is set before
 				' Cancel(False) is called.
 				If Converter.IsBusy() Then
@@ -291,10 +291,10 @@ Partial Public Class FrmMain
 
 				End If
 
-			Case ToolStripMenuItem_OpenOutputVideo.Name
+			Case PropertiesMenu.Name
 				FrmProperties.ShowDialog(Me)
 
-			Case Button_SourceRefresh.Name
+			Case "Button_SourceRefresh"
 				Me.Refresh()
 
 		End Select

@@ -12,9 +12,9 @@ Partial Public Class FrmMain
 
     Private Sub HelpMenu_Click(sender As Object, e As EventArgs)
         Try
-            ' Menu entries are matched by their resource text, so an item whose text matches no
-            ' case does nothing.
-            Select Case sender.Text
+            ' Menu entries are matched by their names, so an item whose name matches no case does
+            ' nothing.
+            Select Case sender.Name
                 Case My.Resources.HelpFrmGuide
                     Process.Start(My.Settings.URL_Help)
 

@@ -48,13 +48,13 @@ Partial Public Class FrmMain
                 Button_AddPhoto.Image = MediaTools.ReplaceImageColor(Button_AddPhoto.Image, Color.White, SkinColors.Color_ButtonIcon, 50)
                 Button_AddURL.Image = MediaTools.ReplaceImageColor(Button_AddURL.Image, Color.White, SkinColors.Color_ButtonIcon, 50)
 
-                Activate.App_IsActivated = Activate.IsAppActivated()
+                VideoConverterPro.Activate.App_IsActivated = VideoConverterPro.Activate.IsAppActivated()
 
-                If Activate.App_IsActivated = Activate.LicenseReportType.Activated Then
+                If VideoConverterPro.Activate.App_IsActivated = VideoConverterPro.Activate.LicenseReportType.Activated Then
                     Me.Text = My.Settings.App_Activated_Title
                     ActivateToolStripMenuItem.Visible = False
                 Else
-                    Me.Text = My.Settings.App_Activated_Title & "" & My.Resources.GlobalString.AppNonActivated & ""
+                    Me.Text = My.Settings.App_Activated_Title & " - " & My.Resources.GlobalString.AppNonActivated & " "
                     ActivateToolStripMenuItem.Visible = True
                 End If
 

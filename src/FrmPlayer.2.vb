@@ -118,7 +118,7 @@ Partial Public Class FrmPlayer
     ''' </summary>
     Private Sub ToolStripMenuSpeedSlow_Click(sender As Object, e As EventArgs)
 
-        If Player.Status = PlayerControl.PlayerStatus.Playing Then
+        If Player.Status = PlayerControl.PlayStatus.Playing Then
 
             Try
 

@@ -7,7 +7,7 @@ Partial Public Class FrmPlayer
     Private Sub ToolStripMenuAspect43_Click(sender As Object, e As EventArgs)
         ' All four aspect items share this handler, which tells them apart by sender.Name. Unless
         ' the player is playing, neither the checks nor the ratio change.
-        If Player.Status <> PlayerControl.PlayerStatus.PLAYING Then
+        If Player.Status <> PlayerControl.PlayStatus.PLAYING Then
             Exit Sub
         End If
         ToolStripMenuAspect43.Checked = False
@@ -33,7 +33,7 @@ Partial Public Class FrmPlayer
     Private Sub MenuPlayerSubtitle_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
         ' Track changes are ignored unless the player is playing, and the checks stay as they
         ' were.
-        If Player.Status <> PlayerControl.PlayerStatus.PLAYING Then
+        If Player.Status <> PlayerControl.PlayStatus.PLAYING Then
             Exit Sub
         End If
         Try
@@ -59,7 +59,7 @@ Partial Public Class FrmPlayer
     End Sub
 
     Private Sub MenuPlayerLanguage_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
-        If Player.Status <> PlayerControl.PlayerStatus.PLAYING Then
+        If Player.Status <> PlayerControl.PlayStatus.PLAYING Then
             Exit Sub
         End If
         Try

@@ -1,3 +1,4 @@
+Imports VideoConverterPro.My.Resources
 Imports System.Text
 
 Partial Module MediaTools

@@ -13,11 +13,26 @@ Partial Module MediaTools
         ' stops at the first other character: "12abc" gives 12, "abc" gives 0, no exception.
         Return Val(text)
     End Function
+    Function ech(description As String, pattern As String) As String
+        Return description & pattern
+    End Function
     Function ecv(first As String, second As String, third As String) As String
         Return first & second & third
     End Function
     Function ecw(text As String) As String
         Return UCase(text)
+    End Function
+    Function UCaseTxt(text As String) As String
+        Return UCase(text)
+    End Function
+    Function GetLanguageTextByName(name As String) As String
+        Return My.Resources.GlobalString.ResourceManager.GetString(name)
+    End Function
+    Function GetErrorString(ex As Exception) As String
+        Return ex.Message
+    End Function
+    Function GetExceptionInfo(ex As Exception) As String
+        Return ex.GetType.Name & ": " & ex.Message
     End Function
     Function ecx(text As String) As String
         Return Trim(text)
@@ -216,6 +231,7 @@ Partial Module MediaTools
         ClassicNo = 0
         ModernNo = 1
         FullDescription = 2
+        ModernYes = 3
     End Enum
 
     Public Enum ImageSizeStyle As Integer

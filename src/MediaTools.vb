@@ -27,6 +27,19 @@ Partial Module MediaTools
     Public Dictionary_FilterValue As New Dictionary(Of String, String)
 
     Public WaitForm_PushedCancel As Boolean
+
+    ''' <summary>
+    ''' Separates the entries of the audio and subtitle lists and of AddFolder's file patterns.
+    ''' </summary>
+    Friend Const DarkRedTm As String = ";"
+    Friend Const ByDefault As String = "Default"
+    Friend Const MSG_Error As String = "ERROR"
+    Friend Const FrameSize_Unknown As String = "N/AxN/A"
+    Friend Const AllString As String = "N/A"
+    Public Const OutputFormat_DVD As String = "DVD"
+    Public Const OutputFormat_BluRay As String = "Bluray"
+    Public Const DVD As String = "Disc"
+    Public Const BluRay As String = "Disc"
     Public WaitForm_ShowedForm As Form
 
     Public VideoFormat_Output As String = Module1.bf(Of String)(1483386437UI)

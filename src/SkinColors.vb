@@ -149,9 +149,9 @@ Module SkinColors
             Next
             ControlsAll.Clear()
 
-            ' Main-window styling runs only when the passed control is named "Form1". The values
+            ' Main-window styling runs only when the passed control is named "FrmMain". The values
             ' are written to FrmMain, not to the Form parameter.
-            If Form.Name = "Form1" Then
+            If Form.Name = "FrmMain" Then
                 With FrmMain
                     .Panel_FileListMain.BackColor = Color_FileList
                     .Panel_FileListMainInfo.BackColor = Color_FileListInfoBar

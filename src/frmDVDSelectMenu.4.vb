@@ -286,4 +286,9 @@ BuildButtonText:
         End Try
     End Sub
 #End Region
+
+    ' Menu button texts are joined with ";", so a title keeps none of its own.
+    Private Function VideoTextAdd(Title As String) As String
+        Return Replace(Title, ";", ",")
+    End Function
 End Class

@@ -15,7 +15,7 @@ Partial Public Class frmDVDSelectMenu
     ''' Field initialisers run before the constructor body, so this resource lookup happens on every
     ''' construction, before any control exists.
     ''' </summary>
-    Private ButtonTextUser As String = XmlResource.GetString("DVDMenu_ButtonTextUser")
+    Private ButtonTextUser As String = My.Resources.GlobalString.ResourceManager.GetString("DVDMenu_ButtonTextUser")
     Private UserBackgroundImage As Image = Nothing
     Public DVDTitle As String = ""
 

@@ -36,7 +36,7 @@ Public Class frmNewOffer
 
             End If
 
-            If Activate.App_IsActivated = Activate.LicenseReportType.Activated Then
+            If VideoConverterPro.Activate.App_IsActivated = VideoConverterPro.Activate.LicenseReportType.Activated Then
 
                 'CHECK ACTIVATION STATUS AND CREATE REPORT
                 ActivateStatus = "valid"
@@ -51,7 +51,7 @@ Public Class frmNewOffer
             ' click report is sent.
             If Not OffersViewed Then
 
-                ReportStr = String.Concat(Activate.App_Sign, ";", ActivateStatus, ";", MainModule.Original_OS_Language, ";", Replace(Replace(APP_LINK, "http://", ""), "/", ""))
+                ReportStr = String.Concat(VideoConverterPro.Activate.App_Sign, ";", ActivateStatus, ";", MainModule.Original_OS_Language, ";", Replace(Replace(APP_LINK, "http://", ""), "/", ""))
 
                 ' SecurityProtocol is process-wide, so this affects every later request in the
                 ' application.
@@ -107,7 +107,7 @@ Public Class frmNewOffer
                 End If
             Next
 
-            If Activate.App_IsActivated <> Activate.LicenseReportType.Activated Then
+            If VideoConverterPro.Activate.App_IsActivated <> VideoConverterPro.Activate.LicenseReportType.Activated Then
 
                 APP_BG = GetTag(WebData, "Link_" & APP_ID_NO.ToString & "_" & OffersLng & "_Banner", "")
 
@@ -246,7 +246,7 @@ Public Class frmNewOffer
         Dim LinkUri As Uri = Nothing
 
         Try
-            If Activate.App_IsActivated = Activate.LicenseReportType.Activated Then
+            If VideoConverterPro.Activate.App_IsActivated = VideoConverterPro.Activate.LicenseReportType.Activated Then
 
                 'CHECK ACTIVATION STATUS AND CREATE REPORT
                 ActivateStatus = "valid"
@@ -270,7 +270,7 @@ Public Class frmNewOffer
 
                     System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls12
 
-                    ReportStr = String.Concat(Activate.App_Sign, ";", ActivateStatus, ";", MainModule.Original_OS_Language, ";", Replace(Replace(APP_LINK, "http://", ""), "/", ""))
+                    ReportStr = String.Concat(VideoConverterPro.Activate.App_Sign, ";", ActivateStatus, ";", MainModule.Original_OS_Language, ";", Replace(Replace(APP_LINK, "http://", ""), "/", ""))
 
                     Call New System.Net.WebClient().DownloadString(String.Concat("http://download.example/offers/click.php?param=", ReportStr))
 

@@ -1,0 +1,6 @@
+#!/usr/bin/env bash
+# Builds the program and its tests, then runs the tests under Xvfb with a window manager.
+set -e
+cd "$(dirname "$0")"
+dotnet build -nologo -v q
+xvfb-run -a sh -c 'openbox >/dev/null 2>&1 & MONO_IOMAP=all mono bin/Debug/net48/xunit.console.exe bin/Debug/net48/VideoConverterPro.Tests.dll -noappdomain'
