@@ -3,4 +3,5 @@
 set -e
 cd "$(dirname "$0")"
 dotnet build -nologo -v q
+export PATH="$(cd ../stubs/bin && pwd):$PATH" STUBS_LOG="${STUBS_LOG:-$(mktemp)}"
 xvfb-run -a sh -c 'openbox >/dev/null 2>&1 & MONO_IOMAP=all mono bin/Debug/net48/xunit.console.exe bin/Debug/net48/VideoConverterPro.Tests.dll -noappdomain'
