@@ -21,7 +21,7 @@ Partial Public Class ConverterControl
                 ' A separator is added only after something has been collected, so blank items
                 ' such as the middle of "a,,b" add nothing.
                 If a <> "" And Trim(Item(i)) <> "" Then
-                    a &= "0xc+KHkh"
+                    a &= ","
                 End If
 
                 a &= Trim(Item(i))
@@ -35,7 +35,7 @@ Partial Public Class ConverterControl
             ' The prefix is added only when at least one item survived, so blank input yields an
             ' empty string.
             If a <> "" Then
-                a = "settb=" & a
+                a = " -vf " & a
             End If
 
             Return a
@@ -61,12 +61,12 @@ Partial Public Class ConverterControl
                 a &= Trim(Item(i))
             Next
 
-            If Right(a, 1) = "}bP" Then
+            If Right(a, 1) = ":" Then
                 a = Left(a, Len(a) - 1)
             End If
 
             If a <> "" Then
-                a = "asetpts=" & a
+                a = " -af " & a
             End If
 
             Return a
@@ -80,7 +80,7 @@ Partial Public Class ConverterControl
         Try
             ' Splits on the same separator that AddVideoFilter inserts between items, so its
             ' output can be fed straight in.
-            Dim Item() As String = Split(FilterValue, "0xc+KHkh", -1, CompareMethod.Text)
+            Dim Item() As String = Split(FilterValue, ",", -1, CompareMethod.Text)
             Dim text As String
             Dim Record() As String
             Dim data As String
@@ -127,7 +127,7 @@ Partial Public Class ConverterControl
         Try
             ' Both the format's default codec list and the input codec are lowercased and stripped
             ' of the same kind of substrings, so the match is an exact string comparison.
-            Dim Item() As String = Split(Replace(Replace(LCase(MediaTools.GetFormatInfo(_Output_Format, "DefaultCodecs")), "!.iQ3j", ""), "@X=tR@(bz", ""), "0xc+KHkh")
+            Dim Item() As String = Split(Replace(Replace(LCase(MediaTools.GetFormatInfo(_Output_Format, "DefaultCodecs")), "!.iQ3j", ""), "@X=tR@(bz", ""), ",")
             Dim check_SameFormat As Boolean
             Dim i As Integer
             Dim a As String

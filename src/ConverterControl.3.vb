@@ -200,6 +200,8 @@ Partial Public Class ConverterControl
         ConvertPassCurrent = 1
         ConvertPassTotal = 1
         Output_DestFolder = ""
+        ' The records of the previous run's output files.
+        _ConvertedFileInfoList = ""
     End Sub
 
     ''' <summary>

@@ -104,8 +104,8 @@ Partial Public Class ConverterControl
                 End If
 
                 If MergeOutputFiles = True Then
-                    If My.Computer.FileSystem.FileExists(Me(0, "")) Then
-                        My.Computer.FileSystem.DeleteFile(Me(0, ""))
+                    If My.Computer.FileSystem.FileExists(Me(0, "OutputFile")) Then
+                        My.Computer.FileSystem.DeleteFile(Me(0, "OutputFile"))
                     End If
                 End If
 
@@ -266,24 +266,27 @@ Partial Public Class ConverterControl
             Dim InputFileName As String
 
             ' The merge writes to this name first, and the rename below gives it the final name.
-            Temp_OutputFileName = Path.Combine(Path.GetDirectoryName(OutputFileName), Path.GetFileNameWithoutExtension(OutputFileName) & "" & Path.GetExtension(OutputFileName))
+            Temp_OutputFileName = Path.Combine(Path.GetDirectoryName(OutputFileName), Path.GetFileNameWithoutExtension(OutputFileName) & "_temp" & Path.GetExtension(OutputFileName))
 
             '輸入目錄
-            InputFileName = Path.Combine(Application.StartupPath, My.Settings.TempFolder & "" & Trim(MakeRandomeName(10)) & ".ext")
+            InputFileName = Path.Combine(Application.StartupPath, My.Settings.TempFolder & "_" & Trim(MakeRandomeName(10)) & ".ext")
 
-            ' This is a list in ffmpeg concat format, one "file" line per input in playback order.
-            ' The random name keeps the append mode from adding to an old list.
-            Dim w As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(InputFileName, True, System.Text.Encoding.UTF8)
+            ' This is a list in ffmpeg concat format, one "file" line per input in playback order,
+            ' in single quotes and with no byte-order mark, as ffmpeg reads it. The random name
+            ' keeps the append mode from adding to an old list.
+            Dim w As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(InputFileName, True, New System.Text.UTF8Encoding(False))
 
-            w.WriteLine("file " & ControlChars.Quote & InputFile_1 & ControlChars.Quote)
-            w.WriteLine("file " & ControlChars.Quote & InputFile_2 & ControlChars.Quote)
+            w.WriteLine("file '" & InputFile_1 & "'")
+            w.WriteLine("file '" & InputFile_2 & "'")
             w.Close()
 
 
+            ' The inputs share one preset, so their streams are copied; -safe 0 lets the list
+            ' name absolute paths.
             Run_PS2(FFmpeg, _
-                    " -y -sameq -f concat -i " & InputFileName _
-                    & " -sameq " & Temp_OutputFileName _
-                    & "", ProcessReadLineMethod.ReadLine, False, True)
+                    " -y -f concat -safe 0 -i """ & InputFileName _
+                    & """ -c copy """ & Temp_OutputFileName _
+                    & """", ProcessReadLineMethod.ReadLine, False, True)
 
             If My.Computer.FileSystem.FileExists(InputFileName) Then
                 My.Computer.FileSystem.DeleteFile(InputFileName)

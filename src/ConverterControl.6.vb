@@ -20,7 +20,7 @@ Partial Public Class ConverterControl
 
             ' The page is written next to the first video and named after it, whatever the number
             ' of files.
-            Dim Web_Player_Path As String = Path.Combine(Path.GetDirectoryName(FileTable(0)), Path.GetFileNameWithoutExtension(FileTable(0)) & "")
+            Dim Web_Player_Path As String = Path.Combine(Path.GetDirectoryName(FileTable(0)), Path.GetFileNameWithoutExtension(FileTable(0)) & ".html")
             ' False overwrites any existing page rather than appending to it.
             Dim WebFile_Writer As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Web_Player_Path, False, System.Text.Encoding.UTF8)
 
@@ -47,29 +47,29 @@ Partial Public Class ConverterControl
                         If VidWidth > 800 Or VidWidth = 0 Then VidWidth = 800
                         If VidHeight > 600 Or VidHeight = 0 Then VidHeight = 600
 
+                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "[VIDEO_PATH]", Replace(FileTable(i), "\", "/"))
                         FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", Replace(FileTable(i), "", ""))
                         FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", Replace(FileTable(i), "", ""))
                         FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", Replace(FileTable(i), "", ""))
                         FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", Replace(FileTable(i), "", ""))
                         FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", Replace(FileTable(i), "", ""))
-                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", Replace(FileTable(i), "", ""))
-                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", Path.GetFileName(FileTable(i)))
-                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", Path.GetFileNameWithoutExtension(FileTable(i)) & "")
+                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "[VIDEO_FILE]", Path.GetFileName(FileTable(i)))
+                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "[VIDEO_NAME]", Path.GetFileNameWithoutExtension(FileTable(i)) & "")
                         FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", Path.GetFileNameWithoutExtension(FileTable(i)) & "")
                         FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", Path.GetFileNameWithoutExtension(FileTable(i)) & "")
                         ' The reported size and the capped size are both substituted, so the
                         ' template can use either one.
-                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", WidthTable(i).ToString)
-                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", HeightTable(i).ToString)
-                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", VidWidth.ToString)
-                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", VidHeight.ToString)
-                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "", i.ToString)
+                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "[VIDEO_WIDTH]", WidthTable(i).ToString)
+                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "[VIDEO_HEIGHT]", HeightTable(i).ToString)
+                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "[PLAYER_WIDTH]", VidWidth.ToString)
+                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "[PLAYER_HEIGHT]", VidHeight.ToString)
+                        FinalCode_HTML5_Content = Replace(FinalCode_HTML5_Content, "[INDEX]", i.ToString)
 
                         HTML5Player = HTML5Player & FinalCode_HTML5_Content & vbNewLine
 
                     Next
 
-                    HTML5Player = Replace(FlashPlayer, "", HTML5Player) & ""
+                    HTML5Player = Replace(FlashPlayer, "[PLAYER_CONTENT]", HTML5Player) & ""
                     WebFile_Writer.WriteLine(HTML5Player)
 
                 Case WebPlayerType.SWF_Player
@@ -85,14 +85,14 @@ Partial Public Class ConverterControl
                         If SWFWidth > 800 Or SWFWidth = 0 Then SWFWidth = 800
                         If SWFHeight > 600 Or SWFHeight = 0 Then SWFHeight = 600
 
-                        SWFPlayerContent = Replace(SWFPlayerContent, "", FileTable(ForI))
-                        SWFPlayerContent = Replace(SWFPlayerContent, "", Replace(FileTable(ForI), "", ""))
-                        SWFPlayerContent = Replace(SWFPlayerContent, "", Path.GetFileName(FileTable(ForI)))
-                        SWFPlayerContent = Replace(SWFPlayerContent, "", WidthTable(ForI).ToString)
-                        SWFPlayerContent = Replace(SWFPlayerContent, "", HeightTable(ForI).ToString)
-                        SWFPlayerContent = Replace(SWFPlayerContent, "", SWFWidth.ToString)
-                        SWFPlayerContent = Replace(SWFPlayerContent, "", SWFHeight.ToString)
-                        SWFPlayerContent = Replace(SWFPlayerContent, "", ForI.ToString)
+                        SWFPlayerContent = Replace(SWFPlayerContent, "[VIDEO_PATH]", FileTable(ForI))
+                        SWFPlayerContent = Replace(SWFPlayerContent, "[VIDEO_URL]", Replace(FileTable(ForI), "\", "/"))
+                        SWFPlayerContent = Replace(SWFPlayerContent, "[VIDEO_FILE]", Path.GetFileName(FileTable(ForI)))
+                        SWFPlayerContent = Replace(SWFPlayerContent, "[VIDEO_WIDTH]", WidthTable(ForI).ToString)
+                        SWFPlayerContent = Replace(SWFPlayerContent, "[VIDEO_HEIGHT]", HeightTable(ForI).ToString)
+                        SWFPlayerContent = Replace(SWFPlayerContent, "[PLAYER_WIDTH]", SWFWidth.ToString)
+                        SWFPlayerContent = Replace(SWFPlayerContent, "[PLAYER_HEIGHT]", SWFHeight.ToString)
+                        SWFPlayerContent = Replace(SWFPlayerContent, "[INDEX]", ForI.ToString)
 
                         ' The markup differs depending on whether the page holds one video or
                         ' several.

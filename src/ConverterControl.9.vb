@@ -25,9 +25,10 @@ Partial Public Class ConverterControl
 
         Try
             'Pass 1
-            If _ConvertPassCurrent = 1 Then
-                ' Only pass 1 picks a new temp output name: the TempFolder setting, "vide" and 10
-                ' random lowercase characters under the system temp path.
+            If _ConvertPassCurrent = 1 And _ConvertPassCurrent < _ConvertPassTotal Then
+                ' Only pass 1 of several picks a new temp output name: the TempFolder setting,
+                ' "vide" and 10 random lowercase characters under the system temp path. A single
+                ' pass writes the output file Start chose.
                 _Output_FileName = System.IO.Path.Combine(System.IO.Path.GetTempPath(), My.Settings.TempFolder & "vide" & LCase(MakeRandomeName(10)))
                 _ConvertPass1_FileName = _Output_FileName
             End If
@@ -103,9 +104,17 @@ Partial Public Class ConverterControl
                     _add = PostSync & "hflip"
             End Select
 
+            '3D Filter: the picture side by side, or the two sides as red/cyan anaglyph
+            Select Case _Output_Format
+                Case "3D_SBS"
+                    _Vd3dp3 = PostSync & "split[l][r];[l][r]hstack"
+                Case "3D_ANAGLYPH"
+                    _Vd3dp3 = PostSync & "split[l][r];[l][r]hstack,stereo3d=sbsl:arcd"
+            End Select
+
             ' The order of this concatenation is the filter order, so rotation runs after the
-            ' mapped filter.
-            _cropfilter = AddVideoFilter(_rotation & _rfilter & _Vaspect_Force & _Vd3dp3 & _Vm2_Bf7 & _add & _Voversample)
+            ' mapped filter. AddVideoFilter joins it with the picture filters below.
+            _cropfilter = _rotation & _rfilter & _Vaspect_Force & _Vd3dp3 & _Vm2_Bf7 & _add & _Voversample
 
             'Audio Filter (AFilter)
             If _Edit_Audio_Add <> "0" And
@@ -149,6 +158,16 @@ Partial Public Class ConverterControl
 
             End If
 
+            'Picture Filters: deinterlace and crop (input pixels) first, then the adjustments
+            If _Edit_Deinterlace Then _vfilter1 = PostSync & "yadif"
+            If _Edit_Crop_Width > 0 And _Edit_Crop_Height > 0 Then
+                _vfilter1 &= PostSync & "crop=" & _Edit_Crop_Width.ToString & ":" & _Edit_Crop_Height.ToString & ":" & _Edit_Crop_Left.ToString & ":" & _Edit_Crop_Top.ToString
+            End If
+            ' The editor's -100..100 scales: brightness 10 gives 0.1, contrast 20 gives 1.2.
+            If _Edit_Brightness <> 0 Or _Edit_Contrast <> 0 Or _Edit_Saturation <> 0 Then
+                _vfilter2 = PostSync & "eq=brightness=" & Trim(Str(_Edit_Brightness / 100)) & ":contrast=" & Trim(Str(1 + _Edit_Contrast / 100)) & ":saturation=" & Trim(Str(1 + _Edit_Saturation / 100))
+            End If
+
             _vfilter = CType(_vfilter1 & _vfilter2, String)
 
             'Audio Filter Preset, Use For Multichannel and Normalize Output Channels
@@ -183,6 +202,48 @@ Partial Public Class ConverterControl
             ' A zero dimension means keep the input size.
             If _Output_VideoHeight = 0 Then Output_VideoHeight = Input_VideoHeight
             If _Output_VideoWidth = 0 Then Output_VideoWidth = Input_VideoWidth
+
+            'Input: pass 1 reads the source, trimmed by seeking in it; a later pass reads the
+            'previous pass's file
+            If _ConvertPassCurrent = 1 Then
+                If _Edit_Trim_Start > 0 Then _Ass = " -ss " & Trim(Str(_Edit_Trim_Start))
+                If _Edit_Trim_Duration > 0 Then _Ass &= " -t " & Trim(Str(_Edit_Trim_Duration))
+                _Vs = " -i " & Quote & _Input_FileName & Quote
+            ElseIf _ConvertPassCurrent = 2 Then
+                _Vs = " -i " & Quote & _ConvertPass1_FileName & Quote
+            Else
+                _Vs = " -i " & Quote & _ConvertPass2_FileName & Quote
+            End If
+            _Ass = " -y" & _Ass
+
+            'Video: codec, bitrate, filters, size and frame rate; none for audio formats
+            If _Output_FormatType = "Audio" Then
+                _Vpre = " -vn"
+            Else
+                _Vpre = " -c:v " & _Output_VideoCodec & " -pix_fmt yuv420p"
+                If _Output_VideoBitrate > 0 Then _Vpre &= " -b:v " & _Output_VideoBitrate.ToString & "k"
+                _scale = AddVideoFilter(_vfilter & PostSync & _cropfilter)
+                If _Output_VideoWidth > 0 And _Output_VideoHeight > 0 Then _scale &= " -s " & _Output_VideoWidth.ToString & "x" & _Output_VideoHeight.ToString
+                If _Output_VideoFPS > 0 Then _vrate = " -r " & Trim(Str(_Output_VideoFPS))
+            End If
+            _Vpre2 = _Vpre
+
+            'Audio: codec, bitrate, sample rate, channels and filters
+            If _Output_AudioCodec = "" Then
+                _Acc2 = " -an"
+            Else
+                _Acc2 = " -c:a " & _Output_AudioCodec
+                If _Output_AudioBitrate > 0 Then _Acc2 &= " -b:a " & _Output_AudioBitrate.ToString & "k"
+                If Val(_Output_AudioSampleRate) > 0 Then _srate = " -ar " & _Output_AudioSampleRate
+                If Val(_Output_AudioChannels) > 0 Then _chan = " -ac " & _Output_AudioChannels
+                _afilter = _afilter_mix
+            End If
+            _Acc3 = _Acc2
+
+            'Output: subtitles are burnt in by the filter, so no subtitle stream; the container
+            'is named, as merge and disc files have no extension
+            _Scd = " -sn"
+            _Fff = " -f " & GetFormatInfo(_Output_Format, "Format") & " " & Quote & _Output_FileName & Quote
 
             'Create Parameter For ConvertPass
             Select Case _ConvertPassCurrent

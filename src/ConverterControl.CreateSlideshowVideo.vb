@@ -102,13 +102,14 @@ Partial Public Class ConverterControl : Inherits System.EventArgs : Implements I
                 _CurrentString = "TextFileOutput.WriteLine"
                 ' The list is opened in append mode for each image, so entries pile up in image
                 ' order across the loop.
-                Dim TextFileOutput As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(OutVideoFile_ImageList, True)
+                ' The list is ffmpeg's concat list, so it has no byte-order mark.
+                Dim TextFileOutput As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(OutVideoFile_ImageList, True, New System.Text.UTF8Encoding(False))
 
-                ' Each image is listed once per frame, so time times FPS lines are written, e.g. 5
-                ' × 25 = 125. The bound is a Double, so 5 × 29.97 = 149.85 gives 149 lines, and a
-                ' zero product gives none.
+                ' Each image is listed once per frame, so time times FPS entries are written, e.g.
+                ' 5 × 25 = 125. The bound is a Double, so 5 × 29.97 = 149.85 gives 149 entries, and
+                ' a zero product gives none. Each entry lasts one frame.
                 For FrameID As Double = 1 To _Slideshow_Image_Time * SlideshowFPS
-                    TextFileOutput.WriteLine(SlideImagePath + Environment.NewLine)
+                    TextFileOutput.WriteLine("file '" + SlideImagePath + "'" + Environment.NewLine + "duration " + CInt(1000 / SlideshowFPS).ToString + "ms")
                     _CurrentString = "Get Duration : " + ImageID.ToString + " //" + (_Slideshow_Image_Time * SlideshowFPS).ToString
                 Next FrameID
 
@@ -136,7 +137,18 @@ Partial Public Class ConverterControl : Inherits System.EventArgs : Implements I
 
             MediaTools.WaitForm_Hide()
 
-            CreateSlideshowVideo = Path.Combine(TempFolder, "Output_Video.mp4")
+            ''''''''''''''''''''''''''''''''''''''''''''''''''
+            ''''''''''''''''' ENCODE THE FRAMES '''''''''''''''''
+            ' FFmpeg joins the frame list into the video, with the music when one is set, cut to
+            ' the pictures' length.
+            _CurrentString = "Encode Slideshow"
+            Dim SlideshowVideoPath As String = Path.Combine(TempFolder, "Output_Video.mp4")
+            Dim SlideshowAudioFile As String = GetMediaInfo(InputSlideshowData_FilePath, MediaTools.MediaInfoType.SLIDESHOW_AUDIO_FILE, "")
+            Dim SlideshowAudio As String = ""
+            If My.Computer.FileSystem.FileExists(SlideshowAudioFile) Then SlideshowAudio = " -i """ & SlideshowAudioFile & """ -c:a aac"
+            Run_PS2(FFmpeg, " -y -f concat -safe 0 -i """ & OutVideoFile_ImageList & """" & SlideshowAudio & " -t " & (ImageCount * _Slideshow_Image_Time).ToString & " -c:v libx264 -pix_fmt yuv420p -r " & Trim(Str(SlideshowFPS)) & " """ & SlideshowVideoPath & """", ProcessReadLineMethod.ReadLine, False, True)
+
+            CreateSlideshowVideo = SlideshowVideoPath
 
         Catch ex As Exception
             '' WriteLog

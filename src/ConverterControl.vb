@@ -582,6 +582,13 @@ Partial Public Class ConverterControl
         End Get
         Set(ByVal value As Boolean)
             _ConverterPaused = value
+            ' The running encoder is held while paused and goes on when resumed.
+            Try
+                If BW IsNot Nothing AndAlso BW.IsBusy AndAlso Not PS.HasExited Then
+                    Process.Start("kill", If(value, "-STOP ", "-CONT ") & PS.Id.ToString).WaitForExit()
+                End If
+            Catch ex As Exception
+            End Try
         End Set
     End Property
 
@@ -635,14 +642,14 @@ Partial Public Class ConverterControl
             Dim Result As String = ""
             While ia < Data.Length
                 Item = Data(ia)
-                ' The tag is upper-cased here but stored as passed by the setter, so only records
-                ' written with an upper-case tag can be found. The key TAG:index, may sit anywhere
-                ' in a line, not only at its start.
+                ' The tag is upper-cased here as the setter stores it. The key TAG:index, may sit
+                ' anywhere in a line, not only at its start.
                 If Item.Contains(UCase(TagInfo) & ":" & FileIndex.ToString & ",") Then
-                    ' Every matching line overwrites Result, so the last one wins. The value keeps
-                    ' the comma that ends each record: the line "OUT:2,a.mp4," read with TagInfo
-                    ' "out" and FileIndex 2 gives "a.mp4,".
+                    ' Every matching line overwrites Result, so the last one wins. The comma that
+                    ' ends each record is dropped: the line "OUT:2,a.mp4," read with TagInfo "out"
+                    ' and FileIndex 2 gives "a.mp4".
                     Result = Item.Replace(UCase(TagInfo) & ":" & FileIndex.ToString & ",", "")
+                    Result = Left(Result, Len(Result) - 1)
                 End If
                 ia += 1
             End While
@@ -668,15 +675,15 @@ Partial Public Class ConverterControl
                 ' record keyed XOUT:0, also counts as OUT:0. If 0 through 32768 are all taken, the
                 ' loop ends with NewIndex still 0, and a second record with index 0 is appended.
                 While id <= 32768
-                    If InStr(_ConvertedFileInfoList, TagInfo & ":" & id.ToString & ",") <= 0 Then
+                    If InStr(_ConvertedFileInfoList, UCase(TagInfo) & ":" & id.ToString & ",") <= 0 Then
                         NewIndex = id
                         Exit While
                     End If
                     id += 1
                 End While
                 ' The comma after the index lets the getter tell OUT:1 from OUT:10. The comma
-                ' after the value is returned with it on reading.
-                _ConvertedFileInfoList &= TagInfo & ":" & NewIndex.ToString & "," & value & "," & vbCrLf
+                ' after the value ends the record.
+                _ConvertedFileInfoList &= UCase(TagInfo) & ":" & NewIndex.ToString & "," & value & "," & vbCrLf
             End If
         End Set
     End Property

@@ -11,7 +11,9 @@ Public Class DataSet
     Public Sub New()
         DataSetName = "DataSet"
         Dim Section As DataTable = Tables.Add("section")
-        For Each Name As String In {"device", "name", "category", "image"}
+        ' frmSearch shows device, name, category and image; the other columns are named after
+        ' GetPresetInfo's keys, so a row written out as "column=value" lines is a preset.
+        For Each Name As String In {"device", "name", "category", "image", "Device Type", "Title:", "Format Type", "Format", "Video Width", "Video Height", "Video FPS", "Video Codec", "Video Bitrate", "Audio Codec", "Audio Channels", "Audio Sample Rate", "Audio Bitrate"}
             Section.Columns.Add(Name)
         Next
         Tables.Add(AudioEQ)

@@ -28,7 +28,7 @@ Public Class FrmFinished
                 If IO.Path.GetExtension(ShowPath) = My.Resources.GlobalString.frmFinished_strConvertToFileExtension Then
                     Process.Start(ShowPath)
                 Else
-                    Process.Start(My.Resources.GlobalString.frmFinished_strConvertToFolderStart, My.Resources.GlobalString.frmFinished_strConvertToFileExtension & ShowPath)
+                    Process.Start(My.Resources.GlobalString.frmFinished_strConvertToFolderStart, "/select,""" & ShowPath & """")
                 End If
             End If
 

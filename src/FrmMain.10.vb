@@ -9,7 +9,8 @@ Imports System.Drawing.Drawing2D
 Partial Public Class FrmMain
     Inherits Form
 
-    Private Sub Button_Output1_Click(sender As Object, e As EventArgs)
+    Private Sub Button_Output1_Click(sender As Object, e As EventArgs) Handles Button_Output1.Click, Button_Output2.Click, Button_Output3.Click, Button_Output4.Click, Button_Output5.Click, Button_Output6.Click, Button_Output7.Click, Button_Output8.Click, Button_Output9.Click, Button_Search.Click,
+        ToPhoneMenu.Click, ToTabletMenu.Click, ToTVMenu.Click, ToGameMenu.Click, ToVideoMenu.Click, ToAudioMenu.Click, To3DMenu.Click, ToWebMenu.Click, ToDVDMenu.Click, SearchMenu.Click
         Try
             TrainingMotion.Hide()
             ' With no input files, show a warning, restart the hint animation and stop before any

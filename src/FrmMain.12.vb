@@ -23,8 +23,8 @@ Partial Public Class FrmMain
                             CheckPath = FileName
                         End If
                     ElseIf MainModule.InsertVideoToMyWebPage And
-                        Converter.Output_FormatTitle = OutputFormatTitle_Webserver_FlashPlayer Or
-                        Converter.Output_FormatTitle = OutputFormatTitle_Webserver_HTML5 Then
+                        (Converter.Output_FormatTitle = OutputFormatTitle_Webserver_FlashPlayer Or
+                        Converter.Output_FormatTitle = OutputFormatTitle_Webserver_HTML5) Then
                         ' The first output file's extension text is swapped for ".html" using a
                         ' case-sensitive comparison.
                         CheckPath = Replace(Converter(0, "OutputFile"), New IO.FileInfo(Converter(0, "OutputFile")).Extension, ".html", 1, -1, CompareMethod.Binary)
@@ -41,13 +41,12 @@ Partial Public Class FrmMain
                         CheckPath = Converter.Output_DestFolder
                     End If
 
-                    ' A minimized main window is restored so the MDI child dialog is visible.
+                    ' A minimized main window is restored so the dialog it owns is visible.
                     If Me.WindowState = FormWindowState.Minimized Then
                         Me.WindowState = FormWindowState.Normal
                     End If
                     .ShowPath = CheckPath
-                    .MdiParent = Me
-                    .Show()
+                    .Show(Me)
 
                 End With
             End If

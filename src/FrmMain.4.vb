@@ -142,7 +142,7 @@ Partial Public Class FrmMain
         Panel_FileListMain.Focus()
         FileList.ShowMouseHover(-1)
     End Sub
-    Private Sub Timer_RowPulse_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer_RowPulse_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_RowPulse.Tick
         Try
             ' GetPixel reads row 0 of the pulse image, so PulseColorIndex must stay within 0 to
             ' width-1. The checks below keep it there: with RowPulseColorWidth 10 it runs 9, 8 …

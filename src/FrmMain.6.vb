@@ -301,7 +301,7 @@ Partial Public Class FrmMain
 
 	End Sub
 
-	Private Sub Button_ConvertMore_MouseDown(sender As Object, e As MouseEventArgs)
+	Private Sub Button_ConvertMore_MouseDown(sender As Object, e As MouseEventArgs) Handles Button_ConvertMore.MouseDown
 
 		Try
 			' Only the left mouse button opens the convert list.

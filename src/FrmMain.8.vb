@@ -20,25 +20,25 @@ Partial Public Class FrmMain
                     ' A name that matches no case is ignored, so hovering an unknown control
                     ' changes nothing.
                     Select Case Name
-                        Case "OutputButton1"
+                        Case "PRESET_PHONE"
                             Button_Output1.Image = MediaTools.ReplaceImageColor(Button_Output1.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconOriginal, 0)
-                        Case "OutputButton2"
+                        Case "PRESET_TABLET"
                             Button_Output2.Image = MediaTools.ReplaceImageColor(Button_Output2.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconOriginal, 0)
-                        Case "OutputButton3"
+                        Case "PRESET_TV"
                             Button_Output3.Image = MediaTools.ReplaceImageColor(Button_Output3.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconOriginal, 0)
-                        Case "OutputButton4"
+                        Case "PRESET_GAME"
                             Button_Output4.Image = MediaTools.ReplaceImageColor(Button_Output4.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconOriginal, 0)
-                        Case "OutputButton5"
+                        Case "PRESET_VIDEO"
                             Button_Output5.Image = MediaTools.ReplaceImageColor(Button_Output5.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconOriginal, 0)
-                        Case "OutputButton6"
+                        Case "PRESET_AUDIO"
                             Button_Output6.Image = MediaTools.ReplaceImageColor(Button_Output6.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconOriginal, 0)
-                        Case "OutputButton7"
+                        Case "PRESET_WEB"
                             Button_Output7.Image = MediaTools.ReplaceImageColor(Button_Output7.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconOriginal, 0)
-                        Case "OutputButton8"
+                        Case "BURN_DVD"
                             Button_Output8.Image = MediaTools.ReplaceImageColor(Button_Output8.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconOriginal, 0)
-                        Case "OutputButton9"
+                        Case "PRESET_3D"
                             Button_Output9.Image = MediaTools.ReplaceImageColor(Button_Output9.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconOriginal, 0)
-                        Case "SearchButton"
+                        Case "PRESET_SEARCH"
                             Button_Search.Image = MediaTools.ReplaceImageColor(Button_Search.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconOriginal, 0)
                     End Select
 
@@ -48,45 +48,45 @@ Partial Public Class FrmMain
                     ' icon is drawn in ButtonIconSelected, and leaving it must not swap its
                     ' colours back.
                     Select Case Name
-                        Case "OutputButton1"
+                        Case "PRESET_PHONE"
                             ' This is an exact, case-sensitive string comparison with the name
-                            ' stored at selection time. That name keeps any _2 or _3 suffix.
+                            ' stored at selection time, which may be a menu item's MENU_ Tag.
                             If Name <> OutSelectedButton Then
                                 Button_Output1.Image = MediaTools.ReplaceImageColor(Button_Output1.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
                             End If
-                        Case "OutputButton2"
+                        Case "PRESET_TABLET"
                             If Name <> OutSelectedButton Then
                                 Button_Output2.Image = MediaTools.ReplaceImageColor(Button_Output2.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
                             End If
-                        Case "OutputButton3"
+                        Case "PRESET_TV"
                             If Name <> OutSelectedButton Then
                                 Button_Output3.Image = MediaTools.ReplaceImageColor(Button_Output3.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
                             End If
-                        Case "OutputButton4"
+                        Case "PRESET_GAME"
                             If Name <> OutSelectedButton Then
                                 Button_Output4.Image = MediaTools.ReplaceImageColor(Button_Output4.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
                             End If
-                        Case "OutputButton5"
+                        Case "PRESET_VIDEO"
                             If Name <> OutSelectedButton Then
                                 Button_Output5.Image = MediaTools.ReplaceImageColor(Button_Output5.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
                             End If
-                        Case "OutputButton6"
+                        Case "PRESET_AUDIO"
                             If Name <> OutSelectedButton Then
                                 Button_Output6.Image = MediaTools.ReplaceImageColor(Button_Output6.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
                             End If
-                        Case "OutputButton7"
+                        Case "PRESET_WEB"
                             If Name <> OutSelectedButton Then
                                 Button_Output7.Image = MediaTools.ReplaceImageColor(Button_Output7.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
                             End If
-                        Case "OutputButton8"
+                        Case "BURN_DVD"
                             If Name <> OutSelectedButton Then
                                 Button_Output8.Image = MediaTools.ReplaceImageColor(Button_Output8.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
                             End If
-                        Case "OutputButton9"
+                        Case "PRESET_3D"
                             If Name <> OutSelectedButton Then
                                 Button_Output9.Image = MediaTools.ReplaceImageColor(Button_Output9.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
                             End If
-                        Case "SearchButton"
+                        Case "PRESET_SEARCH"
                             If Name <> OutSelectedButton Then
                                 Button_Search.Image = MediaTools.ReplaceImageColor(Button_Search.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
                             End If
@@ -123,38 +123,38 @@ Partial Public Class FrmMain
                     OutSelectedButton = Name
 
                     Select Case Name
-                        ' The _2 and _3 variants highlight the same physical button as the plain
-                        ' name. For example, "OutputButton3_2" recolours Button_Output3.
-                        Case "OutputButton1", "OutputButton1_2", "OutputButton1_3"
+                        ' A Convert menu item's Tag highlights the same button as the button's Tag.
+                        ' For example, "MENU_TV" recolours Button_Output3.
+                        Case "PRESET_PHONE", "MENU_PHONE", "OutputButton1_3"
                             ' The icon swap goes from ButtonIcon to ButtonIconSelected, which
                             ' depends on the reset above having put the icon in ButtonIcon.
                             Button_Output1.Image = MediaTools.ReplaceImageColor(Button_Output1.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconSelected, 0)
                             Button_Output1.BackColor = SkinColors.Color_ButtonSelected
-                        Case "OutputButton2", "OutputButton2_2", "OutputButton2_3"
+                        Case "PRESET_TABLET", "MENU_TABLET", "OutputButton2_3"
                             Button_Output2.Image = MediaTools.ReplaceImageColor(Button_Output2.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconSelected, 0)
                             Button_Output2.BackColor = SkinColors.Color_ButtonSelected
-                        Case "OutputButton3", "OutputButton3_2", "OutputButton3_3"
+                        Case "PRESET_TV", "MENU_TV", "OutputButton3_3"
                             Button_Output3.Image = MediaTools.ReplaceImageColor(Button_Output3.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconSelected, 0)
                             Button_Output3.BackColor = SkinColors.Color_ButtonSelected
-                        Case "OutputButton4", "OutputButton4_2", "OutputButton4_3"
+                        Case "PRESET_GAME", "MENU_GAME", "OutputButton4_3"
                             Button_Output4.Image = MediaTools.ReplaceImageColor(Button_Output4.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconSelected, 0)
                             Button_Output4.BackColor = SkinColors.Color_ButtonSelected
-                        Case "OutputButton5", "OutputButton5_2", "OutputButton5_3"
+                        Case "PRESET_VIDEO", "MENU_VIDEO", "OutputButton5_3"
                             Button_Output5.Image = MediaTools.ReplaceImageColor(Button_Output5.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconSelected, 0)
                             Button_Output5.BackColor = SkinColors.Color_ButtonSelected
-                        Case "OutputButton6", "OutputButton6_2", "OutputButton6_3"
+                        Case "PRESET_AUDIO", "MENU_AUDIO", "OutputButton6_3"
                             Button_Output6.Image = MediaTools.ReplaceImageColor(Button_Output6.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconSelected, 0)
                             Button_Output6.BackColor = SkinColors.Color_ButtonSelected
-                        Case "OutputButton7", "OutputButton7_2", "OutputButton7_3"
+                        Case "PRESET_WEB", "MENU_WEB", "OutputButton7_3"
                             Button_Output7.Image = MediaTools.ReplaceImageColor(Button_Output7.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconSelected, 0)
                             Button_Output7.BackColor = SkinColors.Color_ButtonSelected
-                        Case "OutputButton8", "OutputButton8_2", "OutputButton8_3"
+                        Case "BURN_DVD", "MENU_BURN_DVD", "OutputButton8_3"
                             Button_Output8.Image = MediaTools.ReplaceImageColor(Button_Output8.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconSelected, 0)
                             Button_Output8.BackColor = SkinColors.Color_ButtonSelected
-                        Case "OutputButton9", "OutputButton9_2", "OutputButton9_3"
+                        Case "PRESET_3D", "MENU_3D", "OutputButton9_3"
                             Button_Output9.Image = MediaTools.ReplaceImageColor(Button_Output9.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconSelected, 0)
                             Button_Output9.BackColor = SkinColors.Color_ButtonSelected
-                        Case "SearchButton"
+                        Case "PRESET_SEARCH"
                             Button_Search.Image = MediaTools.ReplaceImageColor(Button_Search.Image, SkinColors.Color_ButtonIcon, SkinColors.Color_ButtonIconSelected, 0)
                             Button_Search.BackColor = SkinColors.Color_ButtonSelected
                     End Select

@@ -1,10 +1,11 @@
 Public Class FrmTrialReminder
 
     Private Sub FrmTrialReminder_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        ' Closing with the title-bar button returns Cancel, apart from the three button results.
-        If e.CloseReason = CloseReason.UserClosing Then
+        ' Closing with the title-bar button returns Cancel, apart from the three button results
+        ' (which Mono also reports as UserClosing). The dialog is not disposed here: Mono's
+        ' ShowDialog still uses it after this event.
+        If e.CloseReason = CloseReason.UserClosing And Me.DialogResult = DialogResult.None Then
             Me.DialogResult = DialogResult.Cancel
-            Me.Dispose()
         End If
     End Sub
 
@@ -16,19 +17,16 @@ Public Class FrmTrialReminder
     Private Sub Button_Activate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_BuyNow.Click, Button_Activate.Click, Button_Continue.Click
         Select Case sender.Name
             Case "Button_Continue"
-                Me.DialogResult = DialogResult.OK
-                Me.Dispose()
-            Case "Button_Activate"
-                ' Retry, rather than OK, is what lets the caller tell Activate apart from
-                ' Continue.
+                ' Retry, rather than OK, is what lets the caller tell Continue apart from
+                ' Activate: callers open FrmActivate on OK and go on for any result but Cancel.
                 Me.DialogResult = DialogResult.Retry
-                Me.Dispose()
+            Case "Button_Activate"
+                Me.DialogResult = DialogResult.OK
             Case "Button_BuyNow"
                 Process.Start(My.Settings.URL_Buy_App)
                 ' Buying returns the same result as Continue, so the trial goes on while the
                 ' purchase page is open.
-                Me.DialogResult = DialogResult.OK
-                Me.Dispose()
+                Me.DialogResult = DialogResult.Retry
         End Select
     End Sub
 

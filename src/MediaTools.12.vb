@@ -65,8 +65,7 @@ Partial Module MediaTools
                             info = Replace(line, "Favorite:", "")
                         End If
                     Case PresetValue.PRESET_VIDEO_WIDTH
-                        ' These keys have no colon, so a value such as " 640" keeps whatever
-                        ' separator followed the key.
+                        ' These keys have no colon; the "=" after them is dropped at the end.
                         If line.StartsWith("Video Width") Then
                             info = Replace(line, "Video Width", "")
                         End If
@@ -156,6 +155,8 @@ Partial Module MediaTools
             ' the blank check below.
             info = "unknown"
         End Try
+        ' A "key=value" line (frmSearch's and FrmFormatSetting's preset text) leaves its "=".
+        If info.StartsWith("=") Then info = info.Substring(1)
         ' Only whitespace or empty values reach here as blank, since every other path leaves some
         ' text in info.
         If Trim(info) = "" Then

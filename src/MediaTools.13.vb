@@ -11,14 +11,14 @@ Partial Module MediaTools
 #Region "These Codes require .net Framework 4.5"
 
     ''' <summary>
-    ''' Fields are separated by "*". With PRESET_TITLE and "B", "PRESET_ID:3*PRESET_TITLE:A" becomes
-    ''' "PRESET_ID:3*PRESET_TITLE:B". If no field has the key, the same fields are joined back
-    ''' unchanged.
+    ''' Fields are "key=value" lines, the keys GetPresetInfo reads. With PRESET_TITLE and "B",
+    ''' "ID=3" + CRLF + "Title:=A" becomes "ID=3" + CRLF + "Title:=B". If no field has the key, the
+    ''' same fields are joined back unchanged.
     ''' </summary>
     Public Function SetPresetInfo(PresetData As String, InfType As PresetValue, NewValue As String) As String
 
         Try
-            Dim PresetArr() As String = Split(PresetData, "*")
+            Dim PresetArr() As String = Split(PresetData, vbNewLine)
             Dim i As Integer = 0
             ' This names the same array as PresetArr, so writes through PresetArr are seen here.
             Dim PresetArrAR As String() = PresetArr
@@ -30,74 +30,72 @@ Partial Module MediaTools
                     Dim CurVal As String = PresetArrAR(i)
                     Select Case InfType
                         Case PresetValue.PRESET_ID
-                            ' Contains matches the key anywhere in a field, so a field whose value
-                            ' holds another key's text would also be overwritten. Each matching
-                            ' field is replaced.
-                            If CurVal.Contains("PRESET_ID:") Then PresetArr(i) = "PRESET_ID:" & NewValue
+                            ' Each field that starts with the key is replaced.
+                            If CurVal.StartsWith("ID=") Then PresetArr(i) = "ID=" & NewValue
                         Case PresetValue.PRESET_DEVICE_TYPE
-                            If CurVal.Contains("PRESET_DEVICE_TYPE:") Then PresetArr(i) = "PRESET_DEVICE_TYPE:" & NewValue
+                            If CurVal.StartsWith("Device Type=") Then PresetArr(i) = "Device Type=" & NewValue
                         Case PresetValue.PRESET_FORMAT_TYPE
-                            If CurVal.Contains("PRESET_FORMAT_TYPE:") Then PresetArr(i) = "PRESET_FORMAT_TYPE:" & NewValue
+                            If CurVal.StartsWith("Format Type=") Then PresetArr(i) = "Format Type=" & NewValue
                         Case PresetValue.PRESET_FORMAT
-                            If CurVal.Contains("PRESET_FORMAT:") Then PresetArr(i) = "PRESET_FORMAT:" & NewValue
+                            If CurVal.StartsWith("Format=") Then PresetArr(i) = "Format=" & NewValue
                         Case PresetValue.PRESET_MAKER
-                            If CurVal.Contains("PRESET_MAKER:") Then PresetArr(i) = "PRESET_MAKER:" & NewValue
+                            If CurVal.StartsWith("Maker:=") Then PresetArr(i) = "Maker:=" & NewValue
                         Case PresetValue.PRESET_TITLE
-                            If CurVal.Contains("PRESET_TITLE:") Then PresetArr(i) = "PRESET_TITLE:" & NewValue
+                            If CurVal.StartsWith("Title:=") Then PresetArr(i) = "Title:=" & NewValue
                         Case PresetValue.PRESET_IMAGE
-                            If CurVal.Contains("PRESET_IMAGE:") Then PresetArr(i) = "PRESET_IMAGE:" & NewValue
+                            If CurVal.StartsWith("Image:=") Then PresetArr(i) = "Image:=" & NewValue
                         Case PresetValue.PRESET_REMOVABLE
-                            If CurVal.Contains("PRESET_REMOVABLE:") Then PresetArr(i) = "PRESET_REMOVABLE:" & NewValue
+                            If CurVal.StartsWith("Removable:=") Then PresetArr(i) = "Removable:=" & NewValue
                         Case PresetValue.PRESET_EDITABLE
-                            If CurVal.Contains("PRESET_EDITABLE:") Then PresetArr(i) = "PRESET_EDITABLE:" & NewValue
+                            If CurVal.StartsWith("Editable:=") Then PresetArr(i) = "Editable:=" & NewValue
                         Case PresetValue.PRESET_FAVORITE
-                            If CurVal.Contains("PRESET_FAVORITE:") Then PresetArr(i) = "PRESET_FAVORITE:" & NewValue
+                            If CurVal.StartsWith("Favorite:=") Then PresetArr(i) = "Favorite:=" & NewValue
                         Case PresetValue.PRESET_VIDEO_WIDTH
-                            If CurVal.Contains("PRESET_VIDEO_WIDTH:") Then PresetArr(i) = "PRESET_VIDEO_WIDTH:" & NewValue
+                            If CurVal.StartsWith("Video Width=") Then PresetArr(i) = "Video Width=" & NewValue
                         Case PresetValue.PRESET_VIDEO_HEIGHT
-                            If CurVal.Contains("PRESET_VIDEO_HEIGHT:") Then PresetArr(i) = "PRESET_VIDEO_HEIGHT:" & NewValue
+                            If CurVal.StartsWith("Video Height=") Then PresetArr(i) = "Video Height=" & NewValue
                         Case PresetValue.PRESET_VIDEO_FPS
-                            If CurVal.Contains("PRESET_VIDEO_FPS:") Then PresetArr(i) = "PRESET_VIDEO_FPS:" & NewValue
+                            If CurVal.StartsWith("Video FPS=") Then PresetArr(i) = "Video FPS=" & NewValue
                         Case PresetValue.PRESET_VIDEO_CODEC
-                            If CurVal.Contains("PRESET_VIDEO_CODEC:") Then PresetArr(i) = "PRESET_VIDEO_CODEC:" & NewValue
+                            If CurVal.StartsWith("Video Codec=") Then PresetArr(i) = "Video Codec=" & NewValue
                         Case PresetValue.PRESET_VIDEO_BITRATE
-                            If CurVal.Contains("PRESET_VIDEO_BITRATE:") Then PresetArr(i) = "PRESET_VIDEO_BITRATE:" & NewValue
+                            If CurVal.StartsWith("Video Bitrate=") Then PresetArr(i) = "Video Bitrate=" & NewValue
                         Case PresetValue.PRESET_VIDEO_ASPECT
-                            If CurVal.Contains("PRESET_VIDEO_ASPECT:") Then PresetArr(i) = "PRESET_VIDEO_ASPECT:" & NewValue
+                            If CurVal.StartsWith("Video Aspect=") Then PresetArr(i) = "Video Aspect=" & NewValue
                         Case PresetValue.PRESET_AUDIO_CODEC
-                            If CurVal.Contains("PRESET_AUDIO_CODEC:") Then PresetArr(i) = "PRESET_AUDIO_CODEC:" & NewValue
+                            If CurVal.StartsWith("Audio Codec=") Then PresetArr(i) = "Audio Codec=" & NewValue
                         Case PresetValue.PRESET_AUDIO_CHANNELS
-                            If CurVal.Contains("PRESET_AUDIO_CHANNELS:") Then PresetArr(i) = "PRESET_AUDIO_CHANNELS:" & NewValue
+                            If CurVal.StartsWith("Audio Channels=") Then PresetArr(i) = "Audio Channels=" & NewValue
                         Case PresetValue.PRESET_AUDIO_SAMPLE_RATE
-                            If CurVal.Contains("PRESET_AUDIO_SAMPLE_RATE:") Then PresetArr(i) = "PRESET_AUDIO_SAMPLE_RATE:" & NewValue
+                            If CurVal.StartsWith("Audio Sample Rate=") Then PresetArr(i) = "Audio Sample Rate=" & NewValue
                         Case PresetValue.PRESET_AUDIO_BITRATE
-                            If CurVal.Contains("PRESET_AUDIO_BITRATE:") Then PresetArr(i) = "PRESET_AUDIO_BITRATE:" & NewValue
+                            If CurVal.StartsWith("Audio Bitrate=") Then PresetArr(i) = "Audio Bitrate=" & NewValue
                         Case PresetValue.PRESET_AUDIO_BITSIZE
-                            If CurVal.Contains("PRESET_AUDIO_BITSIZE:") Then PresetArr(i) = "PRESET_AUDIO_BITSIZE:" & NewValue
+                            If CurVal.StartsWith("Audio Bitsize=") Then PresetArr(i) = "Audio Bitsize=" & NewValue
                         Case PresetValue.PRESET_DVD_TITLE
-                            If CurVal.Contains("PRESET_DVD_TITLE:") Then PresetArr(i) = "PRESET_DVD_TITLE:" & NewValue
+                            If CurVal.StartsWith("DVD Title=") Then PresetArr(i) = "DVD Title=" & NewValue
                         Case PresetValue.PRESET_DVD_OUTPUT_TYPE
-                            If CurVal.Contains("PRESET_DVD_OUTPUT_TYPE:") Then PresetArr(i) = "PRESET_DVD_OUTPUT_TYPE:" & NewValue
+                            If CurVal.StartsWith("DVD Output Type=") Then PresetArr(i) = "DVD Output Type=" & NewValue
                         Case PresetValue.PRESET_DVD_QUALITY
-                            If CurVal.Contains("PRESET_DVD_QUALITY:") Then PresetArr(i) = "PRESET_DVD_QUALITY:" & NewValue
+                            If CurVal.StartsWith("DVD Quality=") Then PresetArr(i) = "DVD Quality=" & NewValue
                         Case PresetValue.PRESET_DVD_DISC_SIZE
-                            If CurVal.Contains("PRESET_DVD_DISC_SIZE:") Then PresetArr(i) = "PRESET_DVD_DISC_SIZE:" & NewValue
+                            If CurVal.StartsWith("DVD Disc Size=") Then PresetArr(i) = "DVD Disc Size=" & NewValue
                         Case PresetValue.PRESET_DVD_DRIVE_NAME
-                            If CurVal.Contains("PRESET_DVD_DRIVE_NAME:") Then PresetArr(i) = "PRESET_DVD_DRIVE_NAME:" & NewValue
+                            If CurVal.StartsWith("DVD Drive Name=") Then PresetArr(i) = "DVD Drive Name=" & NewValue
                         Case PresetValue.PRESET_BLURAY_TITLE
-                            If CurVal.Contains("PRESET_BLURAY_TITLE:") Then PresetArr(i) = "PRESET_BLURAY_TITLE:" & NewValue
+                            If CurVal.StartsWith("BluRay Title=") Then PresetArr(i) = "BluRay Title=" & NewValue
                         Case PresetValue.PRESET_BLURAY_OUTPUT_TYPE
-                            If CurVal.Contains("PRESET_BLURAY_OUTPUT_TYPE:") Then PresetArr(i) = "PRESET_BLURAY_OUTPUT_TYPE:" & NewValue
+                            If CurVal.StartsWith("BluRay Output Type=") Then PresetArr(i) = "BluRay Output Type=" & NewValue
                         Case PresetValue.PRESET_BLURAY_DISC_SIZE
-                            If CurVal.Contains("PRESET_BLURAY_DISC_SIZE:") Then PresetArr(i) = "PRESET_BLURAY_DISC_SIZE:" & NewValue
+                            If CurVal.StartsWith("BluRay Disc Size=") Then PresetArr(i) = "BluRay Disc Size=" & NewValue
                         Case PresetValue.PRESET_BLURAY_DRIVE_NAME
-                            If CurVal.Contains("PRESET_BLURAY_DRIVE_NAME:") Then PresetArr(i) = "PRESET_BLURAY_DRIVE_NAME:" & NewValue
+                            If CurVal.StartsWith("BluRay Drive Name=") Then PresetArr(i) = "BluRay Drive Name=" & NewValue
                     End Select
                 End If
                 i += 1
             End While
 
-            Return String.Join("*", PresetArr)
+            Return String.Join(vbNewLine, PresetArr)
         Catch ex As Exception
             MainModule.LogsForm_Add(ex.Message & vbNewLine & "Preset Data : " & PresetData & vbNewLine & "InfType : " & CInt(InfType) & vbNewLine & "NewValue : " & NewValue & vbNewLine, LogsSection.ErrorMsg)
             ' On any failure the input is returned as given, so callers always get usable preset

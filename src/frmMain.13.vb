@@ -9,7 +9,7 @@ Partial Public Class FrmMain
 
     Private components As System.ComponentModel.IContainer
 
-    Private Sub FinalAction_DoNothing_Click(sender As Object, e As EventArgs)
+    Private Sub FinalAction_DoNothing_Click(sender As Object, e As EventArgs) Handles FinalAction_DoNothing.Click, FinalAction_CloseApp.Click, FinalAction_PlaySound.Click, FinalAction_Shutdown.Click
         FinalAction_DoNothing.Checked = False
         FinalAction_CloseApp.Checked = False
         FinalAction_PlaySound.Checked = False
@@ -19,7 +19,7 @@ Partial Public Class FrmMain
         sender.Checked = True
     End Sub
 
-    Private Sub ConversionPriority_Highest_Click(sender As Object, e As EventArgs)
+    Private Sub ConversionPriority_Highest_Click(sender As Object, e As EventArgs) Handles ConversionPriority_Highest.Click, ConversionPriority_AboveNormal.Click, ConversionPriority_Normal.Click, ConversionPriority_BelowNormal.Click
         ConversionPriority_Highest.Checked = False
         ConversionPriority_AboveNormal.Checked = False
         ConversionPriority_Normal.Checked = False
@@ -41,7 +41,7 @@ Partial Public Class FrmMain
         End Try
     End Sub
 
-    Private Sub ConvertToolStripMenuItem_DropDownOpening(sender As Object, e As EventArgs)
+    Private Sub ConvertToolStripMenuItem_DropDownOpening(sender As Object, e As EventArgs) Handles ConvertToolStripMenuItem.DropDownOpening
         Try
             ' Every entry except the last two is shown; with fewer than three entries nothing
             ' changes.
@@ -99,7 +99,7 @@ Partial Public Class FrmMain
         End Try
     End Sub
 
-    Private Sub Timer_Progress_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer_Progress_Tick(sender As Object, e As EventArgs) Handles Timer_Progress.Tick
         TotalProgreesbar(0, True)
 
         'acclérer le compteur pour laisser la barre toujours avancée
@@ -124,7 +124,7 @@ Partial Public Class FrmMain
         Timer_Elapsed.Enabled = ShowTime
     End Sub
 
-    Private Sub Timer_Elapsed_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Timer_Elapsed_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer_Elapsed.Tick
         Try
             ElapsedTime = ElapsedTime + 1
             Dim tpElapsed As TimeSpan = TimeSpan.FromSeconds(ElapsedTime)

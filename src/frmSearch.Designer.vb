@@ -28,7 +28,7 @@ Partial Class frmSearch
         Me.FlowLayoutPanel_Found = New System.Windows.Forms.FlowLayoutPanel()
         Me.Panel_Top = New System.Windows.Forms.Panel()
         Me.Button_Erase = New System.Windows.Forms.Button()
-        Me.DataSet = New System.Data.DataSet()
+        Me.DataSet = New VideoConverterPro.DataSet()
         Me.ProgressBar_Search = New System.Windows.Forms.ProgressBar()
         Me.Panel_Top.SuspendLayout()
         CType(Me.DataSet, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -108,6 +108,6 @@ Partial Class frmSearch
     Friend WithEvents FlowLayoutPanel_Found As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents Panel_Top As System.Windows.Forms.Panel
     Friend WithEvents Button_Erase As System.Windows.Forms.Button
-    Friend WithEvents DataSet As System.Data.DataSet
+    Friend WithEvents DataSet As VideoConverterPro.DataSet
     Friend WithEvents ProgressBar_Search As System.Windows.Forms.ProgressBar
 End Class

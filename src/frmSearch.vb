@@ -47,7 +47,7 @@ Public Class frmSearch
 
                 ' If this returns False, table stays Nothing and every search fails inside
                 ' SearchDB's handler.
-                If OpenPreset(Me.DataSet, "", PresetToOpen, UserPresetToOpen) Then
+                If OpenPreset(Me.DataSet, "section", PresetToOpen, UserPresetToOpen) Then
                     table = Me.DataSet.Tables("section")
                 End If
             Catch ex As Exception
@@ -64,13 +64,11 @@ Public Class frmSearch
 
     ''' <summary>
     ''' Sets the flag so a running loop stops at its next row instead of touching disposed controls.
+    ''' The dialog is not disposed here: Mono's ShowDialog still uses it after this event.
     ''' </summary>
     Private Sub FrmSearch_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         If IsSearchingDB = True Then
             CancelSearchingDB = True
-        End If
-        If e.CloseReason = CloseReason.UserClosing Then
-            Me.Dispose()
         End If
     End Sub
 
@@ -273,12 +271,10 @@ Public Class frmSearch
 
             ' Writes down every column of the section line
             For b As Integer = 0 To table.Columns.Count - 1
-                ' i is a position in table.Rows but indexes foundRows, so this relies on
-                ' table.Select("") returning the rows in table order. Output is one "column=value"
-                ' line per column, e.g. "device=X" then "name=Y". If no row matched, the index is
-                ' out of range and the exception is logged below, so SettingValues and
-                ' DialogResult stay unchanged.
-                SettingName = SettingName & table.Columns(b).ColumnName & "=" & foundRows(i).Item(table.Columns(b).ColumnName) & vbNewLine
+                ' i is a position in table.Rows. Output is one "column=value" line per column,
+                ' e.g. "device=X" then "name=Y". If no row matched, the index is out of range and
+                ' the exception is logged below, so SettingValues and DialogResult stay unchanged.
+                SettingName = SettingName & table.Columns(b).ColumnName & "=" & table.Rows(i).Item(table.Columns(b).ColumnName) & vbNewLine
             Next
 
             ' Set the variable to the selected section line
