@@ -18,6 +18,7 @@ Public Class ConvertTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        If OnUi(Function() Converter.IsBusy()) Then OnUi(Function() CallPrivate(Main, "Buttons_ClickAction", Main.Button_Convert, EventArgs.Empty))
         For Each Finished In OnUi(Function() Application.OpenForms.OfType(Of FrmFinished).ToArray())
             Finished.Invoke(New Action(AddressOf Finished.Close))
         Next
@@ -92,12 +93,21 @@ Public Class ConvertTests
         Form.Invoke(Action)
     End Sub
 
+    Private Shared Sub WaitUntil(Condition As Func(Of Boolean), Optional Seconds As Integer = 20)
+        Dim Until As Date = Now.AddSeconds(Seconds)
+        Do Until Condition() Or Now > Until
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
     ''' <summary>
-    ''' Clicks an output button or Convert menu item, answers FrmFormatSetting (output folder, then
-    ''' what Choose sets) and the trial reminder (Continue).
+    ''' Clicks an output button or Convert menu item, answers what comes first (Between), then
+    ''' FrmFormatSetting (output folder, then what Choose sets) and the trial reminder (Continue,
+    ''' or what Answer does).
     ''' </summary>
-    Private Function StartConverting(Click As Action, Optional Choose As Action(Of FrmFormatSetting) = Nothing) As FrmFormatSetting
+    Private Sub StartConverting(Click As Action, Optional Choose As Action(Of FrmFormatSetting) = Nothing, Optional Answer As Action(Of FrmTrialReminder) = Nothing, Optional Between As Action = Nothing)
         Main.BeginInvoke(Click)
+        If Between IsNot Nothing Then Between()
         Dim Setting = WaitFor(Of FrmFormatSetting)()
         Assert.NotNull(Setting)
         OnForm(Setting, Sub()
@@ -109,9 +119,10 @@ Public Class ConvertTests
                         End Sub)
         Dim Reminder = WaitFor(Of FrmTrialReminder)()
         Assert.NotNull(Reminder)
-        OnForm(Reminder, Sub() Reminder.Button_Continue.PerformClick())
-        Return Setting
-    End Function
+        OnForm(Reminder, Sub()
+                             If Answer Is Nothing Then Reminder.Button_Continue.PerformClick() Else Answer(Reminder)
+                         End Sub)
+    End Sub
 
     Private Shared Function WaitForFinish() As FrmFinished
         Dim Finished = WaitFor(Of FrmFinished)(90)
@@ -156,43 +167,33 @@ Public Class ConvertTests
 
         ' Open folder shows the output folder with the folder program (the explorer stand-in).
         OnForm(Finished, Sub() Finished.Button_OpenFolder.PerformClick())
-        Dim Until As Date = Now.AddSeconds(10)
-        Do Until StubsLog().Contains("explorer.exe " & OutFolder) Or Now > Until
-            Thread.Sleep(200)
-        Loop
+        WaitUntil(Function() StubsLog().Contains("explorer.exe " & OutFolder))
         Assert.Contains("explorer.exe " & OutFolder, StubsLog())
     End Sub
 
     <Fact>
     Public Sub Job17_SearchFindsAPresetByDeviceNameAndConvertsWithIt()
         AddRow(MakeClip("a.mp4", 1))
+        Dim Found As String() = {}
+        Dim Offered As String = ""
 
-        Main.BeginInvoke(New Action(Sub() Main.Button_Search.PerformClick()))
-        Dim Search = WaitFor(Of frmSearch)()
-        Assert.NotNull(Search)
-        Dim Until As Date = Now.AddSeconds(10)
-        Do Until OnUi(Function() PrivateField(Search, "table") IsNot Nothing) Or Now > Until
-            Thread.Sleep(100)
-        Loop
-        OnForm(Search, Sub()
-                           Search.TextBox_Search.Text = "psp"
-                           CallPrivate(Search, "SearchDB")
-                       End Sub)
-        Dim Found = OnUi(Function() Search.FlowLayoutPanel_Found.Controls.OfType(Of Button).Select(Function(b) b.Text).ToArray())
-        Assert.Equal({"PSP"}, Found)
-        OnForm(Search, Sub() Search.FlowLayoutPanel_Found.Controls.OfType(Of Button).First.PerformClick())
-
-        Dim Setting = WaitFor(Of FrmFormatSetting)()
-        Assert.NotNull(Setting)
-        Assert.Equal("PSP (MP4 H.264 AAC)", OnUi(Function() CStr(Setting.ComboBox_Preset.SelectedItem)))
-        OnForm(Setting, Sub()
-                            Setting.TextBox_OutputFolder.Text = OutFolder
-                            Setting.Button_OK.PerformClick()
-                        End Sub)
-        Dim Reminder = WaitFor(Of FrmTrialReminder)()
-        OnForm(Reminder, Sub() Reminder.Button_Continue.PerformClick())
+        ' The user types part of a device name and clicks the preset found.
+        StartConverting(Sub() Main.Button_Search.PerformClick(), Sub(Setting) Offered = CStr(Setting.ComboBox_Preset.SelectedItem), Between:=
+            Sub()
+                Dim Search = WaitFor(Of frmSearch)()
+                Assert.NotNull(Search)
+                WaitUntil(Function() OnUi(Function() PrivateField(Search, "table") IsNot Nothing))
+                OnForm(Search, Sub()
+                                   Search.TextBox_Search.Text = "psp"
+                                   CallPrivate(Search, "SearchDB")
+                                   Found = Search.FlowLayoutPanel_Found.Controls.OfType(Of Button).Select(Function(b) b.Text).ToArray()
+                                   Search.FlowLayoutPanel_Found.Controls.OfType(Of Button).First.PerformClick()
+                               End Sub)
+            End Sub)
         WaitForFinish()
 
+        Assert.Equal({"PSP"}, Found)
+        Assert.Equal("PSP (MP4 H.264 AAC)", Offered)
         Assert.Contains("width=480" & vbLf & "height=272", Probe(Path.Combine(OutFolder, "a.mp4")))
     End Sub
 
@@ -249,6 +250,173 @@ Public Class ConvertTests
         Assert.Contains("codec_name=h264", Info)
         Assert.Contains("codec_name=aac", Info)
         Assert.InRange(Duration(Output), 5.8, 6.3)
+    End Sub
+
+#End Region
+
+#Region "Rules the jobs rest on"
+
+    Private Shared Function ProcessStat(Pid As Integer) As String()
+        Dim Stat As String = File.ReadAllText("/proc/" & Pid & "/stat")
+        Return Split(Mid(Stat, InStrRev(Stat, ")") + 2), " ")
+    End Function
+
+    ''' <summary>
+    ''' Pause holds the encoder and resumes it, the priority menu sets its priority, Stop ends it
+    ''' and marks the row failed with no file left. (The bottom buttons' handler,
+    ''' Buttons_ClickAction, is wired by the media work; it is called here as its clicks would.)
+    ''' </summary>
+    <Fact>
+    Public Sub PausePriorityAndStopActOnTheRunningEncoder()
+        AddRow(MakeClip("long.mp4", 30))
+        StartConverting(Sub() Main.Button_Output3.PerformClick(), Sub(Setting) Setting.ComboBox_Preset.SelectedItem = "HD TV (MKV H.264 AAC)")
+        Dim Encoder As Process = CType(PrivateField(Converter, "PS"), Process)
+        WaitUntil(Function() OnUi(Function() Converter.IsBusy()))
+        Dim Pid As Integer = OnUi(Function() Encoder.Id)
+        Dim Output As String = Path.Combine(OutFolder, "long.mkv")
+        WaitUntil(Function() File.Exists(Output) AndAlso New FileInfo(Output).Length > 0)
+
+        OnUi(Function() CallPrivate(Main, "Buttons_ClickAction", Main.Button_Pause, EventArgs.Empty))
+        WaitUntil(Function() ProcessStat(Pid)(0) = "T", 5)
+        Assert.Equal("T", ProcessStat(Pid)(0))
+        Dim Size As Long = New FileInfo(Output).Length
+        Thread.Sleep(1000)
+        Assert.Equal(Size, New FileInfo(Output).Length)
+        OnUi(Function() CallPrivate(Main, "Buttons_ClickAction", Main.Button_Pause, EventArgs.Empty))
+        WaitUntil(Function() ProcessStat(Pid)(0) <> "T", 5)
+        Assert.NotEqual("T", ProcessStat(Pid)(0))
+
+        OnUi(Function()
+                 Main.ConversionPriority_BelowNormal.PerformClick()
+                 Return True
+             End Function)
+        Assert.Equal("10", ProcessStat(Pid)(16))
+
+        OnUi(Function() CallPrivate(Main, "Buttons_ClickAction", Main.Button_Convert, EventArgs.Empty))
+        Assert.False(OnUi(Function() Converter.IsBusy()))
+        Assert.False(Directory.Exists("/proc/" & Pid))
+        Assert.Equal(FileListControl.RowStatus.List_Error, RowStatus(0))
+        Assert.False(File.Exists(Output))
+        Assert.Null(WaitFor(Of FrmFinished)(1))
+        OnUi(Function()
+                 Main.ConversionPriority_Normal.PerformClick()
+                 Return True
+             End Function)
+    End Sub
+
+    <Fact>
+    Public Sub ABadInputEndsInTheErrorMarkAndTheOthersConvert()
+        Dim Bad As String = Path.Combine(Work, "bad.mp4")
+        File.WriteAllText(Bad, "not a video")
+        AddRow(Bad)
+        AddRow(MakeClip("a.mp4", 1))
+
+        StartConverting(Sub() Main.ToAudioMenu.PerformClick())
+        WaitForFinish()
+
+        Assert.Equal(FileListControl.RowStatus.List_Error, RowStatus(0))
+        Assert.Equal(FileListControl.RowStatus.List_Done, RowStatus(1))
+        Dim Info As String = Probe(Path.Combine(OutFolder, "a.mp3"))
+        Assert.Contains("codec_name=mp3", Info)
+        Assert.DoesNotContain("width=", Info)
+    End Sub
+
+    <Fact>
+    Public Sub TheShutdownFinalActionRunsTheShutdownCommand()
+        AddRow(MakeClip("a.mp4", 1))
+        OnUi(Function()
+                 Main.FinalAction_Shutdown.PerformClick()
+                 Return True
+             End Function)
+        Try
+            StartConverting(Sub() Main.Button_Output6.PerformClick())
+            WaitUntil(Function() StubsLog().Contains("cmd /C shutdown.exe /s"))
+            Assert.Contains("cmd /C shutdown.exe /s", StubsLog())
+            Assert.True(OnUi(Function() Main.FinalAction_Shutdown.Checked And Not Main.FinalAction_DoNothing.Checked))
+        Finally
+            OnUi(Function()
+                     Main.FinalAction_DoNothing.PerformClick()
+                     Return True
+                 End Function)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheTrialReminderConvertsNothing()
+        AddRow(MakeClip("a.mp4", 1))
+        StartConverting(Sub() Main.Button_Output1.PerformClick(), Answer:=Sub(Reminder) Reminder.Close())
+        Thread.Sleep(500)
+
+        Assert.False(OnUi(Function() Converter.IsBusy()))
+        Assert.False(Directory.Exists(OutFolder))
+        Assert.Equal(VideoConverterPro.Activate.LicenseReportType.NotActivated, VideoConverterPro.Activate.App_IsActivated)
+    End Sub
+
+    <Fact>
+    Public Sub ThePresetTextIsReadAndWrittenInOneFormat()
+        ' FrmFormatSetting's and frmSearch's "column=value" lines are the preset GetPresetInfo reads.
+        Dim Preset As String = "device=iPhone" & vbCrLf & "Device Type=PRESET_PHONE" & vbCrLf & "Title:=iPhone (MP4 H.264 AAC)" & vbCrLf &
+            "Format Type=Video" & vbCrLf & "Format=MP4" & vbCrLf & "Video Width=640" & vbCrLf
+        Assert.Equal("PRESET_PHONE", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_DEVICE_TYPE))
+        Assert.Equal("iPhone (MP4 H.264 AAC)", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_TITLE))
+        Assert.Equal("MP4", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_FORMAT))
+        Assert.Equal("640", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_VIDEO_WIDTH))
+        Assert.Equal("unknown", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_AUDIO_CODEC))
+
+        ' What SetPresetInfo writes, GetPresetInfo reads back; other lines stay.
+        Dim Disc As String = MediaTools.SetPresetInfo("BluRay Output Type=ISO" & vbCrLf & "BluRay Disc Size=25GB", MediaTools.PresetValue.PRESET_BLURAY_OUTPUT_TYPE, "Disc")
+        Assert.Equal("Disc", MediaTools.GetPresetInfo(Disc, MediaTools.PresetValue.PRESET_BLURAY_OUTPUT_TYPE))
+        Assert.Equal("25GB", MediaTools.GetPresetInfo(Disc, MediaTools.PresetValue.PRESET_BLURAY_DISC_SIZE))
+    End Sub
+
+    ''' <summary>
+    ''' The FFmpeg arguments for a preset and a row's edits: input, trim, codecs, bitrates,
+    ''' filters, size, format and output.
+    ''' </summary>
+    <Fact>
+    Public Sub TheArgumentsCarryThePresetAndTheRowsEdits()
+        Dim C As New ConverterControl With {.Input_FileName = "/in/clip.mp4", .Input_VideoWidth = 320, .Input_VideoHeight = 240, .Input_AudioChannels = "1", .ConvertPassCurrent = 1, .ConvertPassTotal = 1,
+            .Output_FileName = "/out/clip.mp4", .Output_Format = "MP4", .Output_FormatType = "Video", .Output_VideoCodec = "libx264", .Output_VideoWidth = 640, .Output_VideoHeight = 360,
+            .Output_VideoFPS = 25, .Output_VideoBitrate = 1000, .Output_AudioCodec = "aac", .Output_AudioBitrate = 128, .Output_AudioSampleRate = "44100", .Output_AudioChannels = "2",
+            .Edit_Trim_Start = 1.5, .Edit_Trim_Duration = 2, .Edit_Crop_Width = 200, .Edit_Crop_Height = 100, .Edit_Crop_Left = 10, .Edit_Crop_Top = 20, .Edit_Rotation = ConverterControl.RotationDegree.Rotate90}
+        Dim Arguments As String = CStr(CallPrivate(C, "Get_FFMpegParameter"))
+        Assert.StartsWith(" -y -ss 1.5 -t 2 -i ""/in/clip.mp4""", Arguments)
+        Assert.Contains(" -c:v libx264 -pix_fmt yuv420p -b:v ", Arguments)
+        Assert.Contains(" -vf crop=200:100:10:20,transpose=1 -s 640x360", Arguments)
+        Assert.Contains(" -r 25", Arguments)
+        Assert.Contains(" -c:a aac -b:a 128k", Arguments)
+        Assert.Contains(" -ar 44100", Arguments)
+        Assert.Contains(" -ac 2", Arguments)
+        Assert.EndsWith(" -f mp4 ""/out/clip.mp4""", Arguments)
+
+        ' An audio format drops the picture; a volume edit becomes an audio filter.
+        C.Output_FormatType = "Audio"
+        C.Output_Format = "MP3"
+        C.Output_AudioCodec = "libmp3lame"
+        C.Edit_Audio_Volume = 50
+        Arguments = CStr(CallPrivate(C, "Get_FFMpegParameter"))
+        Assert.Contains(" -vn -c:a libmp3lame", Arguments)
+        Assert.Contains(" -af volume=1.5", Arguments)
+        Assert.DoesNotContain("-vf", Arguments)
+        Assert.EndsWith(" -f mp3 ""/out/clip.mp4""", Arguments)
+    End Sub
+
+    <Fact>
+    Public Sub ProgressIsReadFromFFmpegsTimeAgainstTheLengthOrTheTrim()
+        Dim C As New ConverterControl With {.ProcessFileName = CStr(PrivateField(New ConverterControl, "FFmpeg")), .Input_Length = 10}
+        Dim Percent = Function(Line As String) CInt(CallPrivate(C, "GetProcessPercent", Line))
+        Assert.Equal(50, Percent("frame=  125 fps=0.0 q=28.0 size=  256kB time=00:00:05.00 bitrate= 419.4kbits/s speed=10x"))
+        Assert.Equal(-1, Percent("Stream mapping:"))
+        C.Edit_Trim_Start = 2
+        C.Edit_Trim_Duration = 4
+        Assert.Equal(25, Percent("size=  12kB time=00:00:01.00 bitrate=1kbits/s"))
+    End Sub
+
+    <Fact>
+    Public Sub TheTrialCutsAMEncoderPassToAThird()
+        Assert.NotEqual(VideoConverterPro.Activate.LicenseReportType.Activated, VideoConverterPro.Activate.App_IsActivated)
+        Dim C As New ConverterControl With {.Input_FileName = "/dvd", .Input_FormatType = ConverterControl.InputTypeName.IsDVD, .Input_Length = 90, .Output_FormatType = "MP3", .Edit_Audio_Selected = "-10"}
+        Assert.Contains(" -endpos 00:00:30", CStr(CallPrivate(C, "Get_MEncoderParameter")))
     End Sub
 
 #End Region
