@@ -65,7 +65,7 @@ Partial Public Class FileListControl
                 FileTitle = FilePanelTitle(ToIndex).Text
                 FileInfo = FilePanelInfo(ToIndex).Text
                 FileData = FilePanelData(ToIndex).Text
-                FileEditedTag = FilePanelEditedTag(ToIndex).Tag
+                FileEditedTag = FilePanelEditedTag(ToIndex).Visible
                 FileSelect = FilePanelSelect(ToIndex).Checked
                 FileStatus = FilePanelStatus(ToIndex).Text
                 EditButtonPath = FilePanelEditButton(ToIndex).Image
@@ -113,9 +113,9 @@ Partial Public Class FileListControl
 
                 FilePanelInfo(ToIndex).Text = FilePanelInfo(FromIndex).Text
 
-                ' The edited flag goes through EditedTag instead of a direct Tag assignment, the
-                ' same as when the saved value is put back.
-                Me.EditedTag(ToIndex, FilePanelEditedTag(FromIndex).Tag)
+                ' The edited flag is the tag's visibility and goes through EditedTag, the same as
+                ' when the saved value is put back.
+                Me.EditedTag(ToIndex, FilePanelEditedTag(FromIndex).Visible)
 
                 FilePanelEditButton(ToIndex).Image = FilePanelEditButton(FromIndex).Image
 

@@ -152,7 +152,7 @@ Partial Public Class FrmMain
             Dim openFileAudio As OpenFileDialog
             Dim audioTrackSetting As String
 
-            ' sender is typed Object, so Items, SelectedIndex and ListViewItemIndex are bound at
+            ' sender is typed Object, so Items, SelectedIndex and Tag (the row index) are bound at
             ' run time; any control raising this handler must expose all three. Choosing the entry
             ' that reads as Checkbox_Unchecked opens no dialog but still refreshes the edited tag
             ' below.
@@ -189,10 +189,10 @@ Partial Public Class FrmMain
                     My.Settings.History_OpenAudioFolder = Path.GetDirectoryName(openFileAudio.FileName)
 
                     'Add audio filelist data
-                    audioTrackSetting = FileList.GetFileData(sender.ListViewItemIndex)
+                    audioTrackSetting = FileList.GetFileData(CInt(sender.Tag))
                     audioTrackSetting = MediaTools.SetMediaInfo(audioTrackSetting, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, openFileAudio.FileName)
-                    FileList.SetFileData(sender.ListViewItemIndex, audioTrackSetting)
-                    FileList.AddAudioTrack(sender.ListViewItemIndex, Path.GetFileName(openFileAudio.FileName))
+                    FileList.SetFileData(CInt(sender.Tag), audioTrackSetting)
+                    FileList.AddAudioTrack(CInt(sender.Tag), Path.GetFileName(openFileAudio.FileName))
                 End If
 
                 ' Moving back to index 0 lets the same entry be picked again later. When index 0
@@ -204,7 +204,7 @@ Partial Public Class FrmMain
 
             ' This runs for every selection, including the unchecked entry and a cancelled dialog,
             ' so the edited mark always matches the row's current data.
-            FileList.EditedTag(sender.ListViewItemIndex, MediaTools.IsFileEdited(sender.ListViewItemIndex))
+            FileList.EditedTag(CInt(sender.Tag), MediaTools.IsFileEdited(CInt(sender.Tag)))
         Catch ex As Exception
             ' The message is shown to the user, then logged with the handler name appended
             ' directly after it.

@@ -74,8 +74,9 @@ Partial Public Class FrmMain
             MainModule.LogsForm_Add(ex.ToString & vbNewLine & sender.Tag, LogsSection.ErrorMsg)
         End Try
     End Sub
-    Private Sub FileList_Edit_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ' Set selected index
+    Private Sub FileList_Edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Set selected index. The row's Edit button is a Button, whose click (under Mono) brings
+        ' plain EventArgs.
         MainModule.FileList_SelectedItemIndex = sender.Tag
 
         Select Case MediaTools.GetMediaType(FileList.GetFileData(CInt(sender.Tag)))
@@ -106,17 +107,17 @@ Partial Public Class FrmMain
                 Case Windows.Forms.MouseButtons.Right
                     ' Show mode menu
                     If (MediaTools.GetMediaType(From) = MediaTools.M_MediaType.MediaType_SlideShow) Or (MediaTools.GetMediaType(From) = MediaTools.M_MediaType.MediaType_DVD) Or (MediaTools.GetMediaType(From) = MediaTools.M_MediaType.MediaType_BD) Then
-                        ContextMenu_FileList.Items("Mode_MenuItem").Visible = False
+                        ContextMenu_FileList.Items("StripMenu_Duplicate").Visible = False
                     Else
-                        ContextMenu_FileList.Items("Mode_MenuItem").Visible = True
+                        ContextMenu_FileList.Items("StripMenu_Duplicate").Visible = True
                     End If
 
                     ' Exact string comparison, so a path that differs only in letter case or a
                     ' trailing separator does not count as being inside the temp folder.
                     If (IO.Path.GetDirectoryName(OriginalPath) = IO.Path.Combine(Application.StartupPath, My.Settings.TempFolder)) Or (MediaTools.GetMediaType(From) = MediaTools.M_MediaType.MediaType_SlideShow) Then
-                        ContextMenu_FileList.Items("NewSlideShowMenuItem").Visible = False
+                        ContextMenu_FileList.Items("StripMenu_OpenFileLocation").Visible = False
                     Else
-                        ContextMenu_FileList.Items("NewSlideShowMenuItem").Visible = True
+                        ContextMenu_FileList.Items("StripMenu_OpenFileLocation").Visible = True
                     End If
 
                     ' Open context menu
@@ -132,17 +133,17 @@ Partial Public Class FrmMain
     Private Sub FileList_Row_Changed(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Form_ElementsStatus()
     End Sub
-    Private Sub Panel_FileListMain_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Panel_FileListMain_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel_FileListMain.Click
         FileList.SelectAll(-1)
     End Sub
-    Private Sub Panel_FileListMain_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Panel_FileListMain_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel_FileListMain.MouseLeave
         FileList.ShowMouseHover(-1)
     End Sub
-    Private Sub Panel_FileListMain_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Panel_FileListMain_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel_FileListMain.MouseEnter
         Panel_FileListMain.Focus()
         FileList.ShowMouseHover(-1)
     End Sub
-    Private Sub Timer_RowPulse_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer_RowPulse_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_RowPulse.Tick
         Try
             ' GetPixel reads row 0 of the pulse image, so PulseColorIndex must stay within 0 to
             ' width-1. The checks below keep it there: with RowPulseColorWidth 10 it runs 9, 8 …
@@ -172,10 +173,11 @@ Partial Public Class FrmMain
             MainModule.LogsForm_Add(ex.ToString & vbNewLine, LogsSection.ErrorMsg)
         End Try
     End Sub
-    Private Sub StripMenu_Properties_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub StripMenu_Properties_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StripMenu_Duplicate.Click, StripMenu_Play.Click, StripMenu_Edit.Click, StripMenu_Rename.Click, StripMenu_Remove.Click, StripMenu_OpenFileLocation.Click, StripMenu_Properties.Click
         Try
-            Dim FromStripMenu As ContextMenuStrip = DirectCast(DirectCast(sender, ToolStripMenuItem).Owner, ContextMenuStrip)
-            Dim Index As String = CStr(FromStripMenu.SourceControl.Tag)
+            ' The right click that opened the menu stored its row (FileList_Row_Click). Under Mono
+            ' the menu's SourceControl is already cleared when one of its items is clicked.
+            Dim Index As String = CStr(FileList_SelectedItemIndex)
             Dim file_path As String
 
             FileList_SelectedItemIndex = Index
@@ -216,7 +218,7 @@ Partial Public Class FrmMain
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub PlayMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PlayMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayMenuItem.Click, EditMenuItem.Click, DuplicateMenuItem.Click, RemoveMenuItem.Click, RemoveAllMenuItem.Click, SelectAllMenuItem.Click, SelectNoneMenuItem.Click, RenameMenuItem.Click
         Dim Index As String
         Dim file_path As String
         Try

@@ -13,41 +13,41 @@ Partial Public Class FrmMain
 #Region "Form Elements"
 
     Private Sub StripMenu_CapitalizeEachWord_Click(ByVal sender As System.Object,
-                                                   ByVal e As System.EventArgs)
+                                                   ByVal e As System.EventArgs) Handles StripMenu_CapitalizeEachWord.Click, StripMenu_SentenceCase.Click, StripMenu_Lowercase.Click, StripMenu_UPPERCASE.Click, StripMenu_Numbers123.Click, StripMenu_AddBeforeName.Click, StripMenu_AddAfterName.Click, StripMenu_Replace.Click, StripMenu_ResetAll.Click
         Try
             ' Dispatch is by the late-bound control Name. There is no Case Else, so renaming a
             ' menu item in the designer makes its click do nothing.
             Select Case sender.Name
-                Case "Editr_CapitalizeEachWord"
+                Case "StripMenu_CapitalizeEachWord"
                     FileList.RenameAll(FileListControl.Rename_All.CapitalizeEachWord, "", "")
-                Case "Editr_SentenceCase"
+                Case "StripMenu_SentenceCase"
                     FileList.RenameAll(FileListControl.Rename_All.SentenceCase, "", "")
-                Case "Editr_LowerCase"
+                Case "StripMenu_Lowercase"
                     FileList.RenameAll(FileListControl.Rename_All.LowerCase, "", "")
-                Case "Editr_UpperCase"
+                Case "StripMenu_UPPERCASE"
                     FileList.RenameAll(FileListControl.Rename_All.UpperCase, "", "")
-                Case "Editr_AddQueneNumber"
+                Case "StripMenu_Numbers123"
                     Dim C_Input As String
                     Dim frmRN As New FrmRename With {.Rename_FormInputStyle = FrmRename.RenameFormInputStyle.RenameToNumber}
                     If (frmRN.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
                         C_Input = CleanInput(frmRN.Txt_Input.Text)
                         FileList.RenameAll(FileListControl.Rename_All.Numbers, C_Input, "")
                     End If
-                Case "Editr_AddBeforeName"
+                Case "StripMenu_AddBeforeName"
                     Dim C_Input As String
                     Dim frmRN As New FrmRename With {.Rename_FormInputStyle = FrmRename.RenameFormInputStyle.AddBeforeName}
                     If (frmRN.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
                         C_Input = CleanInput(frmRN.Txt_Input.Text)
                         FileList.RenameAll(FileListControl.Rename_All.AddBeforeName, C_Input, "")
                     End If
-                Case "Editr_AddAfterName"
+                Case "StripMenu_AddAfterName"
                     Dim C_Input As String
                     Dim frmRN As New FrmRename With {.Rename_FormInputStyle = FrmRename.RenameFormInputStyle.AddAfterName}
                     If (frmRN.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
                         C_Input = CleanInput(frmRN.Txt_Input.Text)
                         FileList.RenameAll(FileListControl.Rename_All.AddAfterName, C_Input, "")
                     End If
-                Case "Editr_ReplaceAll"
+                Case "StripMenu_Replace"
                     Dim frmRN As New frmReplace
                     Dim C_Input1 As String
                     Dim C_Input2 As String
@@ -56,7 +56,7 @@ Partial Public Class FrmMain
                         C_Input2 = CleanInput(frmRN.Txt_Replace.Text)
                         FileList.RenameAll(FileListControl.Rename_All.Replace, C_Input1, C_Input2)
                     End If
-                Case "EdOP_Title"
+                Case "StripMenu_ResetAll"
                     ' Resets every queued title to the file name read from media info, for indices
                     ' 0 to Count - 1. Does nothing on an empty queue.
                     For TitleNumber As Integer = 0 To FileList.Count - 1
@@ -82,14 +82,14 @@ Partial Public Class FrmMain
         End Try
     End Function
     Private Sub Button_FileListRemoveAll_Click(ByVal sender As Object, _
-                                               ByVal e As System.EventArgs)
+                                               ByVal e As System.EventArgs) Handles Button_FileListRemoveAll.Click
         ' Skips RemoveAll when the queue is already empty.
         If FileList.Count > 0 Then
             FileList.RemoveAll()
         End If
     End Sub
     Private Sub Button_FileListSetting_MouseDown(ByVal sender As Object,
-                                                 ByVal e As System.Windows.Forms.MouseEventArgs)
+                                                 ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button_FileListSetting.MouseDown
         Try
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 ' Detaching the drop-down from its menu item lets it open under the button, at (0,
@@ -288,19 +288,19 @@ Partial Public Class FrmMain
         End Try
     End Sub
     Private Sub FileToolStripMenuItem_MouseEnter(ByVal sender As Object,
-                                                 ByVal e As System.EventArgs)
+                                                 ByVal e As System.EventArgs) Handles FileToolStripMenuItem.MouseEnter, EditToolStripMenuItem.MouseEnter, ConvertToolStripMenuItem.MouseEnter, HelpToolStripMenuItem.MouseEnter, ActivateToolStripMenuItem.MouseEnter
         ' sender is late-bound; this handler needs a sender with a ForeColor property.
         sender.ForeColor = Color.Black
     End Sub
 
     Private Sub FileToolStripMenuItem_MouseLeave(ByVal sender As Object,
-                                                 ByVal e As System.EventArgs)
+                                                 ByVal e As System.EventArgs) Handles FileToolStripMenuItem.MouseLeave, EditToolStripMenuItem.MouseLeave, ConvertToolStripMenuItem.MouseLeave, HelpToolStripMenuItem.MouseLeave, ActivateToolStripMenuItem.MouseLeave
         ' Restores the skin text color set back on MouseEnter.
         sender.ForeColor = SkinColors.Color_MenuStripText
     End Sub
 
     Private Sub Button_AddFiles_MouseEnter(ByVal sender As Object,
-                                           ByVal e As System.EventArgs)
+                                           ByVal e As System.EventArgs) Handles Button_AddFiles.MouseEnter, Button_AddMusic.MouseEnter, Button_AddDVD.MouseEnter, Button_AddPhoto.MouseEnter, Button_AddURL.MouseEnter
 
         ' Recolors the current icon from the skin color to white. MouseLeave applies the reverse
         ' mapping with the same threshold, so each enter must be paired with a leave to restore
@@ -309,7 +309,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub Button_AddFiles_MouseLeave(ByVal sender As Object,
-                                           ByVal e As System.EventArgs)
+                                           ByVal e As System.EventArgs) Handles Button_AddFiles.MouseLeave, Button_AddMusic.MouseLeave, Button_AddDVD.MouseLeave, Button_AddPhoto.MouseLeave, Button_AddURL.MouseLeave
         sender.Image = MediaTools.ReplaceImageColor(CType(sender.Image, Image), Color.White, SkinColors.Color_ButtonIcon, 50)
     End Sub
 

@@ -292,7 +292,9 @@ Partial Public Class FrmMain
 				End If
 
 			Case PropertiesMenu.Name
-				FrmProperties.ShowDialog(Me)
+				' Already shown from a row, the window follows the selection by itself; a visible form
+				' cannot be shown modally.
+				If Not FrmProperties.Visible Then FrmProperties.ShowDialog(Me)
 
 			Case "Button_SourceRefresh"
 				Me.Refresh()

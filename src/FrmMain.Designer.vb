@@ -250,36 +250,44 @@ Partial Class FrmMain
         resources.ApplyResources(Me.EditToolStripMenuItem, "EditToolStripMenuItem")
         'PlayMenuItem
         Me.PlayMenuItem.Name = "PlayMenuItem"
+        Me.PlayMenuItem.Tag = "Play"
         resources.ApplyResources(Me.PlayMenuItem, "PlayMenuItem")
         'EditMenuItem
         Me.EditMenuItem.Name = "EditMenuItem"
+        Me.EditMenuItem.Tag = "NewSlideShow"
         resources.ApplyResources(Me.EditMenuItem, "EditMenuItem")
         'ToolStripSeparator13
         Me.ToolStripSeparator13.Name = "ToolStripSeparator13"
         resources.ApplyResources(Me.ToolStripSeparator13, "ToolStripSeparator13")
         'DuplicateMenuItem
         Me.DuplicateMenuItem.Name = "DuplicateMenuItem"
+        Me.DuplicateMenuItem.Tag = "SelectFirst"
         resources.ApplyResources(Me.DuplicateMenuItem, "DuplicateMenuItem")
         'RemoveMenuItem
         Me.RemoveMenuItem.Name = "RemoveMenuItem"
+        Me.RemoveMenuItem.Tag = "Remove"
         resources.ApplyResources(Me.RemoveMenuItem, "RemoveMenuItem")
         'RemoveAllMenuItem
         Me.RemoveAllMenuItem.Name = "RemoveAllMenuItem"
+        Me.RemoveAllMenuItem.Tag = "RemoveAll"
         resources.ApplyResources(Me.RemoveAllMenuItem, "RemoveAllMenuItem")
         'ToolStripSeparator14
         Me.ToolStripSeparator14.Name = "ToolStripSeparator14"
         resources.ApplyResources(Me.ToolStripSeparator14, "ToolStripSeparator14")
         'SelectAllMenuItem
         Me.SelectAllMenuItem.Name = "SelectAllMenuItem"
+        Me.SelectAllMenuItem.Tag = "SelectAll"
         resources.ApplyResources(Me.SelectAllMenuItem, "SelectAllMenuItem")
         'SelectNoneMenuItem
         Me.SelectNoneMenuItem.Name = "SelectNoneMenuItem"
+        Me.SelectNoneMenuItem.Tag = "SelectFinish"
         resources.ApplyResources(Me.SelectNoneMenuItem, "SelectNoneMenuItem")
         'ToolStripSeparator15
         Me.ToolStripSeparator15.Name = "ToolStripSeparator15"
         resources.ApplyResources(Me.ToolStripSeparator15, "ToolStripSeparator15")
         'RenameMenuItem
         Me.RenameMenuItem.Name = "RenameMenuItem"
+        Me.RenameMenuItem.Tag = "SelectBoth"
         resources.ApplyResources(Me.RenameMenuItem, "RenameMenuItem")
         'StripMenu_RenameAll
         Me.StripMenu_RenameAll.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.StripMenu_CapitalizeEachWord, Me.StripMenu_SentenceCase, Me.StripMenu_Lowercase, Me.StripMenu_UPPERCASE, Me.StripMenu_Numbers123, Me.Line_1, Me.StripMenu_AddBeforeName, Me.StripMenu_AddAfterName, Me.StripMenu_Replace, Me.Line_2, Me.StripMenu_ResetAll})
@@ -755,33 +763,40 @@ Partial Class FrmMain
         resources.ApplyResources(Me.ContextMenu_FileList, "ContextMenu_FileList")
         'StripMenu_Duplicate
         Me.StripMenu_Duplicate.Name = "StripMenu_Duplicate"
+        Me.StripMenu_Duplicate.Tag = "Mode_MenuItem"
         resources.ApplyResources(Me.StripMenu_Duplicate, "StripMenu_Duplicate")
         'Line1
         Me.Line1.Name = "Line1"
         resources.ApplyResources(Me.Line1, "Line1")
         'StripMenu_Play
         Me.StripMenu_Play.Name = "StripMenu_Play"
+        Me.StripMenu_Play.Tag = "Play"
         resources.ApplyResources(Me.StripMenu_Play, "StripMenu_Play")
         'StripMenu_Edit
         Me.StripMenu_Edit.Name = "StripMenu_Edit"
+        Me.StripMenu_Edit.Tag = "NewSlideShow"
         resources.ApplyResources(Me.StripMenu_Edit, "StripMenu_Edit")
         'StripMenu_Rename
         Me.StripMenu_Rename.Name = "StripMenu_Rename"
+        Me.StripMenu_Rename.Tag = "SelectBoth"
         resources.ApplyResources(Me.StripMenu_Rename, "StripMenu_Rename")
         'Line2
         Me.Line2.Name = "Line2"
         resources.ApplyResources(Me.Line2, "Line2")
         'StripMenu_Remove
         Me.StripMenu_Remove.Name = "StripMenu_Remove"
+        Me.StripMenu_Remove.Tag = "Remove"
         resources.ApplyResources(Me.StripMenu_Remove, "StripMenu_Remove")
         'Line4
         Me.Line4.Name = "Line4"
         resources.ApplyResources(Me.Line4, "Line4")
         'StripMenu_OpenFileLocation
         Me.StripMenu_OpenFileLocation.Name = "StripMenu_OpenFileLocation"
+        Me.StripMenu_OpenFileLocation.Tag = "SelectLast"
         resources.ApplyResources(Me.StripMenu_OpenFileLocation, "StripMenu_OpenFileLocation")
         'StripMenu_Properties
         Me.StripMenu_Properties.Name = "StripMenu_Properties"
+        Me.StripMenu_Properties.Tag = "ShowInfo"
         resources.ApplyResources(Me.StripMenu_Properties, "StripMenu_Properties")
         'Timer_RowPulse
         Me.Timer_RowPulse.Interval = 50
