@@ -13,7 +13,9 @@ Friend Module ListSteps
     ''' </summary>
     Public Function MediaFile(Name As String) As String
         If MediaFolder Is Nothing Then
-            MediaFolder = Path.Combine(Path.GetTempPath(), "list-tests-" & Guid.NewGuid().ToString("N"))
+            ' One folder kept from run to run: the file dialogs (Mono) start in the folder they
+            ' were last closed in, and ask about it when it is gone.
+            MediaFolder = Path.Combine(Path.GetTempPath(), "vcp-list-tests")
             Directory.CreateDirectory(MediaFolder)
             Dim Ffmpeg As Process = Process.Start(New ProcessStartInfo("ffmpeg", "-y -loglevel error -f lavfi -i testsrc=duration=3:size=320x240:rate=25 -f lavfi -i sine=duration=3 -shortest """ & Path.Combine(MediaFolder, "clip.mp4") & """") With {.UseShellExecute = False})
             Ffmpeg.WaitForExit()
@@ -110,21 +112,25 @@ Friend Module ListSteps
     ''' cancels it when File is Nothing.
     ''' </summary>
     Public Sub AnswerFileDialog(File As String)
-        Answer(Of Form)(Sub(Dialog)
-                            Dim Parts As New List(Of Control)
-                            Dim Open As New Queue(Of Control)({Dialog})
-                            While Open.Count > 0
-                                Dim Part As Control = Open.Dequeue()
-                                Parts.Add(Part)
-                                For Each Child As Control In Part.Controls : Open.Enqueue(Child) : Next
-                            End While
-                            If File Is Nothing Then
-                                Dialog.Close()
-                            Else
-                                Parts.OfType(Of ComboBox)().First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = File
-                                Parts.OfType(Of Button)().First(Function(B) B.Text = "Open").PerformClick()
-                            End If
-                        End Sub, "DialogForm")
+        Answer(Of Form)(Sub(Dialog) Reply(Dialog, File), "DialogForm")
+    End Sub
+
+    Private Sub Reply(Dialog As Form, File As String)
+        Dim Parts As New List(Of Control)
+        Dim Open As New Queue(Of Control)({Dialog})
+        While Open.Count > 0
+            Dim Part As Control = Open.Dequeue()
+            Parts.Add(Part)
+            For Each Child As Control In Part.Controls : Open.Enqueue(Child) : Next
+        End While
+        If File Is Nothing Then
+            Dialog.Close()
+        Else
+            Parts.OfType(Of ComboBox)().First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = File
+            ' Not waited for: the dialog may answer with a message of its own.
+            Dim OpenButton As Button = Parts.OfType(Of Button)().First(Function(B) B.Text = "Open")
+            Main.BeginInvoke(New Action(AddressOf OpenButton.PerformClick))
+        End If
     End Sub
 
     ''' <summary>
