@@ -13,7 +13,6 @@ Partial Public Class FileListControl
     Private Sub FilePanelTitle_Click(sender As Object, e As EventArgs)
         ' While the canvas is locked, handlers ignore user input.
         If CanvasIsLock = True Then Exit Sub
-        ' Every row control carries Ro_Index, and this late-bound access depends on that.
         ShowRenameBox(CInt(sender.Tag), True)
     End Sub
 
@@ -87,8 +86,6 @@ Partial Public Class FileListControl
 
     Private Sub FilePanelEditButton_Click(sender As Object, e As EventArgs)
         If CanvasIsLock = True Then Exit Sub
-        ' The edit action is allowed only when the list holds at most one row.
-        If Count > 1 Then Exit Sub
         ShowRenameBox(-1, False)
         RaiseEvent FileEdit_Click(sender, e)
     End Sub
@@ -117,19 +114,18 @@ Partial Public Class FileListControl
         Try
             Select Case Status
                 Case RowStatus.List_Ready
-                    ' Ready clears the background image, which removes any earlier done or error
-                    ' image.
-                    FilePanelScreenShot(RowIndex).BackgroundImage = Nothing
+                    ' Ready clears the status image over the thumbnail, which removes any earlier
+                    ' progress, done or error image.
+                    FilePanelScreenShot(RowIndex).Image = Nothing
                     HostPanelName.Tag = CanvasStatus.List_Idle
                 Case RowStatus.List_InProgress
                     HostPanelName.Tag = CanvasStatus.List_Busy
                 Case RowStatus.List_Done
-                    ' The done or error image replaces whatever background the row had, including
-                    ' a thumbnail set by SetScreenShot.
-                    FilePanelScreenShot(RowIndex).BackgroundImage = My.Resources.row_status_done
+                    ' The done or error image is drawn over the thumbnail, as ShowMouseHover does.
+                    FilePanelScreenShot(RowIndex).Image = My.Resources.row_status_done
                     HostPanelName.Tag = CanvasStatus.List_Idle
                 Case RowStatus.List_Error
-                    FilePanelScreenShot(RowIndex).BackgroundImage = My.Resources.row_status_error
+                    FilePanelScreenShot(RowIndex).Image = My.Resources.row_status_error
                     HostPanelName.Tag = CanvasStatus.List_Idle
             End Select
             ' The status is stored as its integer value in the row's hidden status label, and
@@ -189,7 +185,7 @@ Partial Public Class FileListControl
     End Function
     Public Function GetScreenShot(ByVal RowIndex As Integer) As Image
         Try
-            GetScreenShot = FilePanelScreenShot(RowIndex).Image
+            GetScreenShot = FilePanelScreenShot(RowIndex).BackgroundImage
         Catch ex As Exception
             LogsForm_Add(ex.Message & " >> GetThumb Error At Row (" & RowIndex & "), Count=" & Count.ToString & ")", LogsSection.ErrorMsg)
             GetScreenShot = Nothing
