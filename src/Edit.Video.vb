@@ -65,7 +65,7 @@ Partial Public Class FrmEditVideo
     ''' Only a player that is not stopped receives the change; a paused one is resumed first. While
     ''' stopped, the sliders move but nothing reaches the player and SomethingIsChanges stays unset.
     ''' </summary>
-    Private Sub TrackBar_EQ_ValueChanged(sender As Object, e As EventArgs) Handles TrackBar_EQ_1.ValueChanged, TrackBar_EQ_8.ValueChanged, TrackBar_EQ_7.ValueChanged, TrackBar_EQ_4.ValueChanged
+    Private Sub TrackBar_EQ_ValueChanged(sender As Object, e As EventArgs) Handles TrackBar_EQ_1.ValueChanged, TrackBar_EQ_8.ValueChanged, TrackBar_EQ_7.ValueChanged, TrackBar_EQ_4.ValueChanged, TrackBar_EQ_0.ValueChanged, TrackBar_EQ_2.ValueChanged, TrackBar_EQ_3.ValueChanged, TrackBar_EQ_5.ValueChanged, TrackBar_EQ_6.ValueChanged, TrackBar_EQ_9.ValueChanged, TrackBar_EQ_10.ValueChanged
 
         If Player.Status <> PlayerControl.PlayStatus.Stopped Then
             If Player.Status = PlayerControl.PlayStatus.Paused Then
@@ -90,17 +90,18 @@ Partial Public Class FrmEditVideo
 
                 Else
 
-                    ' Ten values in band order 1 to 10, joined with commas, always sent together.
-                    ' For example "0,2,4,0,0,0,0,-2,0,0". TrackBar_EQ_0 is left out.
-                    Player.AudioEqualizer = TrackBar_EQ_1.Value.ToString & "," &
-                                            TrackBar_EQ_2.Value.ToString & "," &
-                                            TrackBar_EQ_3.Value.ToString & "," &
-                                            TrackBar_EQ_4.Value.ToString & "," &
-                                            TrackBar_EQ_5.Value.ToString & "," &
-                                            TrackBar_EQ_6.Value.ToString & "," &
-                                            TrackBar_EQ_7.Value.ToString & "," &
-                                            TrackBar_EQ_8.Value.ToString & "," &
-                                            TrackBar_EQ_9.Value.ToString & "," &
+                    ' Ten values in band order 1 to 10, joined with colons as the player's equalizer
+                    ' takes them, always sent together. For example "0:2:4:0:0:0:0:-2:0:0".
+                    ' TrackBar_EQ_0 is left out.
+                    Player.AudioEqualizer = TrackBar_EQ_1.Value.ToString & ":" &
+                                            TrackBar_EQ_2.Value.ToString & ":" &
+                                            TrackBar_EQ_3.Value.ToString & ":" &
+                                            TrackBar_EQ_4.Value.ToString & ":" &
+                                            TrackBar_EQ_5.Value.ToString & ":" &
+                                            TrackBar_EQ_6.Value.ToString & ":" &
+                                            TrackBar_EQ_7.Value.ToString & ":" &
+                                            TrackBar_EQ_8.Value.ToString & ":" &
+                                            TrackBar_EQ_9.Value.ToString & ":" &
                                             TrackBar_EQ_10.Value.ToString
 
                 End If
@@ -112,7 +113,7 @@ Partial Public Class FrmEditVideo
 
     End Sub
 
-    Private Sub Button_AudioReset_Click(sender As Object, e As EventArgs)
+    Private Sub Button_AudioReset_Click(sender As Object, e As EventArgs) Handles Button_AudioReset.Click, Button_AudioApplyToAll.Click
 
         If Player.Status <> PlayerControl.PlayStatus.Stopped Then
             If Player.Status = PlayerControl.PlayStatus.Paused Then
@@ -169,7 +170,7 @@ Partial Public Class FrmEditVideo
 
     End Sub
 
-    Private Sub Button_Audio_Stereo_Click(sender As Object, e As EventArgs)
+    Private Sub Button_Audio_Stereo_Click(sender As Object, e As EventArgs) Handles Button_Audio_Stereo.Click, Button_Audio_Mono.Click, Button_Audio_Karaoke.Click, Button_Audio_ExtraStereo.Click
 
         If Player.Status <> PlayerControl.PlayStatus.Stopped Then
             If Player.Status = PlayerControl.PlayStatus.Paused Then
@@ -203,7 +204,7 @@ Partial Public Class FrmEditVideo
 
 #Region "Equlizer..."
 
-    Private Sub ComboBox_EQ_Preset_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox_EQ_Preset_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox_EQ_Preset.SelectedIndexChanged
 
         ' This runs outside the Try below; UpdateEQ_Volumes catches and logs its own errors.
         UpdateEQ_Volumes(ComboBox_EQ_Preset.SelectedIndex)
@@ -224,8 +225,8 @@ Partial Public Class FrmEditVideo
     End Sub
 
     ''' <summary>
-    ''' An empty Values string loads preset row Index. "None" leaves every band as it is. Any other
-    ''' string is read as ten comma-separated numbers.
+    ''' An empty Values string loads preset row Index. "N/A" (nothing stored) leaves every band as
+    ''' it is. Any other string is read as ten colon-separated numbers.
     ''' </summary>
     Private Sub UpdateEQ_Volumes(Index As Integer, Optional Values As String = "")
         Try
@@ -240,11 +241,11 @@ Partial Public Class FrmEditVideo
                 TrackBar_EQ_8.Value = DataSet.AudioEQ(Index).EQ8
                 TrackBar_EQ_9.Value = DataSet.AudioEQ(Index).EQ9
                 TrackBar_EQ_10.Value = DataSet.AudioEQ(Index).EQ10
-            ElseIf Values <> "None" Then
+            ElseIf Values <> "N/A" Then
 
                 ' Fewer than ten parts throws partway through. The bands already set keep their
                 ' new values and the error is logged.
-                Dim Volumes() As String = Split(Values, ",", -1, CompareMethod.Text)
+                Dim Volumes() As String = Split(Values, ":", -1, CompareMethod.Text)
 
                 ' Val reads the leading number of each part, and a non-numeric part gives 0. For
                 ' example, "-3" gives -3 and "x" gives 0.

@@ -17,7 +17,7 @@ Partial Public Class FrmEditVideo
     ''' Shared by the three aspect buttons and chosen by sender.Name, so renaming a button stops its
     ''' case from matching.
     ''' </summary>
-    Private Sub Button_Aspect_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button_Aspect_Click(sender As System.Object, e As System.EventArgs) Handles Button_Aspect169.Click, Button_Aspect43.Click, Button_AspectPanScan.Click
         Try
             If Player.Status = PlayerControl.PlayStatus.Stopped Then Exit Sub
 
@@ -73,7 +73,7 @@ Partial Public Class FrmEditVideo
         End Try
     End Sub
 
-    Private Sub Button_Rotation1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button_Rotation1_Click(sender As System.Object, e As System.EventArgs) Handles Button_Rotation1.Click, Button_Rotation2.Click, Button_Rotation3.Click
         Try
             If Player.Status = PlayerControl.PlayStatus.Stopped Then Exit Sub
 
@@ -150,14 +150,14 @@ Partial Public Class FrmEditVideo
     ''' <summary>
     ''' Shared by the full-size, reset, apply-to-all and crop buttons, and chosen by sender.Name.
     ''' </summary>
-    Private Sub Button_CropReset_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button_CropReset_Click(sender As System.Object, e As System.EventArgs) Handles Button_CropSizeReset.Click, Button_CropReset.Click, Button_CropApplyToAll.Click, Button_Crop.Click
         Try
             SomethingIsChanges = True
 
             sender.Enabled = False
 
             Select Case sender.Name
-                Case "Button_CropFullSize"
+                Case "Button_CropSizeReset"
                     Crop.SetFullSize()
 
                 Case "Button_CropReset"

@@ -4,7 +4,7 @@ Partial Public Class FrmEditVideo
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub Button_RemoveEQPreset_Click(sender As Object, e As EventArgs)
+    Private Sub Button_RemoveEQPreset_Click(sender As Object, e As EventArgs) Handles Button_RemoveEQPreset.Click, Button_AddEQPreset.Click
         Try
             ' The path is
             ' ApplicationData\CompanyName\ProductName\Preset_Folder_Name\Equalizer_User_Preset_Name.
@@ -25,9 +25,9 @@ Partial Public Class FrmEditVideo
                                        MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                         ' The combo list must mirror the table row order, because the selected
                         ' list index is used directly as the row index.
-                        DataSet.Tables(My.Settings.Equalizer_User_Preset_Name).Rows(ComboBox_EQ_Preset.SelectedIndex).Delete()
-                        DataMod.SavePreset(DataSet, My.Settings.Equalizer_User_Preset_Name,
-                                           DataTables.AudioEQ.TableName, EQ_UserPresetFolder)
+                        DataSet.Tables(cEQ_PresetTable).Rows(ComboBox_EQ_Preset.SelectedIndex).Delete()
+                        DataMod.SavePreset(DataSet, DataTables.AudioEQ.TableName,
+                                           "[Default Preset] = 'No'", EQ_UserPresetFolder)
                         UpdateEQ_Volumes(ComboBox_EQ_Preset.SelectedIndex, "")
                     End If
 
@@ -54,7 +54,7 @@ Partial Public Class FrmEditVideo
                         If ExistsRowIndex <> -1 Then
                             ' Built-in presets, whose "Default Preset" is "Yes", can never be
                             ' overwritten. The handler exits before anything is saved.
-                            If DataSet.Tables(My.Settings.Equalizer_User_Preset_Name).Rows(ExistsRowIndex).Item("Default Preset") = "Yes" Then
+                            If DataSet.Tables(cEQ_PresetTable).Rows(ExistsRowIndex).Item("Default Preset") = "Yes" Then
                                 MessageBox.Show(My.Resources.GlobalString.frmEditVideo_Button_RemoveEQPreset_Click_ThePreset + PresetName +
                                                 My.Resources.GlobalString.frmEditVideo_Button_RemoveEQPreset_Click_AlreadyExists, "",
                                                 MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -67,10 +67,10 @@ Partial Public Class FrmEditVideo
                                                MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then Return
                             ' The old row is deleted before the new one is added, so a replaced
                             ' preset moves to the end of the table.
-                            DataSet.Tables(My.Settings.Equalizer_User_Preset_Name).Rows(ExistsRowIndex).Delete()
+                            DataSet.Tables(cEQ_PresetTable).Rows(ExistsRowIndex).Delete()
                         End If
 
-                        Dim NewDataRow As DataRow = DataSet.Tables(My.Settings.Equalizer_User_Preset_Name).NewRow
+                        Dim NewDataRow As DataRow = DataSet.Tables(cEQ_PresetTable).NewRow
                         NewDataRow("Default Preset") = "No"
                         NewDataRow("Name") = PresetName
                         NewDataRow("1") = V1
@@ -85,8 +85,8 @@ Partial Public Class FrmEditVideo
                         NewDataRow("10") = V10
 
                         DataSet.AudioEQ.AddAudioEQRow(NewDataRow)
-                        DataMod.SavePreset(DataSet, My.Settings.Equalizer_User_Preset_Name,
-                                           DataTables.AudioEQ.TableName, EQ_UserPresetFolder)
+                        DataMod.SavePreset(DataSet, DataTables.AudioEQ.TableName,
+                                           "[Default Preset] = 'No'", EQ_UserPresetFolder)
                         ' This expects the newly added preset to appear as the last list item.
                         ComboBox_EQ_Preset.SelectedIndex = ComboBox_EQ_Preset.Items.Count - 1
 
@@ -104,7 +104,7 @@ Partial Public Class FrmEditVideo
     End Sub
 
 
-    Private Sub Button_AudioBrowseFile_Click(sender As Object, e As EventArgs)
+    Private Sub Button_AudioBrowseFile_Click(sender As Object, e As EventArgs) Handles Button_AudioBrowseFile.Click
         Try
             Dim OpenFileDialogBrowse As New OpenFileDialog
             With OpenFileDialogBrowse
@@ -123,7 +123,7 @@ Partial Public Class FrmEditVideo
                     My.Settings.History_OpenAudioFolder = IO.Path.GetDirectoryName(.FileName)
                     TextBox_AudioFileName.Text = .FileName
                     Player.AudioTrack = .FileName
-                    Player.SelectAudio = "to close the sub"
+                    Player.SelectAudio = "Auto"
                     Player.Refresh()
                 End If
             End With
@@ -136,7 +136,7 @@ Partial Public Class FrmEditVideo
     End Sub
 
 
-    Private Sub MyTrackBar_Subtitle_Position_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub MyTrackBar_Subtitle_Position_ValueChanged(sender As Object, e As EventArgs) Handles MyTrackBar_Subtitle_Position.ValueChanged, MyTrackBar_Subtitle_FontSize.ValueChanged
         Try
             ' Changes made while the form is still loading, or while nothing is playing, are
             ' ignored and do not set SomethingIsChanges.
@@ -164,7 +164,7 @@ Partial Public Class FrmEditVideo
     End Sub
 
 
-    Private Sub ComboBox_Subtitle_FontName_DrawItem(sender As Object, e As DrawItemEventArgs)
+    Private Sub ComboBox_Subtitle_FontName_DrawItem(sender As Object, e As DrawItemEventArgs) Handles ComboBox_Subtitle_FontName.DrawItem
         Try
             e.DrawBackground()
             If (e.State And DrawItemState.Focus) <> 0 Then e.DrawFocusRectangle()
@@ -185,15 +185,15 @@ Partial Public Class FrmEditVideo
         End Try
     End Sub
 
-    Private Sub ComboBox_Subtitle_FontName_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox_Subtitle_FontName_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox_Subtitle_FontName.SelectedIndexChanged
         Try
             If Player.Status = Stopped Or Not FormIsLoaded Then Return
             If Player.Status = Paused Then PlayButtonAction()
             ' The Font is created only to look up the family name, so its size of 1 does not
             ' matter. If GetFontFileName returns Nothing, Path.Combine throws, and the error is
             ' only logged.
-            Player.SubtitleFont = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Fonts), "TTF", GetFontFileName(New Font(Replace(ComboBox_Subtitle_FontName.Text, "", "", 1, -1, CompareMethod.Text), CSng("1"))))
-            Label_SubtitleFontName.Text = My.Resources.GlobalString.frmEditVideo_ReadFileInfo_FontName + Replace(ComboBox_Subtitle_FontName.Text, "", "", 1, -1, CompareMethod.Text)
+            Player.SubtitleFont = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Fonts), "TTF", GetFontFileName(New Font(Replace(ComboBox_Subtitle_FontName.Text, "font://", "", 1, -1, CompareMethod.Text), CSng("1"))))
+            Label_SubtitleFontName.Text = My.Resources.GlobalString.frmEditVideo_ReadFileInfo_FontName + Replace(ComboBox_Subtitle_FontName.Text, "font://", "", 1, -1, CompareMethod.Text)
             Player.Refresh()
         Catch ex As Exception
             LogsForm_Add(ex.Message & ": In the Sub 'ComboBox_Subtitle_FontName_SelectedIndexChanged': ", ErrorMsg)
@@ -203,7 +203,8 @@ Partial Public Class FrmEditVideo
 
     ''' <summary>
     ''' Returns the file name registered for the font under the HKLM Fonts key, or Nothing when no
-    ''' entry matches. Throws ApplicationException when no registry key can be opened.
+    ''' entry matches; under Mono, the font's name. Throws ApplicationException when no registry key
+    ''' can be opened.
     ''' </summary>
     Public Function GetFontFileName(font As Font) As String
         Dim _result As String = Nothing
@@ -212,7 +213,9 @@ Partial Public Class FrmEditVideo
             fontKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(
                 "SOFTWARE\Microsoft\Windows NT\CurrentVersion\Fonts", False)
             If fontKey Is Nothing Then
-                fontKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("", False)
+                fontKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Fonts", False)
+                ' Mono's registry holds no font table; fontconfig finds a font by its name.
+                If fontKey Is Nothing AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then Return font.Name
                 If fontKey Is Nothing Then _
                     Throw New ApplicationException(My.Resources.GlobalString.frmEditVideo_GetFontFileName_CanTFindFontRegistryDatabase)
             End If
@@ -245,7 +248,7 @@ Partial Public Class FrmEditVideo
     End Function
 
 
-    Private Sub Button_SubtitleBrowseFile_Click(sender As Object, e As EventArgs)
+    Private Sub Button_SubtitleBrowseFile_Click(sender As Object, e As EventArgs) Handles Button_SubtitleBrowseFile.Click
         Try
             Dim OpenFileDialogBrowse As New OpenFileDialog
             With OpenFileDialogBrowse
@@ -262,7 +265,7 @@ Partial Public Class FrmEditVideo
                     My.Settings.History_OpenSubtitleFolder = IO.Path.GetDirectoryName(.FileName)
                     TextBox_SubtitleFileName.Text = .FileName
                     Player.SubtitleFile = .FileName
-                    Player.SelectSubtitle = "to close the sub"
+                    Player.SelectSubtitle = "<External Subtitle>"
                     Player.Refresh()
                     ' Subtitle font, size and position controls are enabled only after a subtitle
                     ' file has been picked.
@@ -277,6 +280,22 @@ Partial Public Class FrmEditVideo
             LogsForm_Add(ex.Message & ": In the sub 'Button_SubtitleBrowseFile_Click': ", ErrorMsg)
 
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Takes the added subtitle file off the preview, undoing Button_SubtitleBrowseFile_Click.
+    ''' </summary>
+    Private Sub Button_SubtitleReset_Click(sender As Object, e As EventArgs) Handles Button_SubtitleReset.Click
+        If Player.Status = Stopped Then Return
+        If Player.Status = Paused Then PlayButtonAction()
+        SomethingIsChanges = True
+        TextBox_SubtitleFileName.Text = ""
+        Player.SubtitleFile = ""
+        Player.SelectSubtitle = "Auto"
+        Player.Refresh()
+        ComboBox_Subtitle_FontName.Enabled = False
+        EnDisTrackBar(MyTrackBar_Subtitle_FontSize, False)
+        EnDisTrackBar(MyTrackBar_Subtitle_Position, False)
     End Sub
 
 

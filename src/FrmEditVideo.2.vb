@@ -4,7 +4,7 @@ Partial Public Class FrmEditVideo
 #Region " Player Controled Variables "
 #End Region
 
-    Dim MediaFileIndex As Integer
+    Dim MediaFileIndex As Integer = CInt(MainModule.FileList_SelectedItemIndex)
     Dim MediaTrim_Start As String = "00:00:00"
     Dim MediaTrim_End As String = "00:00:00"
     Private Const cEQ_PresetTable As String = "Preset_EQ"
@@ -24,7 +24,7 @@ Partial Public Class FrmEditVideo
         frmLogs.TextBox_Apply.Text = Replace(Player.VideoFilter, "eq2", "", 1, 1)
     End Sub
 
-    Private Sub Button_PlayPause_Click(sender As Object, e As EventArgs)
+    Private Sub Button_PlayPause_Click(sender As Object, e As EventArgs) Handles Button_PlayPause.Click, Button_Backward.Click, Button_Forward.Click
         Try
             ' When playback is stopped, end trimmed playback and all three timers before handling
             ' any button.
@@ -38,7 +38,7 @@ Partial Public Class FrmEditVideo
             ' This handler is shared by Play, Backward and Forward and branches on the sender's
             ' control name. Renaming a button silently drops it from the Select.
             Select Case sender.Name
-                Case "Button_Play"
+                Case "Button_PlayPause"
                     PlayButtonAction()
                 Case "Button_Backward"
                     Button_Backward.Enabled = False
@@ -93,7 +93,7 @@ Partial Public Class FrmEditVideo
             LogsForm_Add(ex.ToString & "Play_Button Error: " & sender.Name, LogsSection.ErrorMsg)
         End Try
     End Sub
-    Private Sub TrackBar_Play_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub TrackBar_Play_MouseDown(sender As Object, e As MouseEventArgs) Handles TrackBar_Play.MouseDown
         Try
 #Region " Control Player "
             ' Seeking does nothing while stopped. A paused player is resumed before the seek.
@@ -114,22 +114,21 @@ Partial Public Class FrmEditVideo
 
             Player.Seek(CInt(TrackBar_Play.Value))
 
-            ' The position timer stays off for the whole drag and is restarted in MouseUp together
-            ' with clearing TrackPosIsDown.
-            Timer_SetPos.Stop()
+            ' The seek timer follows the drag until MouseUp stops it.
+            Timer_SetPos.Start()
 
             TrackPosIsDown = True
         Catch ex As Exception
             LogsForm_Add(ex.ToString & "TrackBar_Play_MouseDown Error: ", LogsSection.ErrorMsg)
         End Try
     End Sub
-    Private Sub TrackBar_Play_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub TrackBar_Play_MouseUp(sender As Object, e As MouseEventArgs) Handles TrackBar_Play.MouseUp
         Try
             If Button_Mute.Tag = "Button_Mute" Then
                 Player.Mute = False
             End If
 
-            Timer_SetPos.Start()
+            Timer_SetPos.Stop()
             TrackPosIsDown = False
         Catch ex As Exception
             LogsForm_Add(ex.ToString & "TrackBar_Play_MouseUp Error: ", LogsSection.ErrorMsg)
@@ -159,7 +158,7 @@ Partial Public Class FrmEditVideo
             LogsForm_Add(ex.ToString & "TrackBar_Volume_Scroll Error: ", LogsSection.ErrorMsg)
         End Try
     End Sub
-    Private Sub Button_Mute_Click(sender As Object, e As EventArgs)
+    Private Sub Button_Mute_Click(sender As Object, e As EventArgs) Handles Button_Mute.Click
         If Player.Status = PlayerControl.PlayStatus.Stopped Then
             Exit Sub
         End If
@@ -186,7 +185,7 @@ Partial Public Class FrmEditVideo
         End If
     End Sub
 #Region " Tabs Manager "
-    Private Sub Button_TabAdjust_Click(sender As Object, e As EventArgs)
+    Private Sub Button_TabAdjust_Click(sender As Object, e As EventArgs) Handles Button_TabAdjust.Click, Button_TabTrim.Click, Button_TabEffect.Click, Button_TabAudio.Click, Button_TabSubtitle.Click
         Try
             ' Shared by the five tab buttons and dispatched on the sender's control name.
             Select Case sender.Name

@@ -5,7 +5,7 @@ Partial Public Class FrmEditVideo
 
     Dim FormIsLoaded, FormIsLoading As Boolean
 
-    Private Sub FrmEditVideo_Activated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FrmEditVideo_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
         ' Activated fires every time the window gets focus. FormIsLoaded makes this setup run
         ' once, and FormIsLoading blocks a second run that starts before the first one finishes.
         If FormIsLoaded = False And FormIsLoading = False Then
@@ -173,10 +173,10 @@ Partial Public Class FrmEditVideo
         End If
     End Sub
 
-    Private Sub FrmEditVideo_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+    Private Sub FrmEditVideo_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
     End Sub
 
-    Private Sub FrmEditVideo_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+    Private Sub FrmEditVideo_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         Try
             ' The player is stopped and settings are saved only when the user closes the window.
             ' Closes from code or from Windows skip this block.

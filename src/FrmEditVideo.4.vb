@@ -19,7 +19,7 @@ Partial Public Class FrmEditVideo
     ''' Resets both load flags first. Only FormIsLoaded is tested in the code shown; SizeChanged
     ''' does nothing while it is False.
     ''' </summary>
-    Private Sub FrmEdit_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub FrmEdit_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         'Init all controls
         FormIsLoaded = False
         FormIsLoading = False
@@ -159,8 +159,8 @@ Partial Public Class FrmEditVideo
                 Button_AudioApplyToAll.Visible = False
             End If
 
-            ' Sets the starting text held in the mute button's Tag.
-            Button_Mute.Tag = "Mute"
+            ' The mute button starts in its sound-on state.
+            Button_Mute.Tag = "Button_Mute"
 
             'Select the first tab: Audio if file is audio, else Trim
             If MediaTools.GetMediaType(FileList.GetFileData(MediaFileIndex)) <> MediaTools.M_MediaType.MediaType_AUDIO Then
@@ -177,7 +177,7 @@ Partial Public Class FrmEditVideo
         End Try
     End Sub
 
-    Private Sub FrmEditVideo_SizeChanged(sender As Object, e As EventArgs)
+    Private Sub FrmEditVideo_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         Try
             ' SizeChanged can fire before Load has created Crop and Trim, so resize work waits
             ' until the form is marked loaded.

@@ -93,7 +93,7 @@ Partial Public Class FrmEditVideo
 
             ' An empty saved start means the file has not been edited yet, so a default is chosen
             ' by media type. For images MediaTrim_Start keeps whatever value it already holds.
-            If GetMediaInfo(MediaData, MediaInfoType.EDIT_TRIM_START) = "" Then
+            If GetMediaInfo(MediaData, MediaInfoType.EDIT_TRIM_START) = "N/A" Then
                 Select Case MediaType
                     Case M_MediaType.MediaType_VIDEO, M_MediaType.MediaType_AUDIO
                         MediaTrim_Start = GetMediaInfo(MediaData, MediaInfoType.START_TIME)
@@ -115,7 +115,7 @@ Partial Public Class FrmEditVideo
                 MediaTrim_Start = GetMediaInfo(MediaData, MediaInfoType.EDIT_TRIM_START)
             End If
 
-            If GetMediaInfo(MediaData, MediaInfoType.EDIT_TRIM_DURATION) = "" Then
+            If GetMediaInfo(MediaData, MediaInfoType.EDIT_TRIM_DURATION) = "N/A" Then
                 'MEANS NOT SEEKABLE MEDIA
                 Select Case MediaType
                     Case M_MediaType.MediaType_VIDEO, M_MediaType.MediaType_AUDIO
@@ -189,7 +189,7 @@ Partial Public Class FrmEditVideo
                 Button_Crop.BackColor = SkinColors.Color_ButtonSelected
             End If
 
-            If GetMediaInfo(MediaData, MediaInfoType.EDIT_DEINTERLACE) = "yes" Then
+            If GetMediaInfo(MediaData, MediaInfoType.EDIT_DEINTERLACE) = "1" Then
                 Button_Deinterlace.BackColor = SkinColors.Color_ButtonSelected
             Else
                 Button_Deinterlace.BackColor = SkinColors.Color_Button
@@ -206,19 +206,19 @@ Partial Public Class FrmEditVideo
             End Select
 
             Select Case GetMediaInfo(MediaData, MediaInfoType.EDIT_ROTATION)
-                Case "vflip"
+                Case "Mirror"
                     Button_Rotation1.BackColor = SkinColors.Color_ButtonSelected
-                Case "transpose=2,transpose=2"
+                Case "Flip"
                     Button_Rotation2.BackColor = SkinColors.Color_ButtonSelected
-                Case "transpose=2"
+                Case "90"
                     Button_Rotation3.BackColor = SkinColors.Color_ButtonSelected
-                    Button_Rotation3.Text = ""
-                Case ""
+                    Button_Rotation3.Text = "90°"
+                Case "180"
                     Button_Rotation3.BackColor = SkinColors.Color_ButtonSelected
-                    Button_Rotation3.Text = ""
-                Case ""
+                    Button_Rotation3.Text = "180°"
+                Case "270"
                     Button_Rotation3.BackColor = SkinColors.Color_ButtonSelected
-                    Button_Rotation3.Text = ""
+                    Button_Rotation3.Text = "270°"
             End Select
 
             'TAB EDITOR - CONTROLE EFFECTS
@@ -228,67 +228,67 @@ Partial Public Class FrmEditVideo
             Next
 
             Select Case GetMediaInfo(MediaData, MediaInfoType.EDIT_VIDEO_FILTER)
-                Case ""
+                Case "N/A"
                     FlowLayoutPanel_Effects.Controls(0).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "curvepreset=negative"
+                Case "Sepia"
                     FlowLayoutPanel_Effects.Controls(1).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "curvepreset=lighter"
+                Case "Underwater"
                     FlowLayoutPanel_Effects.Controls(2).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "curvepreset=old"
+                Case "Noise"
                     FlowLayoutPanel_Effects.Controls(3).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "noise=alls=20:allf=t+u"
+                Case "Stamp"
                     FlowLayoutPanel_Effects.Controls(4).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "hue=H=PI:s=-3"
+                Case "Cartoon"
                     FlowLayoutPanel_Effects.Controls(5).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "boxblur=5:3,luminance_source=2:threshold='16/luma'/255"
+                Case "MoonLight"
                     FlowLayoutPanel_Effects.Controls(6).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "fade=type=in:start_frame=1:nb_frames=15"
+                Case "GrayScale"
                     FlowLayoutPanel_Effects.Controls(7).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "fade=type=out:start_frame=1:nb_frames=15"
+                Case "Blur"
                     FlowLayoutPanel_Effects.Controls(8).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "negate,curvepreset=negative"
+                Case "NightVision"
                     FlowLayoutPanel_Effects.Controls(9).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "negate,curvepreset=lighter"
+                Case "Invert"
                     FlowLayoutPanel_Effects.Controls(10).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "vignette=0:0"
+                Case "Hue"
                     FlowLayoutPanel_Effects.Controls(11).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "boxblur=5:3,luminance_source=2:threshold='32-4*luma'/255"
+                Case "Retro"
                     FlowLayoutPanel_Effects.Controls(12).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "boxblur=5:3,luminance_source=2:threshold='16/luma'/255,negate,curvepreset=lighter"
+                Case "Antique"
                     FlowLayoutPanel_Effects.Controls(13).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "boxblur=5:3,luminance_source=2:threshold='16/luma'/255,negate,curvepreset=lighter"
+                Case "Sand"
                     FlowLayoutPanel_Effects.Controls(14).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "drawtext=text=''Sample'':x=30:y=30:fontsize=36:fontcolor=white"
+                Case "Fog"
                     FlowLayoutPanel_Effects.Controls(15).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case "drawtext=fontcolor=yellow:expansion=normal:fontsize=36:text='%{localtime}':y=h-th:x=0+(30*t)"
+                Case "Green"
                     FlowLayoutPanel_Effects.Controls(16).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case ""
+                Case "Blue"
                     FlowLayoutPanel_Effects.Controls(17).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case ""
+                Case "Red"
                     FlowLayoutPanel_Effects.Controls(18).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case ""
+                Case "Yellow"
                     FlowLayoutPanel_Effects.Controls(19).BackColor = SkinColors.Color_Button_EffectSelected
 
-                Case ""
+                Case "Orange"
                     FlowLayoutPanel_Effects.Controls(20).BackColor = SkinColors.Color_Button_EffectSelected
 
             End Select
@@ -325,7 +325,7 @@ Partial Public Class FrmEditVideo
 
             ' The table rows are read by the combo box index, so the rows must stay in the same
             ' order as the combo box items.
-            If Me.DataSet.Tables("").Rows(ComboBox_EQ_Preset.SelectedIndex)("") = "" Then
+            If Me.DataSet.Tables(cEQ_PresetTable).Rows(ComboBox_EQ_Preset.SelectedIndex)(cEQ_PresetName) = "Custom" Then
                 Button_RemoveEQPreset.Enabled = False
                 Button_RemoveEQPreset.BackColor = SkinColors.Color_ButtonDisable
             Else
@@ -336,10 +336,11 @@ Partial Public Class FrmEditVideo
             UpdateEQ_Volumes(0, GetMediaInfo(MediaData, MediaInfoType.EDIT_AUDIO_EQ_VALUE))
 
             'Update EQ Trackbar and label number
+            ' Cuts were saved five times larger, as the player takes them.
             If Val(GetMediaInfo(MediaData, MediaInfoType.EDIT_AUDIO_VOLUME)) >= 0 Then
-                TrackBar_EQ_0.Value = Val(GetMediaInfo(MediaData, MediaInfoType.EDIT_AUDIO_VOLUME)) / 5
-            Else
                 TrackBar_EQ_0.Value = Val(GetMediaInfo(MediaData, MediaInfoType.EDIT_AUDIO_VOLUME))
+            Else
+                TrackBar_EQ_0.Value = Val(GetMediaInfo(MediaData, MediaInfoType.EDIT_AUDIO_VOLUME)) / 5
             End If
 
             'Select audio channels 
@@ -347,22 +348,21 @@ Partial Public Class FrmEditVideo
             ' The saved string must match exactly. Any other value leaves every channel button
             ' unselected.
             Select Case Channels
-                Case "stereo"
+                Case "Stereo"
                     Button_Audio_Stereo.BackColor = SkinColors.Color_ButtonSelected
-                Case "mono"
+                Case "Mono"
                     Button_Audio_Mono.BackColor = SkinColors.Color_ButtonSelected
-                Case "exstero"
+                Case "Extra Stereo"
                     Button_Audio_ExtraStereo.BackColor = SkinColors.Color_ButtonSelected
-                Case "karaoke"
+                Case "Karaoke"
                     Button_Audio_Karaoke.BackColor = SkinColors.Color_ButtonSelected
             End Select
 
-            Player.AudioTrack = GetMediaInfo(MediaData, MediaInfoType.EDIT_AUDIO_ADD)
             Player.SelectAudio = FileList.SelectedAudio(FileIndex)
 
             ' The added audio file name is shown only when no audio track is selected from
             ' FileList for this file.
-            If GetMediaInfo(MediaData, MediaInfoType.EDIT_AUDIO_ADD) = "" Then
+            If GetMediaInfo(MediaData, MediaInfoType.EDIT_AUDIO_ADD) = "N/A" Then
                 'NO AUDIO FOUND - SELECT NONE
                 TextBox_AudioFileName.Text = ""
             ElseIf FileList.SelectedAudio(FileIndex) <> "" Then
@@ -370,6 +370,7 @@ Partial Public Class FrmEditVideo
             Else
                 TextBox_AudioFileName.Text = GetMediaInfo(MediaData, MediaInfoType.EDIT_AUDIO_ADD)
             End If
+            Player.AudioTrack = TextBox_AudioFileName.Text
 
             'TAB EDITOR - SUBTITLE
             Player.SubtitleFile = GetMediaInfo(MediaData, MediaInfoType.EDIT_SUBTITLE_ADD)
@@ -383,17 +384,8 @@ Partial Public Class FrmEditVideo
             Player.SubtitlePos = MyTrackBar_Subtitle_Position.Value
             Player.SubtitleFontSize = MyTrackBar_Subtitle_FontSize.Value
 
-            ' The font, position and size controls are shown only for DVD and Blu-ray. Other media
-            ' jump to the code that hides them.
-            If Not (MediaType = M_MediaType.MediaType_DVD Or MediaType = M_MediaType.MediaType_BD) Then GoTo jump3
-
-            Label_SubtitleFontName.Visible = True
-            ComboBox_Subtitle_FontName.Visible = True
-            MyTrackBar_Subtitle_Position.Visible = True
-            MyTrackBar_Subtitle_FontSize.Visible = True
-
             'FONTS ARE LOADED ONLY ONCE
-            If ComboBox_Subtitle_FontName.Items.Count >= 1 Then GoTo jump4
+            If ComboBox_Subtitle_FontName.Items.Count >= 1 Then GoTo jump5
 
             Dim xi As Integer = 0
             Dim p_Ff As Font
@@ -439,7 +431,17 @@ Partial Public Class FrmEditVideo
 yes:
             ComboBox_Subtitle_FontName.SelectedIndex = xi ' SELECT THE FONT
 
-            Label_SubtitleFontName.Text = My.Resources.GlobalString.frmEditVideo_ReadFileInfo_FontName & ": " & Replace(ComboBox_Subtitle_FontName.Text, "", "", 1, -1, CompareMethod.Text) & ""
+            Label_SubtitleFontName.Text = My.Resources.GlobalString.frmEditVideo_ReadFileInfo_FontName & ": " & Replace(ComboBox_Subtitle_FontName.Text, "font://", "", 1, -1, CompareMethod.Text) & ""
+
+jump5:
+            ' The font, position and size controls are shown only for DVD and Blu-ray. Other media
+            ' jump to the code that hides them.
+            If Not (MediaType = M_MediaType.MediaType_DVD Or MediaType = M_MediaType.MediaType_BD) Then GoTo jump3
+
+            Label_SubtitleFontName.Visible = True
+            ComboBox_Subtitle_FontName.Visible = True
+            MyTrackBar_Subtitle_Position.Visible = True
+            MyTrackBar_Subtitle_FontSize.Visible = True
 
             GoTo jump4
 
@@ -453,7 +455,7 @@ jump4:
 
             ' The subtitle file name is shown only when a subtitle is also selected in FileList
             ' for this file.
-            If GetMediaInfo(MediaData, MediaInfoType.EDIT_SUBTITLE_ADD) = "" Then
+            If GetMediaInfo(MediaData, MediaInfoType.EDIT_SUBTITLE_ADD) = "N/A" Then
                 TextBox_SubtitleFileName.Text = ""
             ElseIf FileList.SelectedSubtitle(FileIndex) = "" Then
                 TextBox_SubtitleFileName.Text = ""
@@ -484,7 +486,7 @@ jump4:
 
             ' All tabs are enabled first, and the checks below then disable the ones this media
             ' cannot use. Swapping this order would leave tabs from the previous file disabled.
-            Tab_EnDis("Editor", True)
+            Tab_EnDis("Adjust", True)
             Tab_EnDis("Subtitle", True)
             Tab_EnDis("Audio", True)
             Tab_EnDis("Thumbnail", True)
@@ -494,16 +496,16 @@ jump4:
             ' A file whose audio format is "UNK" and that has no selected audio track gets a
             ' reduced set of tabs.
             If GetMediaInfo(MediaData, MediaInfoType.AUDIO_FORMAT) = "UNK" And FileList.SelectedAudio(FileIndex) = "" Then
-                Tab_EnDis("", True)
+                Tab_EnDis("Trim", True)
                 Button_TabSubtitle.Left = 296
 
                 Tab_EnDis("Subtitle", False)
-                Tab_EnDis("", False)
+                Tab_EnDis("Audio", False)
                 Tab_EnDis("Other", False)
             ElseIf GetMediaInfo(MediaData, MediaInfoType.VIDEO_FORMAT) = "" Then
-                Tab_EnDis("", False)
+                Tab_EnDis("Adjust", False)
                 Button_TabSubtitle.Left = Button_TabAudio.Left
-                Tab_Select("")
+                Tab_Select("Audio")
             Else
                 Tab_EnDis("MoreOptions", False)
                 Button_TabTrim.Dock = DockStyle.Left
@@ -513,7 +515,7 @@ jump4:
             ' Either an "UNK" audio format or no selected audio track is enough to disable this
             ' tab.
             If GetMediaInfo(MediaData, MediaInfoType.AUDIO_FORMAT) = "UNK" Or FileList.SelectedAudio(FileIndex) = "" Then
-                Tab_EnDis("", False)
+                Tab_EnDis("Audio", False)
             Else
                 TextBox_AudioFileName.Enabled = True
                 Label_AudioFileName.Enabled = True
@@ -529,9 +531,9 @@ jump4:
                 Tab_EnDis("MoreOptions", False)
             End If
 
-            ' The Editor tab is selected last, so it replaces any tab chosen by the earlier
+            ' The Trim tab is selected last, so it replaces any tab chosen by the earlier
             ' Tab_Select calls.
-            Tab_Select("Editor")
+            Tab_Select("Trim")
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -95,17 +95,19 @@ Partial Public Class FrmEditVideo
                     FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT, "")
                 End If
 
-                ' Aspect ratio and rotation are written in CropOnly mode as well as AllSettings.
-                FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_ASPECT_RATIO, Player.AspectRatio.ToString)
-                FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_ROTATION, Player.Rotate.ToString)
+                ' Aspect ratio and rotation are written in CropOnly mode as well as AllSettings, as
+                ' the player reads them: "4:3", "16:9", "PanScan", "Auto" and "None", "90", "180",
+                ' "270", "Flip", "Mirror".
+                FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_ASPECT_RATIO, Replace(Replace(Replace(Player.AspectRatio.ToString, "Aspect_", ""), "169", "16:9"), "43", "4:3"))
+                FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_ROTATION, Replace(Player.Rotate.ToString, "Rotate", ""))
             End If
 
             If Mode = ApplyMode.AllSettings Or Mode = ApplyMode.EffectOnly Then
                 Dim Value As Integer = 0
                 ' The chosen effect is the position of the first child whose BackColor equals the
                 ' selected-effect colour, so the order of buttons in the panel decides which
-                ' filter name each one saves. If none matches, Value stays 0 and the filter key is
-                ' cleared.
+                ' Dictionary_FilterValue key each one saves. If none matches, Value stays 0 and the
+                ' filter key is cleared.
                 Dim i As Integer = FlowLayoutPanel_Effects.Controls.Count - 1
                 For x As Integer = 0 To i
                     If FlowLayoutPanel_Effects.Controls.Item(x).BackColor = SkinColors.Color_Button_EffectSelected Then
@@ -118,45 +120,45 @@ Partial Public Class FrmEditVideo
                     Case 0
                         FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
                     Case 1
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "vignette")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Sepia")
                     Case 2
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "inverted")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Underwater")
                     Case 3
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "sharpen")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Noise")
                     Case 4
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "grayscale")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Stamp")
                     Case 5
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "sepia")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Cartoon")
                     Case 6
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "oldfilm")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "MoonLight")
                     Case 7
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "GrayScale")
                     Case 8
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Blur")
                     Case 9
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "NightVision")
                     Case 10
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Invert")
                     Case 11
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Hue")
                     Case 12
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Retro")
                     Case 13
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Antique")
                     Case 14
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Sand")
                     Case 15
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Fog")
                     Case 16
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Green")
                     Case 17
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Blue")
                     Case 18
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Red")
                     Case 19
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Yellow")
                     Case 20
-                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "")
+                        FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "Orange")
                 End Select
 
                 FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_ADJUST_BRIGHTNESS, MyTrackBar_AdjustBrightness.Value.ToString)
@@ -164,9 +166,9 @@ Partial Public Class FrmEditVideo
                 FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_ADJUST_SATURATION, MyTrackBar_AdjustSaturation.Value.ToString)
 
                 If Not Player.Deinterlace Then
-                    FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_DEINTERLACE, "")
+                    FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_DEINTERLACE, "0")
                 Else
-                    FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_DEINTERLACE, "")
+                    FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_DEINTERLACE, "1")
                 End If
             End If
 
@@ -183,7 +185,7 @@ Partial Public Class FrmEditVideo
 
                 FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_PRESET, ComboBox_EQ_Preset.Text)
                 FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, Player.AudioEqualizer.ToString)
-                FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_AUDIO_CHANNELS, Player.Channels.ToString)
+                FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_AUDIO_CHANNELS, Replace(Player.Channels.ToString, "ExtraStereo", "Extra Stereo"))
 
                 If TrackBar_EQ_0.Value >= 0 Then
                     FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_AUDIO_VOLUME, TrackBar_EQ_0.Value.ToString)
@@ -203,7 +205,7 @@ Partial Public Class FrmEditVideo
                     FileList.AddSubtitle(FileIndex, Path.GetFileName(TextBox_SubtitleFileName.Text))
                 End If
 
-                FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_FILE, Replace(Player.SubtitleFont, "file://", ""))
+                FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_FILE, Replace(Replace(Player.SubtitleFont, "file://", ""), """", ""))
                 FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_NAME, Replace(ComboBox_Subtitle_FontName.Text, "font://", "", 1, -1, CompareMethod.Text))
                 FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_SIZE, CStr(Player.SubtitleFontSize))
                 FileData = MediaTools.SetMediaInfo(FileData, MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_POS, CStr(Player.SubtitlePos))
@@ -227,7 +229,7 @@ Partial Public Class FrmEditVideo
 
 #Region "Save Changes before selecting another list item or nothing"
 
-    Private Sub Button_Apply_Click(sender As Object, e As EventArgs)
+    Private Sub Button_Apply_Click(sender As Object, e As EventArgs) Handles Button_Apply.Click, Button_Cancel.Click
         ' Name is looked up late-bound on Object. Only the Apply button saves; any other sender
         ' only stops the preview.
         If sender.Name = "Button_Apply" Then

@@ -103,7 +103,7 @@ Partial Public Class FrmEditVideo
         End Try
 
     End Sub
-    Private Sub MyTrackBar_AdjustHue_ValueChanged(sender As Object, e As EventArgs) Handles MyTrackBar_AdjustContrast.ValueChanged
+    Private Sub MyTrackBar_AdjustHue_ValueChanged(sender As Object, e As EventArgs) Handles MyTrackBar_AdjustContrast.ValueChanged, MyTrackBar_AdjustBrightness.ValueChanged, MyTrackBar_AdjustSaturation.ValueChanged
         ' Changes are ignored while stopped or while the form is loading, so values set during
         ' load do not mark the edit as unsaved.
         If Player.Status = PlayerControl.PlayStatus.Stopped Or Not FormIsLoaded Then Exit Sub
@@ -121,7 +121,7 @@ Partial Public Class FrmEditVideo
                 Player.Saturation = MyTrackBar_AdjustSaturation.Value
         End Select
     End Sub
-    Private Sub Button_Deinterlace_Click(sender As Object, e As EventArgs)
+    Private Sub Button_Deinterlace_Click(sender As Object, e As EventArgs) Handles Button_Deinterlace.Click
         Try
             If Player.Status <> PlayerControl.PlayStatus.Stopped Then
                 If Player.Status = PlayerControl.PlayStatus.Paused Then PlayButtonAction()

@@ -46,52 +46,52 @@ Partial Public Class FrmEditVideo
             RefreshEffectsTrackBar()
 
             Dim SenderButtonName As Object = sender.Name
-            ' Each key is the button's own Name, so renaming a button in the designer needs the
-            ' matching dictionary key. A Name not listed here leaves VideoFilter unchanged.
-            If SenderButtonName = "Button_Blur" Then
+            ' Each button, named Btn_<index> when it is created, looks up its effect's key. A Name
+            ' not listed here leaves VideoFilter unchanged.
+            If SenderButtonName = "Btn_0" Then
                 ' VideoFilter is a property passed ByRef, so VB writes back whatever TryGetValue
                 ' leaves in the out value.
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_Blur", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_Derain" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_Derain", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_Sin" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_Sin", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_Drawgrid" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_Drawgrid", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_Drawbox" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_Drawbox", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_oilpaint" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_oilpaint", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_ccrepack" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_ccrepack", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_Plane" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_Plane", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_DeMosquito" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_DeMosquito", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_Zoompan" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_Zoompan", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_Vectorscope" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_Vectorscope", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_colorchannelmixer" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_colorchannelmixer", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_lut3d" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_lut3d", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_colortemperature" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_colortemperature", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_vignette" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_vignette", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_ColorBalance" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_ColorBalance", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_ColorCorrect" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_ColorCorrect", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_colormap" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_colormap", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_haldclut" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_haldclut", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_waveform" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_waveform", Player.VideoFilter)
-            ElseIf SenderButtonName = "Button_multiply" Then
-                MediaTools.Dictionary_FilterValue.TryGetValue("Button_multiply", Player.VideoFilter)
+                MediaTools.Dictionary_FilterValue.TryGetValue("None", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_1" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Sepia", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_2" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Underwater", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_3" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Noise", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_4" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Stamp", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_5" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Cartoon", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_6" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("MoonLight", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_7" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("GrayScale", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_8" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Blur", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_9" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("NightVision", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_10" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Invert", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_11" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Hue", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_12" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Retro", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_13" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Antique", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_14" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Sand", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_15" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Fog", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_16" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Green", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_17" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Blue", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_18" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Red", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_19" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Yellow", Player.VideoFilter)
+            ElseIf SenderButtonName = "Btn_20" Then
+                MediaTools.Dictionary_FilterValue.TryGetValue("Orange", Player.VideoFilter)
             End If
 
             'Give Lists Color
@@ -177,7 +177,7 @@ Partial Public Class FrmEditVideo
     ''' Shared by the apply-to-all and reset buttons, which are told apart by Name. Any other Name
     ''' does nothing.
     ''' </summary>
-    Private Sub Button_EffectApplyToAll_Click(sender As Object, e As EventArgs)
+    Private Sub Button_EffectApplyToAll_Click(sender As Object, e As EventArgs) Handles Button_EffectApplyToAll.Click, Button_EffectReset.Click
         Try
             Select Case sender.Name
                 Case "Button_EffectApplyToAll"
@@ -222,7 +222,7 @@ Partial Public Class FrmEditVideo
                     FlowLayoutPanel_Effects.ScrollControlIntoView(FlowLayoutPanel_Effects.Controls(0))
 
                     ' Player.Refresh below applies the no-effect filter to the preview.
-                    MediaTools.Dictionary_FilterValue.TryGetValue("Button_NoEffect", Player.VideoFilter)
+                    MediaTools.Dictionary_FilterValue.TryGetValue("None", Player.VideoFilter)
 
                     Player.Refresh()
             End Select

@@ -10,12 +10,12 @@ Partial Public Class FrmEditVideo
         If Player.Status = PlayerControl.PlayStatus.Paused Then PlayButtonAction()
         Try
             SomethingIsChanges = True
-            If Button_Mute.Text = "125|#D_ButtonMute#@82|#D_ButtonUnMute#" Then Player.Mute = False
+            If Button_Mute.Tag = "Button_Mute" Then Player.Mute = False
             TrackBar_Play.Value = Trim.GetStart
             Play_TempPos = TrackBar_Play.Value
-            ' Timer_SetPos stays stopped for the whole drag, and MouseUp restarts it.
-            ' TrackPosIsDown marks the drag so field changes do not call SelectPoint.
-            Timer_SetPos.Stop()
+            ' Timer_SetPos follows the drag until MouseUp stops it. TrackPosIsDown marks the drag
+            ' so field changes do not call SelectPoint.
+            Timer_SetPos.Start()
             TrackPosIsDown = True
         Catch ex As Exception
             LogsForm_Add(ex.Message & "165|#L_Event#@3|MouseDown@17|#L_FrmEditVideo+TrimLeft#", MainModule.LogsSection.ErrorMsg)
@@ -39,8 +39,8 @@ Partial Public Class FrmEditVideo
     End Sub
 
     Private Sub Trim_Left_MouseUp(sender As Object, e As MouseEventArgs)
-        If Button_Mute.Text = "125|#D_ButtonMute#@82|#D_ButtonUnMute#" Then Player.Mute = False
-        Timer_SetPos.Start()
+        If Button_Mute.Tag = "Button_Mute" Then Player.Mute = False
+        Timer_SetPos.Stop()
         TrackPosIsDown = False
     End Sub
 
@@ -48,11 +48,11 @@ Partial Public Class FrmEditVideo
         If Player.Status = PlayerControl.PlayStatus.Paused Then PlayButtonAction()
         Try
             SomethingIsChanges = True
-            If Button_Mute.Text = "125|#D_ButtonMute#@82|#D_ButtonUnMute#" Then Player.Mute = False
+            If Button_Mute.Tag = "Button_Mute" Then Player.Mute = False
             ' The right handle sits at start plus duration. Example: start 10, duration 15 → 25.
             TrackBar_Play.Value = Trim.GetDuration + Trim.GetStart
             Play_TempPos = TrackBar_Play.Value
-            Timer_SetPos.Stop()
+            Timer_SetPos.Start()
             TrackPosIsDown = True
         Catch ex As Exception
             LogsForm_Add(ex.Message & "165|#L_Event#@3|MouseDown@18|#L_FrmEditVideo+TrimRight#", MainModule.LogsSection.ErrorMsg)
@@ -74,8 +74,8 @@ Partial Public Class FrmEditVideo
     End Sub
 
     Private Sub Trim_Right_MouseUp(sender As Object, e As MouseEventArgs)
-        If Button_Mute.Text = "125|#D_ButtonMute#@82|#D_ButtonUnMute#" Then Player.Mute = False
-        Timer_SetPos.Start()
+        If Button_Mute.Tag = "Button_Mute" Then Player.Mute = False
+        Timer_SetPos.Stop()
         TrackPosIsDown = False
     End Sub
 
@@ -83,12 +83,12 @@ Partial Public Class FrmEditVideo
 
 #Region "Trim Ctrl Events"
 
-    Private Sub UpDown_TrimEnd_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub UpDown_TrimEnd_ValueChanged(sender As Object, e As EventArgs) Handles UpDown_TrimEnd.ValueChanged, UpDown_TrimStart.ValueChanged
         Try
-            ' Both trim fields share this handler and are told apart by their Text. Sender is
+            ' Both trim fields share this handler and are told apart by their Name. Sender is
             ' Object, so this is a late-bound call.
-            Dim Mode As Object = sender.Text
-            If Mode = "44|#L_NumericUpDown#@9|TrimStart" Then
+            Dim Mode As Object = sender.Name
+            If Mode = "UpDown_TrimStart" Then
                 If UpDown_TrimStart.Value < UpDown_TrimEnd.Value Then
                     TextBox_TrimStart.Text = MediaTools.Convert_TimeSecToHHMMSS(UpDown_TrimStart.Value, False)
                     If Not TrackPosIsDown Then
@@ -103,7 +103,7 @@ Partial Public Class FrmEditVideo
                     ' start entered as 30 → start becomes 29.
                     UpDown_TrimStart.Value = UpDown_TrimEnd.Value - 1
                 End If
-            ElseIf Mode = "42|#L_NumericUpDown#@7|TrimEnd" Then
+            ElseIf Mode = "UpDown_TrimEnd" Then
                 If UpDown_TrimEnd.Value > UpDown_TrimStart.Value Then
                     TextBox_TrimEnd.Text = MediaTools.Convert_TimeSecToHHMMSS(UpDown_TrimEnd.Value, False)
                     If Not TrackPosIsDown Then
@@ -125,7 +125,7 @@ Partial Public Class FrmEditVideo
         End Try
     End Sub
 
-    Private Sub Button_ResetTrim_Click(sender As Object, e As EventArgs)
+    Private Sub Button_ResetTrim_Click(sender As Object, e As EventArgs) Handles Button_ResetTrim.Click
         Try
             SomethingIsChanges = True
             PlayTrimmed(False)
@@ -143,7 +143,7 @@ Partial Public Class FrmEditVideo
         End Try
     End Sub
 
-    Private Sub Button_PlayTrimmed_Click(sender As Object, e As EventArgs)
+    Private Sub Button_PlayTrimmed_Click(sender As Object, e As EventArgs) Handles Button_PlayTrimmed.Click
         ' Trimmed playback can only be toggled while the player is not stopped.
         If Not Player.Status = PlayerControl.PlayStatus.Stopped Then
             If Player.Status = PlayerControl.PlayStatus.Paused Then PlayButtonAction()
@@ -151,7 +151,7 @@ Partial Public Class FrmEditVideo
         End If
     End Sub
 
-    Private Sub Timer_TrimPlay_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer_TrimPlay_Tick(sender As Object, e As EventArgs) Handles Timer_TrimPlay.Tick
         If PlayOnlyTrimmed Then
             If Player.Status = PlayerControl.PlayStatus.Playing Then
                 ' Looping: once playback reaches the trim end, it seeks back to the trim start.
@@ -224,35 +224,35 @@ Partial Public Class FrmEditVideo
         End Try
     End Sub
 
-    Private Sub PlayCanvas_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub PlayCanvas_DoubleClick(sender As Object, e As EventArgs) Handles PlayCanvas.DoubleClick
         Crop.SetFullSize()
     End Sub
 
-    Private Sub UpDown_CropHeight_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub UpDown_CropHeight_KeyDown(sender As Object, e As KeyEventArgs) Handles UpDown_CropHeight.KeyDown, UpDown_CropWidth.KeyDown
         CropIsDown = True
     End Sub
 
-    Private Sub UpDown_CropHeight_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub UpDown_CropHeight_KeyUp(sender As Object, e As KeyEventArgs) Handles UpDown_CropHeight.KeyUp, UpDown_CropWidth.KeyUp
         CropIsDown = False
     End Sub
 
-    Private Sub UpDown_CropHeight_LostFocus(sender As Object, e As EventArgs)
+    Private Sub UpDown_CropHeight_LostFocus(sender As Object, e As EventArgs) Handles UpDown_CropHeight.LostFocus, UpDown_CropWidth.LostFocus
         Crop.SetSize(Crop.GetTop(False), Crop.GetLeft(False), UpDown_CropWidth.Value, UpDown_CropHeight.Value, False)
     End Sub
 
-    Private Sub UpDown_CropHeight_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub UpDown_CropHeight_MouseDown(sender As Object, e As MouseEventArgs) Handles UpDown_CropHeight.MouseDown, UpDown_CropWidth.MouseDown
         CropIsDown = True
     End Sub
 
-    Private Sub UpDown_CropHeight_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub UpDown_CropHeight_MouseUp(sender As Object, e As MouseEventArgs) Handles UpDown_CropHeight.MouseUp, UpDown_CropWidth.MouseUp
         CropIsDown = False
     End Sub
 
-    Private Sub UpDown_CropHeight_MouseWheel(sender As Object, e As MouseEventArgs)
+    Private Sub UpDown_CropHeight_MouseWheel(sender As Object, e As MouseEventArgs) Handles UpDown_CropHeight.MouseWheel, UpDown_CropWidth.MouseWheel
         Crop.SetSize(Crop.GetTop(False), Crop.GetLeft(False), UpDown_CropWidth.Value, UpDown_CropHeight.Value, False)
     End Sub
 
-    Private Sub UpDown_CropWidth_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub UpDown_CropWidth_ValueChanged(sender As Object, e As EventArgs) Handles UpDown_CropWidth.ValueChanged, UpDown_CropHeight.ValueChanged
         If CropIsDown Then
             Crop.SetSize(Crop.GetTop(False), Crop.GetLeft(False), UpDown_CropWidth.Value, UpDown_CropHeight.Value, False)
         End If

@@ -27,7 +27,7 @@ Partial Public Class FrmEditVideo
     Dim TrackPosIsDown As Boolean
 
 
-    Private Sub TimerGetPos_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerGetPos_Tick(sender As Object, e As EventArgs) Handles TimerGetPos.Tick
         Try
             Dim NowPos As Double = Player.GetCurrentPos
             ' NowPos was read before this check, so the label still shows that earlier reading
@@ -60,7 +60,7 @@ Partial Public Class FrmEditVideo
     ''' <summary>
     ''' Reads one line of player output per tick and checks whether the player process has ended.
     ''' </summary>
-    Private Sub Timer_CmdReadLine_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer_CmdReadLine_Tick(sender As Object, e As EventArgs) Handles Timer_CmdReadLine.Tick
         Try
             Player.GetProcessOutputLine()
 
@@ -99,7 +99,7 @@ Partial Public Class FrmEditVideo
     ''' <summary>
     ''' Sends the same seek on every tick until this timer is stopped.
     ''' </summary>
-    Private Sub Timer_SetPos_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer_SetPos_Tick(sender As Object, e As EventArgs) Handles Timer_SetPos.Tick
 
         Player.Seek(Play_TempPos)
 

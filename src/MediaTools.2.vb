@@ -536,9 +536,8 @@ Partial Module MediaTools
             ' therefore gives red and green above 255, which are held at the maximum, and blue at
             ' about 241. The result is a warm tint.
             Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_Old, "colorchannelmixer=.393:.769:.189:0:.349:.686:.168:0:.272:.543:.131")
-            ' ls and cs are the luma and chroma blur radii, both 1.8. lt and ct are the luma and
-            ' chroma thresholds, both -5.
-            Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_Blur, "smartblur=ls=1.8:lt=-5:cs=1.8:ct=-5")
+            ' A box blur of radius 2, applied once; the editor's Blur effect.
+            Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_Blur, "boxblur=2:1")
             ' The three numbers are the luma matrix width, the luma matrix height and the luma
             ' amount.
             Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_Sharpen, "unsharp=18:18:1.0")
@@ -554,6 +553,28 @@ Partial Module MediaTools
             Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_Rotate20, "rotate=20*PI/180")
             Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_Rotate45, "rotate=45*PI/180")
             Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_Rotate90, "rotate=90*PI/180")
+            ' The video editor's effects (FrmEditVideo stores the key). Each value is read both by
+            ' the preview's player (mplayer -vf) and by ffmpeg, so only filters the two write alike
+            ' are used: hue=<degrees>:<saturation>, boxblur, smartblur, noise, swapuv.
+            Dictionary_FilterValue.Add("Sepia", "hue=35:0.4")
+            Dictionary_FilterValue.Add("Underwater", "swapuv")
+            Dictionary_FilterValue.Add("Noise", "noise=20:20")
+            Dictionary_FilterValue.Add("Stamp", "hue=0:0,smartblur=5:-1:0")
+            Dictionary_FilterValue.Add("Cartoon", "smartblur=5:1:0,hue=0:3")
+            Dictionary_FilterValue.Add("MoonLight", "hue=-150:0.5")
+            Dictionary_FilterValue.Add("GrayScale", "hue=0:0")
+            Dictionary_FilterValue.Add("NightVision", "hue=120:0.6,noise=15:15")
+            Dictionary_FilterValue.Add("Invert", "hue=0:-1")
+            Dictionary_FilterValue.Add("Hue", "hue=180:1")
+            Dictionary_FilterValue.Add("Retro", "hue=15:0.6,noise=8:8")
+            Dictionary_FilterValue.Add("Antique", "hue=25:0.25")
+            Dictionary_FilterValue.Add("Sand", "hue=40:0.7")
+            Dictionary_FilterValue.Add("Fog", "boxblur=4:1,hue=0:0.5")
+            Dictionary_FilterValue.Add("Green", "hue=100:1.2")
+            Dictionary_FilterValue.Add("Blue", "hue=-100:1.2")
+            Dictionary_FilterValue.Add("Red", "hue=-40:1.5")
+            Dictionary_FilterValue.Add("Yellow", "hue=60:1.2")
+            Dictionary_FilterValue.Add("Orange", "hue=30:1.5")
         Catch ex As Exception
             ' A failure here leaves only the presets added before it. Names that come after the
             ' failing one are not offered.

@@ -91,8 +91,8 @@ Public Class PlayerControl
         Set(ByVal Value As Integer)
             ' The first command sends the old value negated as a relative step to undo it, and the
             ' second applies the new one. Old 20, new 50 sends -20, then 50.
-            SendCommand("brightness -1000 relative " & -CDbl(_Brightness.ToString))
-            SendCommand("brightness -1000 relative " & Value.ToString)
+            SendCommand("brightness " & -CDbl(_Brightness.ToString))
+            SendCommand("brightness " & Value.ToString)
             _Brightness = Value
         End Set
     End Property
@@ -103,8 +103,8 @@ Public Class PlayerControl
         End Get
         Set(ByVal Value As Integer)
             ' The old contrast is undone first by sending its negation.
-            SendCommand("contrast -1000 relative " & -CDbl(_Contrast.ToString))
-            SendCommand("contrast 1000 1 " & Value.ToString)
+            SendCommand("contrast " & -CDbl(_Contrast.ToString))
+            SendCommand("contrast " & Value.ToString)
             _Contrast = Value
         End Set
     End Property
@@ -115,8 +115,8 @@ Public Class PlayerControl
         End Get
         Set(ByVal Value As Integer)
             ' The old hue is undone first by sending its negation.
-            SendCommand("hue -1000 relative " & -CDbl(_Hue.ToString))
-            SendCommand("hue 1000 1 " & Value.ToString)
+            SendCommand("hue " & -CDbl(_Hue.ToString))
+            SendCommand("hue " & Value.ToString)
             _Hue = Value
         End Set
     End Property
@@ -127,8 +127,8 @@ Public Class PlayerControl
         End Get
         Set(ByVal Value As Integer)
             ' The old saturation is undone first by sending its negation.
-            SendCommand("saturation -1000 relative " & -CDbl(_Saturation.ToString))
-            SendCommand("saturation 1000 1 " & Value.ToString)
+            SendCommand("saturation " & -CDbl(_Saturation.ToString))
+            SendCommand("saturation " & Value.ToString)
             _Saturation = Value
         End Set
     End Property
@@ -140,8 +140,8 @@ Public Class PlayerControl
         Set(ByVal Value As Integer)
             ' The old gamma is undone first by sending its negation, then the new value is applied
             ' the same way.
-            SendCommand("gamma -1000 relative " & -CDbl(_Gamma.ToString))
-            SendCommand("gamma -1000 relative " & Value.ToString)
+            SendCommand("gamma " & -CDbl(_Gamma.ToString))
+            SendCommand("gamma " & Value.ToString)
             _Gamma = Value
         End Set
     End Property
@@ -282,7 +282,7 @@ Public Class PlayerControl
                 _AudioTrackFile = ""
                 Exit Property
             End If
-            _AudioTrackFile = """" & Value & ""
+            _AudioTrackFile = """" & Value & """"
         End Set
     End Property
     Private _NoAudioTrack As Boolean
@@ -802,11 +802,10 @@ Public Class PlayerControl
             ' Nothing, which VB compares equal to "".
             MediaTools.Dictionary_FilterValue.TryGetValue(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER), VideoFilter)
 
-            ' CBool throws on text that is not a Boolean value. The catch then makes Load return
-            ' False.
-            Deinterlace = CBool(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_DEINTERLACE))
+            ' The editor stores "1" or "0"; an unedited item has none ("N/A"), which reads as False.
+            Deinterlace = GetBoolean(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_DEINTERLACE))
 
-            Crop = MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_WIDTH) & ":" & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT) & ":" & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_LEFT) & "," & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_TOP)
+            Crop = Val(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_WIDTH)) & ":" & Val(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT)) & ":" & Val(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_LEFT)) & ":" & Val(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_TOP))
 
             AudioEqualizer = MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE)
 
@@ -927,7 +926,8 @@ Public Class PlayerControl
                 AudioDriverStr = " -ao " & AudioDriverStr
             End If
 
-            OutputStr = ""
+            ' The setters' commands reach the player on its standard input.
+            OutputStr = " -slave"
             ExtraArg = ""
             ' Volume is left out entirely when there is no audio track. Muting starts the player
             ' at volume 0.
@@ -956,7 +956,7 @@ Public Class PlayerControl
                 ExtraArg = ExtraArg & " -nosound"
             End If
             If Not NoAudioTrack Then
-                If SelectAudio <> "No Audio" Then
+                If SelectAudio <> "No Audio" And AudioTrack <> "" Then
                     ExtraArg = ExtraArg & " -audiofile " & AudioTrack
                 End If
             End If
@@ -1074,13 +1074,13 @@ Public Class PlayerControl
                     ' Otherwise each one is pushed only when it lies within -100..100.
                     If VideoFilter = "" Then
                         If Brightness <= 100 And Brightness >= -100 Then
-                            SendCommand("brightness 1000 1 " & Brightness.ToString)
+                            SendCommand("brightness " & Brightness.ToString)
                         End If
                         If Contrast <= 100 And Contrast >= -100 Then
-                            SendCommand("contrast 1000 1 " & Contrast.ToString)
+                            SendCommand("contrast " & Contrast.ToString)
                         End If
                         If Saturation <= 100 And Saturation >= -100 Then
-                            SendCommand("saturation 1000 1 " & Saturation.ToString)
+                            SendCommand("saturation " & Saturation.ToString)
                         End If
                     End If
                 Case MediaTools.M_MediaType.MediaType_AUDIO
