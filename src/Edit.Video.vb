@@ -146,7 +146,8 @@ Partial Public Class FrmEditVideo
 
                         TextBox_AudioFileName.Text = ""
 
-                        Player.AudioTrack = "1"
+                        ' No added audio file: the source's own track plays again.
+                        Player.AudioTrack = ""
                         Player.SelectAudio = "First"
 
                         Player.Refresh()
