@@ -91,8 +91,8 @@ Public Class PlayerControl
         Set(ByVal Value As Integer)
             ' The first command sends the old value negated as a relative step to undo it, and the
             ' second applies the new one. Old 20, new 50 sends -20, then 50.
-            SendCommand("brightness " & -CDbl(_Brightness.ToString))
-            SendCommand("brightness " & Value.ToString)
+            SendCommand("brightness " & -CDbl(_Brightness.ToString) & " 0")
+            SendCommand("brightness " & Value.ToString & " 0")
             _Brightness = Value
         End Set
     End Property
@@ -103,8 +103,8 @@ Public Class PlayerControl
         End Get
         Set(ByVal Value As Integer)
             ' The old contrast is undone first by sending its negation.
-            SendCommand("contrast " & -CDbl(_Contrast.ToString))
-            SendCommand("contrast " & Value.ToString)
+            SendCommand("contrast " & -CDbl(_Contrast.ToString) & " 0")
+            SendCommand("contrast " & Value.ToString & " 1")
             _Contrast = Value
         End Set
     End Property
@@ -115,8 +115,8 @@ Public Class PlayerControl
         End Get
         Set(ByVal Value As Integer)
             ' The old hue is undone first by sending its negation.
-            SendCommand("hue " & -CDbl(_Hue.ToString))
-            SendCommand("hue " & Value.ToString)
+            SendCommand("hue " & -CDbl(_Hue.ToString) & " 0")
+            SendCommand("hue " & Value.ToString & " 1")
             _Hue = Value
         End Set
     End Property
@@ -127,8 +127,8 @@ Public Class PlayerControl
         End Get
         Set(ByVal Value As Integer)
             ' The old saturation is undone first by sending its negation.
-            SendCommand("saturation " & -CDbl(_Saturation.ToString))
-            SendCommand("saturation " & Value.ToString)
+            SendCommand("saturation " & -CDbl(_Saturation.ToString) & " 0")
+            SendCommand("saturation " & Value.ToString & " 1")
             _Saturation = Value
         End Set
     End Property
@@ -140,8 +140,8 @@ Public Class PlayerControl
         Set(ByVal Value As Integer)
             ' The old gamma is undone first by sending its negation, then the new value is applied
             ' the same way.
-            SendCommand("gamma " & -CDbl(_Gamma.ToString))
-            SendCommand("gamma " & Value.ToString)
+            SendCommand("gamma " & -CDbl(_Gamma.ToString) & " 0")
+            SendCommand("gamma " & Value.ToString & " 0")
             _Gamma = Value
         End Set
     End Property
@@ -1074,13 +1074,13 @@ Public Class PlayerControl
                     ' Otherwise each one is pushed only when it lies within -100..100.
                     If VideoFilter = "" Then
                         If Brightness <= 100 And Brightness >= -100 Then
-                            SendCommand("brightness " & Brightness.ToString)
+                            SendCommand("brightness " & Brightness.ToString & " 1")
                         End If
                         If Contrast <= 100 And Contrast >= -100 Then
-                            SendCommand("contrast " & Contrast.ToString)
+                            SendCommand("contrast " & Contrast.ToString & " 1")
                         End If
                         If Saturation <= 100 And Saturation >= -100 Then
-                            SendCommand("saturation " & Saturation.ToString)
+                            SendCommand("saturation " & Saturation.ToString & " 1")
                         End If
                     End If
                 Case MediaTools.M_MediaType.MediaType_AUDIO
