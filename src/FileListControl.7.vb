@@ -13,7 +13,6 @@ Partial Public Class FileListControl
     Private Sub FilePanelTitle_Click(sender As Object, e As EventArgs)
         ' While the canvas is locked, handlers ignore user input.
         If CanvasIsLock = True Then Exit Sub
-        ' Every row control carries Ro_Index, and this late-bound access depends on that.
         ShowRenameBox(CInt(sender.Tag), True)
     End Sub
 
@@ -87,7 +86,7 @@ Partial Public Class FileListControl
 
     Private Sub FilePanelEditButton_Click(sender As Object, e As EventArgs)
         If CanvasIsLock = True Then Exit Sub
-        If Count() > 1 Then ShowRenameBox(-1, False)
+        ShowRenameBox(-1, False)
         RaiseEvent FileEdit_Click(sender, e)
     End Sub
     Private Sub FilePanelEditButton_MouseEnter(sender As Object, e As EventArgs)
