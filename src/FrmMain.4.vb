@@ -75,7 +75,8 @@ Partial Public Class FrmMain
         End Try
     End Sub
     Private Sub FileList_Edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' Set selected index
+        ' Set selected index. The row's Edit button is a Button, whose click (under Mono) brings
+        ' plain EventArgs.
         MainModule.FileList_SelectedItemIndex = sender.Tag
 
         Select Case MediaTools.GetMediaType(FileList.GetFileData(CInt(sender.Tag)))
