@@ -1,0 +1,291 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Job 14: the video editor (FrmEditVideo) opened from a row's Edit button, its controls, Apply
+''' storing the edits on the row, previous/next, and the equaliser presets.
+''' </summary>
+<Collection("Program")>
+Public Class EditorTests
+
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "editor-tests")
+
+    Private Shared Function MakeVideo(Name As String) As String
+        Directory.CreateDirectory(Folder)
+        Dim File As String = Path.Combine(Folder, Name)
+        If Not IO.File.Exists(File) Then
+            Process.Start(New ProcessStartInfo("ffmpeg", "-loglevel error -y -f lavfi -i testsrc=duration=20:size=640x480:rate=25 -f lavfi -i sine=duration=20 -shortest -pix_fmt yuv420p """ & File & """") With {.UseShellExecute = False}).WaitForExit()
+        End If
+        Return File
+    End Function
+
+    ''' <summary>
+    ''' An empty list, then one row per name, each holding its record in GetMediaInfo's format.
+    ''' </summary>
+    Private Shared Sub MakeRows(ParamArray Names() As String)
+        Dim Files As String() = Names.Select(AddressOf MakeVideo).ToArray
+        OnUi(Function()
+                 MainModule.FileList.RemoveAll()
+                 For Each File As String In Files
+                     Dim Record As String = Join({"Title: " & Path.GetFileName(File), "Media Path: " & File, "Opening '" & File, "Video: h264", "Width: 640", "Height: 480", "Duration:20", "Seekable: 1", "Audio: aac"}, vbCrLf)
+                     MainModule.FileList.Add(Path.GetFileName(File), "00:00:20|640x480|1 MB", ";", ";", "Track 1;", "0;", New Bitmap(16, 16), Record)
+                 Next
+                 Return True
+             End Function)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the row's Edit button and waits until the editor has loaded the row and plays it.
+    ''' </summary>
+    Private Shared Function OpenEditor(Row As Integer) As FrmEditVideo
+        OnUi(Function()
+                 CType(PrivateField(MainModule.FileList, "FilePanelEditButton")(Row), Button).PerformClick()
+                 Return True
+             End Function)
+        Dim Until As Date = Now.AddSeconds(30)
+        Do
+            Dim Form As FrmEditVideo = OnUi(Function() Application.OpenForms.OfType(Of FrmEditVideo).FirstOrDefault())
+            If Form IsNot Nothing AndAlso OnUi(Function() CBool(PrivateField(Form, "FormIsLoaded")) AndAlso Player(Form).Status = PlayerControl.PlayStatus.Playing) Then Return Form
+            Assert.True(Now < Until, "The editor did not open.")
+            Thread.Sleep(200)
+        Loop
+    End Function
+
+    Private Shared Sub CloseEditor(Form As FrmEditVideo, Optional ClearList As Boolean = True)
+        OnUi(Function()
+                 Form.Button_Cancel.PerformClick()
+                 Form.Dispose()
+                 If ClearList Then MainModule.FileList.RemoveAll()
+                 Return True
+             End Function)
+    End Sub
+
+    Private Shared Function Player(Form As FrmEditVideo) As PlayerControl
+        Return CType(PrivateField(Form, "Player"), PlayerControl)
+    End Function
+
+    ''' <summary>
+    ''' Raises a control's event as a user's key or mouse would (OnKeyDown, OnMouseUp...).
+    ''' </summary>
+    Private Shared Sub Raise(Target As Control, Method As String, Args As EventArgs)
+        Target.GetType.GetMethod(Method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, {Args})
+    End Sub
+
+    Private Shared Function Edit(Row As Integer, Key As MediaTools.MediaInfoType) As String
+        Return OnUi(Function() MediaTools.GetMediaInfo(MainModule.FileList.GetFileData(Row), Key))
+    End Function
+
+    ''' <summary>
+    ''' Waits for a modal dialog of the given type to show, then lets Answer run on it.
+    ''' </summary>
+    Private Shared Sub AnswerDialog(TypeName As String, Answer As Action(Of Form))
+        Dim Until As Date = Now.AddSeconds(20)
+        Do
+            Dim Dialog As Form = OnUi(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = TypeName AndAlso f.Visible))
+            If Dialog IsNot Nothing Then
+                OnUi(Function()
+                         Answer(Dialog)
+                         Return True
+                     End Function)
+                Return
+            End If
+            Assert.True(Now < Until, TypeName & " did not show.")
+            Thread.Sleep(200)
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub EditButton_OpensTheRow_AndApplyStoresTrimCropRotationEffectAndAudioOnIt()
+        MakeRows("one.mp4", "two.mp4")
+        Dim Form As FrmEditVideo = OpenEditor(1)
+        Try
+            Assert.Equal("two.mp4", OnUi(Function() Form.Text))
+            OnUi(Function()
+                     Form.UpDown_TrimStart.Value = 1
+                     Form.UpDown_TrimEnd.Value = 3
+                     Form.Button_TabAdjust.PerformClick()
+                     Form.Button_Crop.PerformClick()
+                     Raise(Form.UpDown_CropWidth, "OnKeyDown", New KeyEventArgs(Keys.D0))
+                     Form.UpDown_CropWidth.Value = 320
+                     Raise(Form.UpDown_CropWidth, "OnKeyUp", New KeyEventArgs(Keys.D0))
+                     Form.Button_Crop.PerformClick()
+                     Form.Button_Rotation3.PerformClick()
+                     Form.Button_TabEffect.PerformClick()
+                     CType(Form.FlowLayoutPanel_Effects.Controls(1), Button).PerformClick()
+                     Form.MyTrackBar_AdjustBrightness.Value = 30
+                     Form.Button_TabAudio.PerformClick()
+                     Form.TrackBar_EQ_0.Value = -4
+                     Form.Button_Audio_Mono.PerformClick()
+                     Return True
+                 End Function)
+            Dim Preview As String = OnUi(Function() Player(Form).GetParameters())
+            OnUi(Function()
+                     Form.Button_Apply.PerformClick()
+                     Return True
+                 End Function)
+
+            Assert.Contains("rotate=1,hue=35:0.4", Preview)
+            Assert.Equal("1", Edit(1, MediaTools.MediaInfoType.EDIT_TRIM_START))
+            Assert.Equal("2", Edit(1, MediaTools.MediaInfoType.EDIT_TRIM_DURATION))
+            Assert.InRange(CInt(Edit(1, MediaTools.MediaInfoType.EDIT_CROP_WIDTH)), 318, 322)
+            Assert.Equal("480", Edit(1, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT))
+            Assert.Equal("90", Edit(1, MediaTools.MediaInfoType.EDIT_ROTATION))
+            Assert.Equal("Sepia", Edit(1, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER))
+            Assert.Equal("30", Edit(1, MediaTools.MediaInfoType.EDIT_ADJUST_BRIGHTNESS))
+            Assert.Equal("-20", Edit(1, MediaTools.MediaInfoType.EDIT_AUDIO_VOLUME))
+            Assert.Equal("Mono", Edit(1, MediaTools.MediaInfoType.EDIT_AUDIO_CHANNELS))
+            Assert.Equal("N/A", Edit(0, MediaTools.MediaInfoType.EDIT_ROTATION))
+            Assert.True(OnUi(Function() CType(PrivateField(MainModule.FileList, "FilePanelEditedTag")(1), Control).Visible))
+        Finally
+            CloseEditor(Form)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Stored edits come back on the controls and in the preview, and an Apply writes them again
+    ''' unchanged: the editor's save, its read-back and the player use one format per setting.
+    ''' </summary>
+    <Fact>
+    Public Sub StoredEdits_ReadBackIntoTheControlsAndThePreview_AndSaveUnchanged()
+        MakeRows("one.mp4")
+        Dim Stored As New Dictionary(Of MediaTools.MediaInfoType, String) From {
+            {MediaTools.MediaInfoType.EDIT_TRIM_START, "2"}, {MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "5"},
+            {MediaTools.MediaInfoType.EDIT_CROP_WIDTH, "320"}, {MediaTools.MediaInfoType.EDIT_CROP_HEIGHT, "240"},
+            {MediaTools.MediaInfoType.EDIT_CROP_LEFT, "0"}, {MediaTools.MediaInfoType.EDIT_CROP_TOP, "0"},
+            {MediaTools.MediaInfoType.EDIT_ROTATION, "270"}, {MediaTools.MediaInfoType.EDIT_ASPECT_RATIO, "16:9"},
+            {MediaTools.MediaInfoType.EDIT_DEINTERLACE, "1"}, {MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "GrayScale"},
+            {MediaTools.MediaInfoType.EDIT_AUDIO_VOLUME, "-20"}, {MediaTools.MediaInfoType.EDIT_AUDIO_CHANNELS, "Extra Stereo"},
+            {MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, "1:2:3:4:5:6:7:8:9:10"}}
+        OnUi(Function()
+                 Dim Record As String = MainModule.FileList.GetFileData(0)
+                 For Each Pair In Stored
+                     Record = MediaTools.SetMediaInfo(Record, Pair.Key, Pair.Value)
+                 Next
+                 MainModule.FileList.SetFileData(0, Record)
+                 Return True
+             End Function)
+        Dim Form As FrmEditVideo = OpenEditor(0)
+        Try
+            Dim Shown = OnUi(Function() New With {
+                .Start = Form.UpDown_TrimStart.Value, .End_ = Form.UpDown_TrimEnd.Value,
+                .Rotation = Form.Button_Rotation3.Text, .Wide = Form.Button_Aspect169.BackColor = SkinColors.Color_ButtonSelected,
+                .Deinterlace = Form.Button_Deinterlace.BackColor = SkinColors.Color_ButtonSelected,
+                .Gray = Form.FlowLayoutPanel_Effects.Controls(7).BackColor = SkinColors.Color_Button_EffectSelected,
+                .Volume = Form.TrackBar_EQ_0.Value, .Extra = Form.Button_Audio_ExtraStereo.BackColor = SkinColors.Color_ButtonSelected,
+                .Band10 = Form.TrackBar_EQ_10.Value, .Fonts = Form.ComboBox_Subtitle_FontName.Items.Count, .SubtitleTab = Form.Button_TabSubtitle.Visible,
+                .Preview = Player(Form).GetParameters()})
+            Assert.Equal(2D, Shown.Start)
+            Assert.Equal(7D, Shown.End_)
+            Assert.Equal("270°", Shown.Rotation)
+            Assert.True(Shown.Wide)
+            Assert.True(Shown.Deinterlace)
+            Assert.True(Shown.Gray)
+            Assert.Equal(-4, Shown.Volume)
+            Assert.True(Shown.Extra)
+            Assert.Equal(10, Shown.Band10)
+            Assert.True(Shown.Fonts > 0 And Shown.SubtitleTab)
+            Assert.Contains("-vf crop=320:240:0:0,rotate=2,pp=fd,hue=0:0 ", Shown.Preview)
+
+            OnUi(Function()
+                     Form.Button_Apply.PerformClick()
+                     Return True
+                 End Function)
+            ' The crop passes through the preview's pixels, so its width may come back a pixel off.
+            For Each Pair In Stored.Where(Function(p) p.Key <> MediaTools.MediaInfoType.EDIT_CROP_WIDTH)
+                Assert.Equal(Pair.Value, Edit(0, Pair.Key))
+            Next
+            Assert.InRange(CInt(Edit(0, MediaTools.MediaInfoType.EDIT_CROP_WIDTH)), 318, 322)
+        Finally
+            CloseEditor(Form)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EqualiserPresets_ShippedListWithCustomFirst_AddAndRemoveAUserPreset()
+        Dim UserFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), Application.CompanyName, Application.ProductName, "Preset", "eq_user_preset.xml")
+        MakeRows("one.mp4")
+        Dim Form As FrmEditVideo = OpenEditor(0)
+        Try
+            Dim Shipped = OnUi(Function()
+                                   Form.Button_TabAudio.PerformClick()
+                                   Form.ComboBox_EQ_Preset.SelectedIndex = 0
+                                   Dim Custom = New With {.Name = Form.ComboBox_EQ_Preset.Text, .CanRemove = Form.Button_RemoveEQPreset.Enabled}
+                                   Form.ComboBox_EQ_Preset.SelectedIndex = Form.ComboBox_EQ_Preset.FindStringExact("Rock")
+                                   Return New With {Custom.Name, Custom.CanRemove, .RockBand1 = Form.TrackBar_EQ_1.Value}
+                               End Function)
+            Assert.Equal("Custom", Shipped.Name)
+            Assert.False(Shipped.CanRemove)
+            Assert.Equal(5, Shipped.RockBand1)
+
+            OnUi(Function()
+                     Form.TrackBar_EQ_2.Value = 7
+                     Form.BeginInvoke(New Action(AddressOf Form.Button_AddEQPreset.PerformClick))
+                     Return True
+                 End Function)
+            AnswerDialog("frmNewPreset", Sub(Dialog)
+                                             CType(Dialog, frmNewPreset).TextBox_Name.Text = "My test preset"
+                                             CType(Dialog, frmNewPreset).Button_OK.PerformClick()
+                                         End Sub)
+            Thread.Sleep(500)
+            Dim Saved As String = File.ReadAllText(UserFile)
+            Assert.Contains("<Name>My test preset</Name>", Saved)
+            Assert.Contains("<_x0032_>7</_x0032_>", Saved)
+            Assert.Equal("My test preset", OnUi(Function() Form.ComboBox_EQ_Preset.Text))
+
+            ' A new editor lists the user's preset again, and Remove deletes it from the file.
+            CloseEditor(Form, False)
+            Form = OpenEditor(0)
+            OnUi(Function()
+                     Form.Button_TabAudio.PerformClick()
+                     Form.ComboBox_EQ_Preset.SelectedIndex = Form.ComboBox_EQ_Preset.FindStringExact("My test preset")
+                     Return True
+                 End Function)
+            Assert.Equal(7, OnUi(Function() Form.TrackBar_EQ_2.Value))
+            OnUi(Function()
+                     Form.BeginInvoke(New Action(AddressOf Form.Button_RemoveEQPreset.PerformClick))
+                     Return True
+                 End Function)
+            AnswerDialog("MessageBoxForm", Sub(Dialog) Dialog.DialogResult = DialogResult.Yes)
+            Thread.Sleep(500)
+            Assert.DoesNotContain("My test preset", File.ReadAllText(UserFile))
+            Assert.Equal(-1, OnUi(Function() Form.ComboBox_EQ_Preset.FindStringExact("My test preset")))
+        Finally
+            CloseEditor(Form)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PlayerButtons_PreviousNextKeepEachRowsEdits_AndTheSeekTimerRunsOnlyWhileDragging()
+        MakeRows("one.mp4", "two.mp4")
+        Dim Form As FrmEditVideo = OpenEditor(1)
+        Try
+            Dim Seek = OnUi(Function()
+                                Raise(Form.TrackBar_Play, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                                Dim WhileDragging As Boolean = Form.Timer_SetPos.Enabled
+                                Raise(Form.TrackBar_Play, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                                Return New With {WhileDragging, .After = Form.Timer_SetPos.Enabled}
+                            End Function)
+            Assert.True(Seek.WhileDragging)
+            Assert.False(Seek.After)
+
+            OnUi(Function()
+                     Form.Button_TabAdjust.PerformClick()
+                     Form.Button_Rotation1.PerformClick()
+                     Form.Button_Backward.PerformClick()
+                     Return True
+                 End Function)
+            Assert.Equal("one.mp4", OnUi(Function() Form.Text))
+            Assert.Equal("Mirror", Edit(1, MediaTools.MediaInfoType.EDIT_ROTATION))
+            Assert.True(OnUi(Function() Form.Button_Rotation1.BackColor = SkinColors.Color_Button))
+            OnUi(Function()
+                     Form.Button_Forward.PerformClick()
+                     Return True
+                 End Function)
+            Assert.Equal("two.mp4", OnUi(Function() Form.Text))
+            Assert.True(OnUi(Function() Form.Button_Rotation1.BackColor = SkinColors.Color_ButtonSelected))
+        Finally
+            CloseEditor(Form)
+        End Try
+    End Sub
+
+End Class
