@@ -31,15 +31,15 @@ Partial Public Class ConverterControl
             builder.VolumeIdentifier = VolumeID
 
             ' All directories are added before any file, so every file's parent folder already
-            ' exists in the image.
+            ' exists in the image. Paths in the image are separated by "".
             For Each Folder As String In Directory.GetDirectories(InputPath, "*", SearchOption.AllDirectories)
-                builder.AddDirectory(Folder.Substring(InputPath.Length + 1))
+                builder.AddDirectory(Folder.Substring(InputPath.Length + 1).Replace(Path.DirectorySeparatorChar, "\"c))
             Next
             ' Each file is stored under its path relative to InputPath and read from its full path
             ' on disk.
             For Each File As String In Directory.GetFiles(InputPath, "*.*", SearchOption.AllDirectories)
                 LogsForm_Add(File.Substring(InputPath.Length + 1), LogsSection.ErrorMsg)
-                builder.AddFile(File.Substring(InputPath.Length + 1), File)
+                builder.AddFile(File.Substring(InputPath.Length + 1).Replace(Path.DirectorySeparatorChar, "\"c), File)
             Next
 
             builder.UseJoliet = True
@@ -91,36 +91,36 @@ Partial Public Class ConverterControl
     End Function
 
     ''' <summary>
-    ''' Returns an empty string once the process has been started, or a user-facing message on
-    ''' failure.
+    ''' Writes the muxer's meta file, bluray.muxing.txt in TempFolder, naming the streams Start wrote (Video0-<ext> to
+    ''' Video<n>-<ext>, played one after the other), and runs the muxer with it to make the Blu-ray folder in
+    ''' DestinationPath. Returns an empty string on success, or a user-facing message on failure.
     ''' </summary>
     Public Function CreateBlurayMuxing(ByVal DestinationPath As String) As String
         Try
-            Dim TempMuxingFile As String = Path.Combine(TempFolder, "MakeBluray-" + UCase(MakeRandomeName(8)) + ".bat")
+            Dim TempMuxingFile As String = Path.Combine(TempFolder, "bluray.muxing.txt")
             If My.Computer.FileSystem.DirectoryExists(TempFolder) = False Then My.Computer.FileSystem.CreateDirectory(TempFolder)
 
-            Dim MuxingText As String = "@echo off§chcp 65001"
+            Dim MuxingText As String = "MUXOPT --no-pcr-on-video-pid --new-audio-pes --blu-ray --vbr --vbv-len=500"
 
-            ' The batch file is written as ASCII and overwrites any earlier file of the same name.
-            Dim Write2File As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(TempMuxingFile, False, System.Text.Encoding.ASCII)
+            ' The meta file is written as UTF-8 and overwrites any earlier file of the same name.
+            Dim Write2File As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(TempMuxingFile, False, System.Text.Encoding.UTF8)
             Dim BlurayMuxingTXT As String = ""
 
-            ' The "-c utf8 -m" options are added only when the muxing list already exists in
-            ' TempFolder.
-            If My.Computer.FileSystem.FileExists(Path.Combine(TempFolder, "bluray.muxing.txt")) Then
-                BlurayMuxingTXT = "-c utf8 -m """ + Path.Combine(TempFolder, "bluray.muxing.txt") + """"
-            Else
-                BlurayMuxingTXT = """" + Path.Combine(TempFolder, "bluray.muxing.txt") + """"
-            End If
+            Dim VideoExtention As String = LCase(MediaTools.GetFormatInfo(_Output_Format, "VideoExtention"))
+            For i As Integer = 0 To _Bluray_MovieCount
+                If BlurayMuxingTXT <> "" Then BlurayMuxingTXT = BlurayMuxingTXT + "+"
+                BlurayMuxingTXT = BlurayMuxingTXT + """" + Path.Combine(TempFolder, "Video" + i.ToString + "-" + VideoExtention) + """"
+            Next
 
-            MuxingText = MuxingText + "§@" + BlurayMuxingTXT + "§@" + BlurayMuxingTXT + "§"
+            MuxingText = MuxingText + vbCrLf + "V_MPEG4/ISO/AVC, " + BlurayMuxingTXT + ", track=1" + vbCrLf + "A_AC3, " + BlurayMuxingTXT + ", track=2" + vbCrLf
             Write2File.Write(MuxingText)
             Write2File.Close()
 
-            Run_PS2(BlurayMux.ToString(), " " + Chr(34) + TempMuxingFile + Chr(34) + " " + """" + DestinationPath + """" + " ", ProcessReadLineMethod.ReadLine, False, False)
+            Run_PS2(BlurayMux.ToString(), Chr(34) + TempMuxingFile + Chr(34) + " " + """" + DestinationPath + """", ProcessReadLineMethod.ReadLine, False, False)
+            If PS2.ExitCode <> 0 Then Return My.Resources.GlobalString.ConverterControl_CreateBlurayMuxing_CannotCreateBluRayDisc + vbCrLf + DestinationPath
             Return ""
         Catch ex As Exception
-            LogsForm_Add(ex.Message + "" + ex.Message, LogsSection.ErrorMsg)
+            LogsForm_Add(ex.Message + " (CreateBlurayMuxing) " + DestinationPath, LogsSection.ErrorMsg)
             Return My.Resources.GlobalString.ConverterControl_CreateBlurayMuxing_CannotCreateBluRayDisc + vbCrLf + ex.Message
         End Try
     End Function

@@ -189,7 +189,7 @@ Partial Public Class FileListControl
     End Function
     Public Function GetScreenShot(ByVal RowIndex As Integer) As Image
         Try
-            GetScreenShot = FilePanelScreenShot(RowIndex).Image
+            GetScreenShot = FilePanelScreenShot(RowIndex).BackgroundImage
         Catch ex As Exception
             LogsForm_Add(ex.Message & " >> GetThumb Error At Row (" & RowIndex & "), Count=" & Count.ToString & ")", LogsSection.ErrorMsg)
             GetScreenShot = Nothing

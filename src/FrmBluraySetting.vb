@@ -86,7 +86,7 @@ Partial Public Class FrmBluraySetting
 
                 Button_Burn.BackColor = SkinColors.Color_ButtonDisable
 
-                SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_OUTPUT_TYPE, "Disc")
+                SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_OUTPUT_TYPE, "Folder")
 
             Else
 
@@ -117,7 +117,7 @@ Partial Public Class FrmBluraySetting
 
                     Button_Burn.BackColor = SkinColors.Color_ButtonDisable
 
-                    SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_OUTPUT_TYPE, "Disc")
+                    SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_OUTPUT_TYPE, "Folder")
 
                 End If
 
@@ -138,7 +138,7 @@ Partial Public Class FrmBluraySetting
 
                 ComboBox_Recorder.Visible = True
 
-            ElseIf BlurayType = "File" Then
+            ElseIf BlurayType = "ISO" Then
 
                 Button_ISO.BackColor = SkinColors.Color_ButtonSelected
                 Final_BlurayOutputType = BlurayOutputType.ISO_FILE
@@ -151,10 +151,10 @@ Partial Public Class FrmBluraySetting
             End If
 
             ComboBox_BluraySize.Items.Clear()
-            ComboBox_BluraySize.Items.Add(My.Resources.GlobalString.FrmBluraySetting_FrmBluraySetting_Activated_StandardBD25GB)
-            ComboBox_BluraySize.Items.Add(My.Resources.GlobalString.FrmBluraySetting_FrmBluraySetting_Activated_DoubleLayerBD50GB)
+            ComboBox_BluraySize.Items.Add(My.Resources.GlobalString.FrmBluraySetting_FrmBluraySetting_Activated_StandardBD25GB & "")
+            ComboBox_BluraySize.Items.Add(My.Resources.GlobalString.FrmBluraySetting_FrmBluraySetting_Activated_DoubleLayerBD50GB & "")
 
-            If MediaTools.GetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_DISC_SIZE) = "25GB" Then
+            If MediaTools.GetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_DISC_SIZE) = "50GB" Then
                 ComboBox_BluraySize.SelectedIndex = 1
             Else
                 ComboBox_BluraySize.SelectedIndex = 0
@@ -224,7 +224,7 @@ Partial Public Class FrmBluraySetting
 
             'release all the com object that hold the drive lock
             For Each deviceRecorder In ComboBox_Recorder.Items
-                If Not deviceRecorder Is Nothing Then
+                If Not deviceRecorder Is Nothing AndAlso Marshal.IsComObject(deviceRecorder) Then
                     Marshal.ReleaseComObject(deviceRecorder)
                 End If
             Next
@@ -308,7 +308,7 @@ Partial Public Class FrmBluraySetting
 
             Finally
 
-                If Not deviceFormatData Is Nothing Then
+                If Not deviceFormatData Is Nothing AndAlso Marshal.IsComObject(deviceFormatData) Then
                     ' A new format object is made on each selection change, so it is released here
                     ' whether or not the check threw.
                     Marshal.ReleaseComObject(deviceFormatData)
@@ -418,11 +418,19 @@ Partial Public Class FrmBluraySetting
             My.Settings.History_SaveVideoFolder = TextBox_OutputPath.Text
 
             'INFO
-            'Bluray_Disc_Name,
-            'Bluray_Output_Type (Create ISO File, Create Bluray Folder, Burn Bluray)
-            'Bluray_Disc_Size ( 25GB(SINGLE LAYER), 50GB(DOUBLE LAYER BLURAY ) 
+            'BluRay Title,
+            'BluRay Output Type (ISO: Create ISO File, Folder: Create Bluray Folder, Disc: Burn Bluray)
+            'BluRay Disc Size ( 25GB(SINGLE LAYER), 50GB(DOUBLE LAYER BLURAY ) 
+            'BluRay Drive Name (the recorder's volume path)
 
-            SettingValues = "Bluray_Disc_Name=" + TextBox_BlurayTitle.Text + "|Bluray_Output_Type=" + Final_BlurayOutputType.ToString + "|Bluray_Disc_Size=" + Final_BluraySize.ToString + "|Recorder_Device=" + Microsoft.VisualBasic.Left(ComboBox_Recorder.Text, 2) + "|"
+            Dim OutputType As String = If(Final_BlurayOutputType = BlurayOutputType.BURN, MediaTools.BluRay, If(Final_BlurayOutputType = BlurayOutputType.ISO_FILE, "ISO", "Folder"))
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_FORMAT_TYPE, MediaTools.OutputFormat_BluRay)
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_TITLE, TextBox_BlurayTitle.Text)
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_OUTPUT_TYPE, OutputType)
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_DISC_SIZE, (Final_BluraySize / 1000).ToString & "GB")
+            If ComboBox_Recorder.SelectedItem IsNot Nothing Then
+                SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_DRIVE_NAME, CStr(CType(ComboBox_Recorder.SelectedItem, IMAPI2.Interop.IDiscRecorder2).VolumePathNames(0)))
+            End If
 
             ' OK tells the caller that SettingValues now holds the choices.
             DialogResult = Windows.Forms.DialogResult.OK

@@ -77,6 +77,7 @@ Partial Public Class FrmMain
             AllowToAddFile = True
             Timer_RowPulse.Enabled = False
             Form_ElementsStatus()
+            If Not CreateDiscOutput() Then Exit Sub
             FinalAction("")
         Catch ex As Exception
             MainModule.LogsForm_Add(ex.Message & " (Converter_Completed)", MainModule.LogsSection.ErrorMsg)

@@ -49,7 +49,7 @@ Partial Class FrmSelectDiscType
         Me.Button_Bluray.Name = "Button_Bluray"
         Me.Button_Bluray.Size = New System.Drawing.Size(161, 159)
         Me.Button_Bluray.TabIndex = 1
-        Me.Button_Bluray.Tag = "BLURAY"
+        Me.Button_Bluray.Tag = "BRD"
         Me.Button_Bluray.UseVisualStyleBackColor = True
         '
         'FrmSelectDiscType

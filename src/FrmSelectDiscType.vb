@@ -5,7 +5,7 @@ Public Class FrmSelectDiscType
     Public selectedDiscType As String = ""
 
     Private Sub Button_DVD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_DVD.Click, Button_Bluray.Click
-        ' Serves both buttons; the Tag supplies "DVD" or "BLURAY".
+        ' Serves both buttons; the Tag supplies "DVD" or "BRD", the names the caller tells them by.
         selectedDiscType = CStr(sender.Tag)
         DialogResult = Windows.Forms.DialogResult.OK
         Close()

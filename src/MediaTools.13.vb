@@ -11,93 +11,71 @@ Partial Module MediaTools
 #Region "These Codes require .net Framework 4.5"
 
     ''' <summary>
-    ''' Fields are separated by "*". With PRESET_TITLE and "B", "PRESET_ID:3*PRESET_TITLE:A" becomes
-    ''' "PRESET_ID:3*PRESET_TITLE:B". If no field has the key, the same fields are joined back
-    ''' unchanged.
+    ''' Sets a field in GetPresetInfo's format: one CRLF line, the field's key followed by its value. With
+    ''' PRESET_DVD_TITLE and "B", the line "DVD TitleA" becomes "DVD TitleB"; a field that has no line yet gets one
+    ''' at the end.
     ''' </summary>
     Public Function SetPresetInfo(PresetData As String, InfType As PresetValue, NewValue As String) As String
 
         Try
-            Dim PresetArr() As String = Split(PresetData, "*")
+            Dim PresetArr() As String = Split(PresetData, vbNewLine)
             Dim i As Integer = 0
             ' This names the same array as PresetArr, so writes through PresetArr are seen here.
             Dim PresetArrAR As String() = PresetArr
+            Dim Key As String = ""
+            Dim Found As Boolean = False
+
+            Select Case InfType
+                Case PresetValue.PRESET_ID : Key = "ID"
+                Case PresetValue.PRESET_DEVICE_TYPE : Key = "Device Type"
+                Case PresetValue.PRESET_FORMAT_TYPE : Key = "Format Type"
+                Case PresetValue.PRESET_FORMAT : Key = "Format"
+                Case PresetValue.PRESET_MAKER : Key = "Maker:"
+                Case PresetValue.PRESET_TITLE : Key = "Title:"
+                Case PresetValue.PRESET_IMAGE : Key = "Image:"
+                Case PresetValue.PRESET_REMOVABLE : Key = "Removable:"
+                Case PresetValue.PRESET_EDITABLE : Key = "Editable:"
+                Case PresetValue.PRESET_FAVORITE : Key = "Favorite:"
+                Case PresetValue.PRESET_VIDEO_WIDTH : Key = "Video Width"
+                Case PresetValue.PRESET_VIDEO_HEIGHT : Key = "Video Height"
+                Case PresetValue.PRESET_VIDEO_FPS : Key = "Video FPS"
+                Case PresetValue.PRESET_VIDEO_CODEC : Key = "Video Codec"
+                Case PresetValue.PRESET_VIDEO_BITRATE : Key = "Video Bitrate"
+                Case PresetValue.PRESET_VIDEO_ASPECT : Key = "Video Aspect"
+                Case PresetValue.PRESET_AUDIO_CODEC : Key = "Audio Codec"
+                Case PresetValue.PRESET_AUDIO_CHANNELS : Key = "Audio Channels"
+                Case PresetValue.PRESET_AUDIO_SAMPLE_RATE : Key = "Audio Sample Rate"
+                Case PresetValue.PRESET_AUDIO_BITRATE : Key = "Audio Bitrate"
+                Case PresetValue.PRESET_AUDIO_BITSIZE : Key = "Audio Bitsize"
+                Case PresetValue.PRESET_DVD_TITLE : Key = "DVD Title"
+                Case PresetValue.PRESET_DVD_OUTPUT_TYPE : Key = "DVD Output Type"
+                Case PresetValue.PRESET_DVD_QUALITY : Key = "DVD Quality"
+                Case PresetValue.PRESET_DVD_DISC_SIZE : Key = "DVD Disc Size"
+                Case PresetValue.PRESET_DVD_DRIVE_NAME : Key = "DVD Drive Name"
+                Case PresetValue.PRESET_BLURAY_TITLE : Key = "BluRay Title"
+                Case PresetValue.PRESET_BLURAY_OUTPUT_TYPE : Key = "BluRay Output Type"
+                Case PresetValue.PRESET_BLURAY_DISC_SIZE : Key = "BluRay Disc Size"
+                Case PresetValue.PRESET_BLURAY_DRIVE_NAME : Key = "BluRay Drive Name"
+            End Select
 
             While (True)
                 If (i >= PresetArrAR.Length) Then
                     Exit While
                 Else
                     Dim CurVal As String = PresetArrAR(i)
-                    Select Case InfType
-                        Case PresetValue.PRESET_ID
-                            ' Contains matches the key anywhere in a field, so a field whose value
-                            ' holds another key's text would also be overwritten. Each matching
-                            ' field is replaced.
-                            If CurVal.Contains("PRESET_ID:") Then PresetArr(i) = "PRESET_ID:" & NewValue
-                        Case PresetValue.PRESET_DEVICE_TYPE
-                            If CurVal.Contains("PRESET_DEVICE_TYPE:") Then PresetArr(i) = "PRESET_DEVICE_TYPE:" & NewValue
-                        Case PresetValue.PRESET_FORMAT_TYPE
-                            If CurVal.Contains("PRESET_FORMAT_TYPE:") Then PresetArr(i) = "PRESET_FORMAT_TYPE:" & NewValue
-                        Case PresetValue.PRESET_FORMAT
-                            If CurVal.Contains("PRESET_FORMAT:") Then PresetArr(i) = "PRESET_FORMAT:" & NewValue
-                        Case PresetValue.PRESET_MAKER
-                            If CurVal.Contains("PRESET_MAKER:") Then PresetArr(i) = "PRESET_MAKER:" & NewValue
-                        Case PresetValue.PRESET_TITLE
-                            If CurVal.Contains("PRESET_TITLE:") Then PresetArr(i) = "PRESET_TITLE:" & NewValue
-                        Case PresetValue.PRESET_IMAGE
-                            If CurVal.Contains("PRESET_IMAGE:") Then PresetArr(i) = "PRESET_IMAGE:" & NewValue
-                        Case PresetValue.PRESET_REMOVABLE
-                            If CurVal.Contains("PRESET_REMOVABLE:") Then PresetArr(i) = "PRESET_REMOVABLE:" & NewValue
-                        Case PresetValue.PRESET_EDITABLE
-                            If CurVal.Contains("PRESET_EDITABLE:") Then PresetArr(i) = "PRESET_EDITABLE:" & NewValue
-                        Case PresetValue.PRESET_FAVORITE
-                            If CurVal.Contains("PRESET_FAVORITE:") Then PresetArr(i) = "PRESET_FAVORITE:" & NewValue
-                        Case PresetValue.PRESET_VIDEO_WIDTH
-                            If CurVal.Contains("PRESET_VIDEO_WIDTH:") Then PresetArr(i) = "PRESET_VIDEO_WIDTH:" & NewValue
-                        Case PresetValue.PRESET_VIDEO_HEIGHT
-                            If CurVal.Contains("PRESET_VIDEO_HEIGHT:") Then PresetArr(i) = "PRESET_VIDEO_HEIGHT:" & NewValue
-                        Case PresetValue.PRESET_VIDEO_FPS
-                            If CurVal.Contains("PRESET_VIDEO_FPS:") Then PresetArr(i) = "PRESET_VIDEO_FPS:" & NewValue
-                        Case PresetValue.PRESET_VIDEO_CODEC
-                            If CurVal.Contains("PRESET_VIDEO_CODEC:") Then PresetArr(i) = "PRESET_VIDEO_CODEC:" & NewValue
-                        Case PresetValue.PRESET_VIDEO_BITRATE
-                            If CurVal.Contains("PRESET_VIDEO_BITRATE:") Then PresetArr(i) = "PRESET_VIDEO_BITRATE:" & NewValue
-                        Case PresetValue.PRESET_VIDEO_ASPECT
-                            If CurVal.Contains("PRESET_VIDEO_ASPECT:") Then PresetArr(i) = "PRESET_VIDEO_ASPECT:" & NewValue
-                        Case PresetValue.PRESET_AUDIO_CODEC
-                            If CurVal.Contains("PRESET_AUDIO_CODEC:") Then PresetArr(i) = "PRESET_AUDIO_CODEC:" & NewValue
-                        Case PresetValue.PRESET_AUDIO_CHANNELS
-                            If CurVal.Contains("PRESET_AUDIO_CHANNELS:") Then PresetArr(i) = "PRESET_AUDIO_CHANNELS:" & NewValue
-                        Case PresetValue.PRESET_AUDIO_SAMPLE_RATE
-                            If CurVal.Contains("PRESET_AUDIO_SAMPLE_RATE:") Then PresetArr(i) = "PRESET_AUDIO_SAMPLE_RATE:" & NewValue
-                        Case PresetValue.PRESET_AUDIO_BITRATE
-                            If CurVal.Contains("PRESET_AUDIO_BITRATE:") Then PresetArr(i) = "PRESET_AUDIO_BITRATE:" & NewValue
-                        Case PresetValue.PRESET_AUDIO_BITSIZE
-                            If CurVal.Contains("PRESET_AUDIO_BITSIZE:") Then PresetArr(i) = "PRESET_AUDIO_BITSIZE:" & NewValue
-                        Case PresetValue.PRESET_DVD_TITLE
-                            If CurVal.Contains("PRESET_DVD_TITLE:") Then PresetArr(i) = "PRESET_DVD_TITLE:" & NewValue
-                        Case PresetValue.PRESET_DVD_OUTPUT_TYPE
-                            If CurVal.Contains("PRESET_DVD_OUTPUT_TYPE:") Then PresetArr(i) = "PRESET_DVD_OUTPUT_TYPE:" & NewValue
-                        Case PresetValue.PRESET_DVD_QUALITY
-                            If CurVal.Contains("PRESET_DVD_QUALITY:") Then PresetArr(i) = "PRESET_DVD_QUALITY:" & NewValue
-                        Case PresetValue.PRESET_DVD_DISC_SIZE
-                            If CurVal.Contains("PRESET_DVD_DISC_SIZE:") Then PresetArr(i) = "PRESET_DVD_DISC_SIZE:" & NewValue
-                        Case PresetValue.PRESET_DVD_DRIVE_NAME
-                            If CurVal.Contains("PRESET_DVD_DRIVE_NAME:") Then PresetArr(i) = "PRESET_DVD_DRIVE_NAME:" & NewValue
-                        Case PresetValue.PRESET_BLURAY_TITLE
-                            If CurVal.Contains("PRESET_BLURAY_TITLE:") Then PresetArr(i) = "PRESET_BLURAY_TITLE:" & NewValue
-                        Case PresetValue.PRESET_BLURAY_OUTPUT_TYPE
-                            If CurVal.Contains("PRESET_BLURAY_OUTPUT_TYPE:") Then PresetArr(i) = "PRESET_BLURAY_OUTPUT_TYPE:" & NewValue
-                        Case PresetValue.PRESET_BLURAY_DISC_SIZE
-                            If CurVal.Contains("PRESET_BLURAY_DISC_SIZE:") Then PresetArr(i) = "PRESET_BLURAY_DISC_SIZE:" & NewValue
-                        Case PresetValue.PRESET_BLURAY_DRIVE_NAME
-                            If CurVal.Contains("PRESET_BLURAY_DRIVE_NAME:") Then PresetArr(i) = "PRESET_BLURAY_DRIVE_NAME:" & NewValue
-                    End Select
+                    ' Every line starting with the key is replaced; "Format" leaves the "Format Type" lines alone.
+                    If CurVal.StartsWith(Key) And Not (Key = "Format" And CurVal.StartsWith("Format Type")) Then
+                        PresetArr(i) = Key & NewValue
+                        Found = True
+                    End If
                 End If
                 i += 1
             End While
 
-            Return String.Join("*", PresetArr)
+            If Not Found Then
+                Return If(PresetData = "", "", PresetData & vbNewLine) & Key & NewValue
+            End If
+            Return String.Join(vbNewLine, PresetArr)
         Catch ex As Exception
             MainModule.LogsForm_Add(ex.Message & vbNewLine & "Preset Data : " & PresetData & vbNewLine & "InfType : " & CInt(InfType) & vbNewLine & "NewValue : " & NewValue & vbNewLine, LogsSection.ErrorMsg)
             ' On any failure the input is returned as given, so callers always get usable preset
@@ -120,12 +98,11 @@ Partial Module MediaTools
                     Exit While
                 Else
                     Dim CurrentLine As String = MenuLines(I)
-                    ' Every matching line is read and the last one wins, and the tag matches
-                    ' anywhere in a line, not only at its start.
-                    If (CurrentLine.Contains(TagName.Trim & ":")) Then
-                        ' Replace removes every copy of "Tag:" in the line and keeps any text
-                        ' before it, so "x Title:Main" gives "x Main". The value itself is not
-                        ' trimmed.
+                    ' Every matching line is read and the last one wins. The tag must start the
+                    ' line, so "Button_Text" does not match "Has_Button_Text:".
+                    If (CurrentLine.StartsWith(TagName.Trim & ":")) Then
+                        ' Replace removes every copy of "Tag:" in the line. The value itself is
+                        ' not trimmed.
                         ReturnedVal = CurrentLine.Replace(TagName.Trim & ":", "")
                     End If
                 End If
@@ -156,9 +133,9 @@ Partial Module MediaTools
                 If (I >= MenuLinesAR.Length) Then
                     Exit While
                 Else
-                    ' Every line containing "Tag:" is rewritten, not only the first. If no line
+                    ' Every line starting with "Tag:" is rewritten, not only the first. If no line
                     ' matches, no line is added and the text comes back unchanged.
-                    If MenuLinesAR(I).Contains(TagName.Trim & ":") Then
+                    If MenuLinesAR(I).StartsWith(TagName.Trim & ":") Then
                         ' The whole line becomes "Tag:NewValue", which drops any other text on
                         ' that line.
                         MenuLines(I) = TagName.Trim & ":" & NewValue

@@ -1,7 +1,7 @@
 Partial Public Class frmDVDSelectMenu
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmDVDSelectMenu_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FrmDVDSelectMenu_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         SkinColors.SkinColor_Update(Me)
 
         Me.Button_BackgroundBrowse.FlatAppearance.BorderSize = 0
@@ -21,7 +21,7 @@ Partial Public Class frmDVDSelectMenu
         Me.TextBox_Music.Text = My.Resources.GlobalString.frmDVDSelectMenu_frmDVDSelectMenu_Load_AddBackgroundMusic
     End Sub
 
-    Private Sub FrmDVDSelectMenu_Activated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FrmDVDSelectMenu_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
         ' Activated fires every time the form regains focus, so setup is guarded to run just on
         ' the first activation.
         If Me.FormIsLoaded = False Then
@@ -71,8 +71,8 @@ Partial Public Class frmDVDSelectMenu
             Me.Button_VideoTitleColor.Image = My.Resources.Resources.dvd_menu_color
 
             ' Runs after all thumbnails exist. "NOMENU2" is passed as the fallback for when the
-            ' source carries no MenuTemplate tag.
-            Me.SelectDVDMenuThumbnail(MediaTools.GetDVDMenuDesignTag(Me.Current_TemplateSource, My.Resources.ResourceDVDTag.MenuTemplate, "NOMENU2"), False)
+            ' source carries no MenuTemplate tag; with no source held yet the template is read.
+            Me.SelectDVDMenuThumbnail(MediaTools.GetDVDMenuDesignTag(Me.Current_TemplateSource, My.Resources.ResourceDVDTag.MenuTemplate, "NOMENU2"), Me.Current_TemplateSource = "")
 
             If MainModule.AdminMode Then
                 Me.Panel_CreateMenu.Visible = True
@@ -87,7 +87,7 @@ Partial Public Class frmDVDSelectMenu
         End If
     End Sub
 
-    Private Sub FrmDVDSelectMenu_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+    Private Sub FrmDVDSelectMenu_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         ' Memory is collected only when the user closes the form, not when it closes for other
         ' reasons.
         If e.CloseReason = CloseReason.UserClosing Then
@@ -95,19 +95,19 @@ Partial Public Class frmDVDSelectMenu
         End If
     End Sub
 
-    Private Sub FrmDVDSelectMenu_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+    Private Sub FrmDVDSelectMenu_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         Me.Panel_Main.Controls.Clear()
         Me.FlowLayoutPanel1.Controls.Clear()
     End Sub
 
-    Private Sub FrmDVDSelectMenu_KeyDown(ByVal sender As Object, ByVal e As Windows.Forms.KeyEventArgs)
+    Private Sub FrmDVDSelectMenu_KeyDown(ByVal sender As Object, ByVal e As Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Closing a modal form this way returns Cancel, so nothing is written back to MainModule.
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub Button_OK_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button_OK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_OK.Click, Button_Create.Click
         ' One handler serves three buttons, told apart by their Tag: "OK", "Create" and
         ' "Screenshot". sender is late-bound Object, so Tag and BorderColor are resolved at run
         ' time.
@@ -156,7 +156,7 @@ Partial Public Class frmDVDSelectMenu
         End Select
     End Sub
 
-    Private Sub Button_BackgroundBrowse_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button_BackgroundBrowse_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_BackgroundBrowse.Click
         Try
             If sender.Tag = "remove" Then
                 Me.TextBox_Background.Text = My.Resources.GlobalString.frmDVDSelectMenu_frmDVDSelectMenu_Load_ChangeBackgroundPicture
@@ -169,7 +169,7 @@ Partial Public Class frmDVDSelectMenu
                 Me.CreateMenuPreview()
 
                 sender.Tag = "nothing"
-                sender.BorderColor = SkinColors.Color_Button_Add
+                sender.BackColor = SkinColors.Color_Button_Add
                 sender.Image = My.Resources.Resources.dvd_menu_add
             Else
                 Dim f1 As OpenFileDialog = New OpenFileDialog()
@@ -195,7 +195,7 @@ Partial Public Class frmDVDSelectMenu
 
                     sender.Tag = "remove"
                     sender.Image = My.Resources.Resources.dvd_menu_remove
-                    sender.BorderColor = SkinColors.Color_Button_Remove
+                    sender.BackColor = SkinColors.Color_Button_Remove
 
                     Me.Current_TemplateSource = MediaTools.SetDVDMenuDesignTag(Me.Current_TemplateSource, My.Resources.ResourceDVDTag.BackgroundPicture, Me.TextBox_Background.Text)
 
@@ -211,7 +211,7 @@ Partial Public Class frmDVDSelectMenu
         End Try
     End Sub
 
-    Private Sub Button_MusicBrowse_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button_MusicBrowse_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_MusicBrowse.Click
         Try
             If sender.Tag = "remove" Then
                 sender.Image = My.Resources.Resources.dvd_menu_add
@@ -224,7 +224,7 @@ Partial Public Class frmDVDSelectMenu
                 Me.CreateMenuPreview()
 
                 sender.Tag = "nothing"
-                sender.BorderColor = SkinColors.Color_Button_Add
+                sender.BackColor = SkinColors.Color_Button_Add
             Else
                 Dim f1 As OpenFileDialog = New OpenFileDialog()
                 If My.Computer.FileSystem.DirectoryExists(My.Settings.History_OpenAudioFolder) Then
@@ -247,7 +247,7 @@ Partial Public Class frmDVDSelectMenu
 
                     sender.Tag = "remove"
                     sender.Image = My.Resources.Resources.dvd_menu_remove
-                    sender.BorderColor = SkinColors.Color_Button_Remove
+                    sender.BackColor = SkinColors.Color_Button_Remove
 
                     Me.Current_TemplateSource = MediaTools.SetDVDMenuDesignTag(Me.Current_TemplateSource, My.Resources.ResourceDVDTag.AudioTrack, Me.TextBox_Music.Text)
                     Me.CreateMenuPreview()

@@ -52,8 +52,8 @@ Partial Public Class frmDVDSelectMenu
                     End If
 
                     'Set checkboxes for DVD title and Video Title
-                    CheckBox_DVDTitle.Checked = CBool(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "DVDTITLE", "true"))
-                    CheckBox_VideoTitle.Checked = CBool(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "BT1", "true"))
+                    CheckBox_DVDTitle.Checked = CBool(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "Has_Title", "true"))
+                    CheckBox_VideoTitle.Checked = CBool(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "Has_Button_Text", "true"))
 
                     'Create current menu preview
                     Call CreateMenuPreview()
@@ -109,9 +109,9 @@ Partial Public Class frmDVDSelectMenu
             Dim LOS_Items As Integer = Panel_Main.Controls.Count - 1
             ' Walk backwards, because RemoveAt shifts the later controls down and a forward loop
             ' would skip every control after a removed one. Only the control named
-            ' "*PictureBox_ShapeBorder*" is kept.
+            ' "*PictureBox_ShapeBorder*" and the title editor are kept.
             For i As Integer = LOS_Items To 0 Step -1
-                If Panel_Main.Controls.Item(i).Name <> "*PictureBox_ShapeBorder*" Then
+                If Panel_Main.Controls.Item(i).Name <> "*PictureBox_ShapeBorder*" And Panel_Main.Controls.Item(i) IsNot TextBox_EditLabel Then
                     Panel_Main.Controls.RemoveAt(i)
                 End If
             Next i

@@ -66,12 +66,12 @@ BuildButtonText:
                 If GetDVDMenuDesignTag(Current_TemplateSource, "Background_Music", "") <> "" Then
                     If My.Computer.FileSystem.FileExists(GetDVDMenuDesignTag(Current_TemplateSource, "Background_Music", "")) Then
                         TextBox_Music.Text = GetDVDMenuDesignTag(Current_TemplateSource, "Background_Music", "")
-                        Button_MusicBrowse.Tag = "Remove"
+                        Button_MusicBrowse.Tag = "remove"
                         Button_MusicBrowse.BackColor = SkinColors.Color_Button_Remove
                         Button_MusicBrowse.Image = My.Resources.dvd_menu_remove
                     Else
                         MessageBox.Show(My.Resources.GlobalString.OpenPreset_FileNotFound & ": " & GetDVDMenuDesignTag(Current_TemplateSource, "Background_Music", ""), "", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        Button_MusicBrowse.Tag = "Add"
+                        Button_MusicBrowse.Tag = "nothing"
                         Button_MusicBrowse.Image = My.Resources.dvd_menu_add
                         Button_MusicBrowse.BackColor = SkinColors.Color_Button_Add
                         TextBox_Music.Text = My.Resources.GlobalString.frmDVDSelectMenu_frmDVDSelectMenu_Load_AddBackgroundMusic
@@ -91,14 +91,14 @@ BuildButtonText:
                 If GetDVDMenuDesignTag(Current_TemplateSource, "User_Background", "") <> "" Then
                     If My.Computer.FileSystem.FileExists(GetDVDMenuDesignTag(Current_TemplateSource, "User_Background", "")) Then
                         TextBox_Background.Text = GetDVDMenuDesignTag(Current_TemplateSource, "User_Background", "")
-                        Button_BackgroundBrowse.Tag = "Remove"
+                        Button_BackgroundBrowse.Tag = "remove"
                         Button_BackgroundBrowse.Image = My.Resources.dvd_menu_remove
                         Button_BackgroundBrowse.BackColor = SkinColors.Color_Button_Remove
                         ' The user picture is stretched to 1024x768 whatever its aspect ratio.
                         UserBackgroundImage = ResizeImage(Image.FromFile(TextBox_Background.Text), New Size(1024, 768), ImageSizeStyle.Stretch)
                     Else
                         MessageBox.Show(My.Resources.GlobalString.OpenPreset_FileNotFound & ": " & GetDVDMenuDesignTag(Current_TemplateSource, "User_Background", ""), "", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        Button_BackgroundBrowse.Tag = "Add"
+                        Button_BackgroundBrowse.Tag = "nothing"
                         Button_BackgroundBrowse.Image = My.Resources.dvd_menu_add
                         Button_BackgroundBrowse.BackColor = SkinColors.Color_Button_Add
                         TextBox_Background.Text = My.Resources.GlobalString.frmDVDSelectMenu_frmDVDSelectMenu_Load_ChangeBackgroundPicture
@@ -107,9 +107,9 @@ BuildButtonText:
                     End If
                 End If
 
-                ' The "Remove" tag marks that a user background was loaded and takes priority
+                ' The "remove" tag marks that a user background was loaded and takes priority
                 ' over the template image.
-                If Button_BackgroundBrowse.Tag = "Remove" Then
+                If Button_BackgroundBrowse.Tag = "remove" Then
                     Img1 = UserBackgroundImage
                 Else
                     Img1 = MenuImageRes.GetImage(GetDVDMenuDesignTag(Current_TemplateSource, "Background_Image", ""))
@@ -182,7 +182,7 @@ BuildButtonText:
                         Else
                             labelsize = g.MeasureString(defaulttitle, titlefont)
                         End If
-                        AddLabel(titlex, titley, CInt(labelsize.Width), CInt(labelsize.Height), "Type_Menu_Title")
+                        AddLabel(titlex, titley, CInt(labelsize.Width), CInt(labelsize.Height), "Label_DVDMenu_Disc")
                     End If
 
                     buttoncount = 0
@@ -224,7 +224,7 @@ BuildButtonText:
 
                             g.DrawString(textname, FontText, New SolidBrush(Color.FromArgb(CInt(textcolor(0)), CInt(textcolor(1)), CInt(textcolor(2)), CInt(textcolor(3)))), posx, posy)
                             ' LayoutOffSetX is added to both the label's x and its width.
-                            AddLabel(CInt(Val(titleImage(0)) + Val(GetDVDMenuDesignTag(Current_TemplateSource, "LayoutOffSetX", ""))), posy, CInt(Val(titleImage(2)) + Val(GetDVDMenuDesignTag(Current_TemplateSource, "LayoutOffSetX", ""))), CInt(textsize.Height), "Type_Title_" & titlenumber.ToString)
+                            AddLabel(CInt(Val(titleImage(0)) + Val(GetDVDMenuDesignTag(Current_TemplateSource, "LayoutOffSetX", ""))), posy, CInt(Val(titleImage(2)) + Val(GetDVDMenuDesignTag(Current_TemplateSource, "LayoutOffSetX", ""))), CInt(textsize.Height), "Label_DVDMenu_" & titlenumber.ToString)
                         End If
 
                         titleindex += 1
@@ -242,7 +242,7 @@ BuildButtonText:
                                         End If
                                     Next
                                     For j As Integer = Panel_Main.Controls.Count - 1 To 0 Step -1
-                                        If Panel_Main.Controls(j).Tag = "Type_Title_" & removenumber.ToString Then
+                                        If Panel_Main.Controls(j).Tag = "Label_DVDMenu_" & removenumber.ToString Then
                                             Panel_Main.Controls.RemoveAt(j)
                                         End If
                                     Next
@@ -258,10 +258,10 @@ BuildButtonText:
                     If TotalMenuPage > 1 Then
                         nextbutton = Split(GetDVDMenuDesignTag(Current_TemplateSource, "Next_Button", ""), ";")
                         g.DrawImage(MenuImageRes.GetImage(nextbutton(4)), CInt(nextbutton(0)), CInt(nextbutton(1)), CInt(nextbutton(2)), CInt(nextbutton(3)))
-                        AddSelectImage(CInt(Val(nextbutton(0))), CInt(Val(nextbutton(1))), CInt(Val(nextbutton(2))), CInt(Val(nextbutton(3))), "Next_Button")
+                        AddSelectImage(CInt(Val(nextbutton(0))), CInt(Val(nextbutton(1))), CInt(Val(nextbutton(2))), CInt(Val(nextbutton(3))), "Button_Menu_NextPage")
                         previousbutton = Split(GetDVDMenuDesignTag(Current_TemplateSource, "Previous_Button", ""), ";")
                         g.DrawImage(MenuImageRes.GetImage(previousbutton(4)), CInt(previousbutton(0)), CInt(previousbutton(1)), CInt(previousbutton(2)), CInt(previousbutton(3)))
-                        AddSelectImage(CInt(Val(previousbutton(0))), CInt(Val(previousbutton(1))), CInt(Val(previousbutton(2))), CInt(Val(previousbutton(3))), "Previous_Button")
+                        AddSelectImage(CInt(Val(previousbutton(0))), CInt(Val(previousbutton(1))), CInt(Val(previousbutton(2))), CInt(Val(previousbutton(3))), "Button_Menu_BackPage")
                     End If
 
                     ' Each pass replaces the previous page, so the panel ends up showing page

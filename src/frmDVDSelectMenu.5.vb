@@ -133,7 +133,7 @@ Partial Public Class frmDVDSelectMenu
     End Sub
 
     Private Sub MenuLabel_MouseClick(sender As Object, e As EventArgs)
-        Sender.Hideselection = False
+        TextBox_EditLabel.HideSelection = False
         TextBox_EditLabel.Height = sender.Height
         TextBox_EditLabel.TextAlign = HorizontalAlignment.Center
         ' The suffix after TextBox_ is either Disc or the label number that HideLabelTextEditor
@@ -142,19 +142,19 @@ Partial Public Class frmDVDSelectMenu
         If sender.Name = "Label_DVDMenu_Disc" Then
             TextBox_EditLabel.Location = New Point(10, sender.Location.Y)
             TextBox_EditLabel.Width = CanvasWidth - 20
-            TextBox_EditLabel.Font = SetFont(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "ProFont", ""), CSng(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "Label_FontSize", "")) / DVDTemplateTitleFontSizeSplit, MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "GlobalAlign", ""))
+            TextBox_EditLabel.Font = SetFont(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "TitleFont", ""), CSng(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "TitleFontSize", "")) / DVDTemplateTitleFontSizeSplit, MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "TitleFontStyle", ""))
             TextBox_EditLabel.Text = DVDTitle
         Else
             TextBox_EditLabel.Location = sender.Location
             TextBox_EditLabel.Width = CInt(sender.Width)
-            TextBox_EditLabel.Font = SetFont(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "TitleFont", ""), CSng(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "DVDTitleSize", "")) / DVDTemplateVideoTitleFontSizeSplit,
-                 MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "GlobalAlign", ""))
+            TextBox_EditLabel.Font = SetFont(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "TitleFont", ""), CSng(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "TitleFontSize", "")) / DVDTemplateVideoTitleFontSizeSplit,
+                 MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "TitleFontStyle", ""))
 
-            Dim each_txt() As String = Split(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "DVD_Titles", ""), ",")
-            Dim line_per_page As Integer = Val(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "Label_Space", ""))
+            Dim each_txt() As String = Split(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "Button_Text", ""), ";")
+            Dim line_per_page As Integer = Val(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "TitlePerPage", ""))
             ' The index is zero-based across all pages, with pages and label numbers starting at
-            ' 1. For example, page 2 with Label_Space 5 and Label_DVDMenu_3 gives 2*5-5+3-1 = 7,
-            ' the eighth entry of DVD_Titles. HideLabelTextEditor writes back to the slot found by
+            ' 1. For example, page 2 with TitlePerPage 5 and Label_DVDMenu_3 gives 2*5-5+3-1 = 7,
+            ' the eighth entry of Button_Text. HideLabelTextEditor writes back to the slot found by
             ' the same formula.
             Dim start_line As Integer = Current_Page * line_per_page - line_per_page + Val(Replace(sender.Name, "Label_DVDMenu_", "")) - 1
             TextBox_EditLabel.Text = each_txt(start_line)
@@ -167,11 +167,11 @@ Partial Public Class frmDVDSelectMenu
         TextBox_EditLabel.SelectionLength = 0 'ตัดอาการคลุมดำตัวหนังสือ
     End Sub
 
-    Private Sub Panel_Main_MouseClick(sender As Object, e As MouseEventArgs)
+    Private Sub Panel_Main_MouseClick(sender As Object, e As MouseEventArgs) Handles Panel_Main.MouseClick
         HideLabelTextEditor()
     End Sub
 
-    Private Sub Panel_Main_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub Panel_Main_MouseLeave(sender As Object, e As EventArgs) Handles Panel_Main.MouseLeave
         If TextBox_EditLabel.Visible = True Then
             Exit Sub
         End If
@@ -180,7 +180,7 @@ Partial Public Class frmDVDSelectMenu
 #End Region
 
 #Region "Label Text Editing"
-    Private Sub TextBox_EditLabel_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TextBox_EditLabel_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox_EditLabel.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Escape Then
             HideLabelTextEditor()
         End If
@@ -204,22 +204,22 @@ Partial Public Class frmDVDSelectMenu
 
             Dim edit_tag As Object = TextBox_EditLabel.Tag
             ' The disc title is kept both in DVDTitle, which the editor reads on the next click,
-            ' and in the Disc_Titles tag.
+            ' and in the DVDTITLE tag.
             If edit_tag = "TextBox_Disc" Then
                 DVDTitle = TextBox_EditLabel.Text()
-                Current_TemplateSource = MediaTools.SetDVDMenuDesignTag(Current_TemplateSource, "Disc_Titles", DVDTitle)
+                Current_TemplateSource = MediaTools.SetDVDMenuDesignTag(Current_TemplateSource, "DVDTITLE", DVDTitle)
                 CreateMenuPreview()
             ElseIf edit_tag <> "" Then
-                Dim each_txt() As String = Split(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "DVD_Titles", ""), ",")
-                Dim label_p_page As Integer = Val(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "Label_Space", ""))
+                Dim each_txt() As String = Split(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "Button_Text", ""), ";")
+                Dim label_p_page As Integer = Val(MediaTools.GetDVDMenuDesignTag(Current_TemplateSource, "TitlePerPage", ""))
                 ' This must match the formula used when the editor opened. Otherwise the edited
                 ' text lands in a different title slot.
                 Dim start_fill As Integer = Current_Page * label_p_page - label_p_page + Val(Replace(TextBox_EditLabel.Tag, "TextBox_", "")) - 1
-                ' Titles are stored comma-joined, so a comma typed here would split one title into
+                ' Titles are stored ";"-joined, so a ";" typed here would split one title into
                 ' two and shift every later entry.
-                TextBox_EditLabel.Text = Replace(TextBox_EditLabel.Text, ",", "")
+                TextBox_EditLabel.Text = Replace(TextBox_EditLabel.Text, ";", "")
                 If TextBox_EditLabel.Text = "" Then
-                    ' The join below adds a comma only once the text so far is non-empty, so an
+                    ' The join below adds a ";" only once the text so far is non-empty, so an
                     ' empty first entry would lose its separator. A single space keeps the entry
                     ' count unchanged.
                     TextBox_EditLabel.Text = Space(1)
@@ -229,12 +229,12 @@ Partial Public Class frmDVDSelectMenu
                 Dim total_items As String = ""
                 For i = 0 To UBound(each_txt, 1) Step 1
                     If total_items <> "" Then
-                        total_items = total_items & ","
+                        total_items = total_items & ";"
                     End If
                     total_items = total_items & each_txt(i)
                 Next
 
-                Current_TemplateSource = MediaTools.SetDVDMenuDesignTag(Current_TemplateSource, "DVD_Titles", total_items)
+                Current_TemplateSource = MediaTools.SetDVDMenuDesignTag(Current_TemplateSource, "Button_Text", total_items)
                 ButtonTextUser = total_items
                 CreateMenuPreview()
             End If
@@ -251,7 +251,7 @@ Partial Public Class frmDVDSelectMenu
 
 #End Region
 
-    Private Sub Button_DVDMenuSet_Click(sender As Object, e As EventArgs)
+    Private Sub Button_DVDMenuSet_Click(sender As Object, e As EventArgs) Handles Button_DVDMenuSet.Click
         Try
             Current_TemplateSource = TextBox_DVDMenuSrc.Text
             CreateMenuPreview()
@@ -259,7 +259,7 @@ Partial Public Class frmDVDSelectMenu
         End Try
     End Sub
 
-    Private Sub TextBox_DVDMenuSrc_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox_DVDMenuSrc_TextChanged(sender As Object, e As EventArgs) Handles TextBox_DVDMenuSrc.TextChanged
         ' Automatic preview only runs for non-empty text with the checkbox ticked. Otherwise the
         ' template changes only through the set button.
         If TextBox_DVDMenuSrc.Text <> "" And CheckBox_Auto.Checked = True Then

@@ -5,27 +5,27 @@ Partial Public Class frmDVDSelectMenu
     Inherits System.Windows.Forms.Form
 
 #Region "Design Title"
-    Private Sub CheckBox_DVDTitle_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_DVDTitle_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_DVDTitle.CheckedChanged, CheckBox_VideoTitle.CheckedChanged
         ' Checkbox states set before loading finishes also raise this event; the guard keeps them
         ' from rewriting the template.
         If Not FormIsLoaded Then Exit Sub
         If CheckBox_DVDTitle.Checked Then
-            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<mx:backgroundSprite name=""DVDTitle"" visible=""", "true")
+            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "Has_Title", "True")
             ' An empty title falls back to the default, and the default is also stored in the
             ' public field.
             If DVDTitle = "" Then DVDTitle = DVDTemplateDefaultDVDTitle
-            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<TitleText align=", DVDTitle)
+            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "DVDTITLE", DVDTitle)
         Else
-            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<mx:backgroundSprite name=""DVDTitle"" visible=""", "false")
+            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "Has_Title", "False")
         End If
         ' Both visibility flags are rewritten on every call, so the template matches both
         ' checkboxes whichever one changed.
         If CheckBox_VideoTitle.Checked Then
-            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<mx:backgroundSprite name=""VideoTitle"" visible=""", "true")
+            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "Has_Button_Text", "True")
         Else
-            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<mx:backgroundSprite name=""VideoTitle"" visible=""", "false")
+            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "Has_Button_Text", "False")
         End If
-        SelectDVDMenuThumbnail(GetDVDMenuDesignTag(Current_TemplateSource, "<background", "file="), False)
+        SelectDVDMenuThumbnail(GetDVDMenuDesignTag(Current_TemplateSource, My.Resources.ResourceDVDTag.MenuTemplate, "NOMENU2"), False)
     End Sub
     Private Function SetFont(ByVal FontName As String, ByVal FontSize As String, ByVal FontStyle As String) As Font
         Try
@@ -84,7 +84,7 @@ Partial Public Class frmDVDSelectMenu
             Return New Font("Arial Unicode MS", 10, Drawing.FontStyle.Regular)
         End Try
     End Function
-    Private Sub Button_DVDTitleFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_DVDTitleFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_DVDTitleFont.Click, Button_VideoTitleFont.Click
         Try
             Dim FontDialog As New FontDialog
             FontDialog.AllowVerticalFonts = False
@@ -96,23 +96,23 @@ Partial Public Class frmDVDSelectMenu
                 Select Case sender.name
                     Case "Button_DVDTitleFont"
                         ' Set the selected Font
-                        .Font = SetFont(GetDVDMenuDesignTag(Current_TemplateSource, "<TitleTextFormat font=", "<TitleText color="), CStr(Val(GetDVDMenuDesignTag(Current_TemplateSource, "RTLTextField", "size"))), GetDVDMenuDesignTag(Current_TemplateSource, "size", "<TitleText bold="))
+                        .Font = SetFont(GetDVDMenuDesignTag(Current_TemplateSource, "TitleFont", "Arial"), CStr(Val(GetDVDMenuDesignTag(Current_TemplateSource, "TitleFontSize", "10"))), GetDVDMenuDesignTag(Current_TemplateSource, "TitleFontStyle", "Regular"))
                         ' On Cancel the template is left unchanged and no preview is rebuilt.
                         If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<TitleTextFormat font=", .Font.Name)
-                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<TitleTextFormat size=", CStr(.Font.Size))
+                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "TitleFont", .Font.Name)
+                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "TitleFontSize", CStr(.Font.Size))
                             ' Style.ToString writes a comma-separated list such as "Bold, Italic",
                             ' the same form SetFont splits when the dialog is next opened.
-                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<TitleTextFormat bold=", .Font.Style.ToString)
+                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "TitleFontStyle", .Font.Style.ToString)
                             CreateMenuPreview()
                         End If
                     Case "Button_VideoTitleFont"
                         ' Set the selected Font
-                        .Font = SetFont(GetDVDMenuDesignTag(Current_TemplateSource, "<VideoTitleTextFormat font=", "<VideoTitleText color="), CStr(Val(GetDVDMenuDesignTag(Current_TemplateSource, "<VideoTitleTextFormat size=", "size"))), GetDVDMenuDesignTag(Current_TemplateSource, "<VideoTitleTextFormat bold=", "Regular"))
+                        .Font = SetFont(GetDVDMenuDesignTag(Current_TemplateSource, "TitleFont", "Arial"), CStr(Val(GetDVDMenuDesignTag(Current_TemplateSource, "TitleFontSize", "10"))), GetDVDMenuDesignTag(Current_TemplateSource, "TitleFontStyle", "Regular"))
                         If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<VideoTitleTextFormat font=", .Font.Name)
-                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<VideoTitleTextFormat size=", CStr(.Font.Size))
-                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<VideoTitleTextFormat bold=", .Font.Style.ToString)
+                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "TitleFont", .Font.Name)
+                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "TitleFontSize", CStr(.Font.Size))
+                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "TitleFontStyle", .Font.Style.ToString)
                             CreateMenuPreview()
                         End If
 
@@ -123,7 +123,7 @@ Partial Public Class frmDVDSelectMenu
             LogsForm_Add(ex.Message & "Font Dialog- " & sender.name, LogsSection.ErrorMsg)
         End Try
     End Sub
-    Private Sub Button_DVDTitleColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_DVDTitleColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_DVDTitleColor.Click, Button_VideoTitleColor.Click
         Try
             Dim ColorDialog As New ColorDialog
             ' FullOpen only takes effect while AllowFullOpen is True.
@@ -134,23 +134,23 @@ Partial Public Class frmDVDSelectMenu
                 Select Case sender.name
                     Case "Button_DVDTitleColor"
                         ' Set the selected Color
-                        Dim ColorArray() As String = Split(GetDVDMenuDesignTag(Current_TemplateSource, "<TitleTextFormat color=", "<DialogOk color="), ",")
-                        ' The colour is stored as "A,R,G,B", e.g. "255,255,0,0" for opaque red.
+                        Dim ColorArray() As String = Split(GetDVDMenuDesignTag(Current_TemplateSource, "TitleFontColor", "255;255;255;255"), ";")
+                        ' The colour is stored as "A;R;G;B", e.g. "255;255;0;0" for opaque red.
                         ' Fewer than four parts, or a value outside 0 to 255, throws before the
                         ' dialog opens, and the error is only logged.
                         .Color = Color.FromArgb(Val(ColorArray(0)), Val(ColorArray(1)), Val(ColorArray(2)), Val(ColorArray(3)))
                         If ColorDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                             ' Written in the same A,R,G,B order that is read above.
-                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<TitleTextFormat color=", ColorDialog.Color.A & "," & ColorDialog.Color.R & "," & ColorDialog.Color.G & "," & ColorDialog.Color.B)
+                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "TitleFontColor", ColorDialog.Color.A & ";" & ColorDialog.Color.R & ";" & ColorDialog.Color.G & ";" & ColorDialog.Color.B)
                             CreateMenuPreview()
                         End If
 
                     Case "Button_VideoTitleColor"
                         ' Set the selected Color
-                        Dim ColorArray() As String = Split(GetDVDMenuDesignTag(Current_TemplateSource, "<VideoTitleTextFormat color=", "<DialogOk color="), ",")
+                        Dim ColorArray() As String = Split(GetDVDMenuDesignTag(Current_TemplateSource, "TextFontColor", "255;255;255;255"), ";")
                         .Color = Color.FromArgb(Val(ColorArray(0)), Val(ColorArray(1)), Val(ColorArray(2)), Val(ColorArray(3)))
                         If ColorDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "<VideoTitleTextFormat color=", ColorDialog.Color.A & "," & ColorDialog.Color.R & "," & ColorDialog.Color.G & "," & ColorDialog.Color.B)
+                            Current_TemplateSource = SetDVDMenuDesignTag(Current_TemplateSource, "TextFontColor", ColorDialog.Color.A & ";" & ColorDialog.Color.R & ";" & ColorDialog.Color.G & ";" & ColorDialog.Color.B)
                             CreateMenuPreview()
                         End If
 

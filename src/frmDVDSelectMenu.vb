@@ -97,12 +97,14 @@ Partial Public Class frmDVDSelectMenu
         '
         resources.ApplyResources(Me.Button_Cancel, "Button_Cancel")
         Me.Button_Cancel.Name = "Button_Cancel"
+        Me.Button_Cancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Button_Cancel.UseVisualStyleBackColor = True
         '
         'Button_OK
         '
         resources.ApplyResources(Me.Button_OK, "Button_OK")
         Me.Button_OK.Name = "Button_OK"
+        Me.Button_OK.Tag = "OK"
         Me.Button_OK.UseVisualStyleBackColor = True
         '
         'FlowLayoutPanel1
@@ -136,6 +138,7 @@ Partial Public Class frmDVDSelectMenu
         '
         resources.ApplyResources(Me.Button_Create, "Button_Create")
         Me.Button_Create.Name = "Button_Create"
+        Me.Button_Create.Tag = "Create"
         Me.Button_Create.UseVisualStyleBackColor = True
         '
         'Panel_CreateMenu

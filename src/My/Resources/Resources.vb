@@ -21,8 +21,8 @@ Namespace My.Resources
         Public NotInheritable Class ResourceDVDTag
             Public Const MenuTemplate As String = "MenuTemplate"
             Public Const MenuThumbnail As String = "MenuThumbnail"
-            Public Const BackgroundPicture As String = "BackgroundPicture"
-            Public Const AudioTrack As String = "AudioTrack"
+            Public Const BackgroundPicture As String = "User_Background"
+            Public Const AudioTrack As String = "Background_Music"
             Public Const Background_BlackWhite As String = "BLACKNWHITE"
         End Class
 

@@ -1,0 +1,304 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' DVD and Blu-ray output (jobs 21 and 22): the disc type, DVD and Blu-ray dialogs, the menu designer, and the end
+''' of a disc job (authoring or muxing, then folder, ISO file or the recorder stand-in's drive folder). The rows'
+''' conversion passes belong to the conversion route; here the converted titles are made with ffmpeg under the
+''' names the converter's Start gives them.
+''' </summary>
+<Collection("Program")>
+Public Class DiscTests
+    Implements IDisposable
+
+    Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "disc-tests-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(Path.Combine(Work, "out"))
+        Environment.SetEnvironmentVariable("IMAPI2_STUB_DRIVE", Path.Combine(Work, "drive"))
+        OnUi(Function()
+                 MainModule.FileList.RemoveAll()
+                 MainModule.SelectedDVDMenuSource = ""
+                 MainModule.DVDTemplateSnapshot = Nothing
+                 Global.VideoConverterPro.My.Settings.History_SaveVideoFolder = Path.Combine(Work, "out")
+                 Return True
+             End Function)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        OnUi(Function()
+                 MainModule.FileList.RemoveAll()
+                 CType(PrivateField(Main, "Converter"), ConverterControl).Clear_Temp(ConverterControl.ClearTempPart.Folder)
+                 Return True
+             End Function)
+        Directory.Delete(Work, True)
+    End Sub
+
+#Region "Helpers"
+
+    ''' <summary>
+    ''' Runs a program to its end and returns what it printed.
+    ''' </summary>
+    Private Shared Function Run(Program As String, Arguments As String) As String
+        Dim Info As New ProcessStartInfo(Program, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Using P As Process = Process.Start(Info)
+            Dim Err = P.StandardError.ReadToEndAsync()
+            Dim Out As String = P.StandardOutput.ReadToEnd()
+            P.WaitForExit()
+            Return Out & Err.Result
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Two rows in the list, as the add route leaves them: a title and a thumbnail each.
+    ''' </summary>
+    Private Sub AddTwoRows()
+        OnUi(Function()
+                 For i As Integer = 1 To 2
+                     MainModule.FileList.Add("Clip " & i.ToString, "", "", "", "", "", New Bitmap(160, 120), "")
+                 Next
+                 Return MainModule.FileList.Count()
+             End Function)
+    End Sub
+
+    ''' <summary>
+    ''' The converter as StartConversion and Start leave it after the last row of a disc job with this preset:
+    ''' the titles, 3 seconds each, in its temp folder under Start's names, Video0-&lt;ext&gt; and Video1-&lt;ext&gt;.
+    ''' </summary>
+    Private Function ConvertedTitles(Preset As String, FfmpegOutput As String) As ConverterControl
+        Dim Converter As ConverterControl = CType(OnUi(Function() PrivateField(Main, "Converter")), ConverterControl)
+        OnUi(Function()
+                 MainModule.OutputFormatSetting_Current = Preset
+                 Converter.ResetAll()
+                 Converter.Output_FormatType = Trim(MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_FORMAT_TYPE))
+                 Converter.Create_TempFolder()
+                 Return True
+             End Function)
+        Dim Extention As String = LCase(MediaTools.GetFormatInfo(Converter.Output_Format, "VideoExtention"))
+        For i As Integer = 0 To 1
+            Run("ffmpeg", "-v error -y -f lavfi -i testsrc=duration=3:size=320x240:rate=25 -f lavfi -i sine=duration=3 -shortest " & FfmpegOutput & " """ & Path.Combine(MainModule.TempFolder, "Video" & i.ToString & "-" & Extention) & """")
+        Next
+        Dim Field As FieldInfo = GetType(ConverterControl).GetField(If(Converter.Output_FormatType = "DVD", "_DVD_MovieCount", "_Bluray_MovieCount"), BindingFlags.Instance Or BindingFlags.NonPublic)
+        Field.SetValue(Converter, 1)
+        Return Converter
+    End Function
+
+    ''' <summary>
+    ''' Runs a step on the program's thread. A step that does not end (a message box waiting for an answer) is
+    ''' failed with the error log, and its message boxes are closed.
+    ''' </summary>
+    Private Function Within(Of T)(Step_ As Func(Of T)) As T
+        Dim Done = Main.BeginInvoke(Step_)
+        If Not Done.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(60)) Then
+            Dim Log As String = OnUi(Function()
+                                         For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                             Box.Close()
+                                         Next
+                                         Return Global.VideoConverterPro.My.MyProject.Forms.frmLogs.TextBox_ErrorMsg.Text
+                                     End Function)
+            Assert.Fail("The step did not finish: " & Log)
+        End If
+        Return CType(Main.EndInvoke(Done), T)
+    End Function
+
+    ''' <summary>
+    ''' The end-of-list disc step of Converter_Completed.
+    ''' </summary>
+    Private Function CreateDiscOutput() As Boolean
+        Return Within(Function() CBool(GetType(FrmMain).GetMethod("CreateDiscOutput", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, Nothing)))
+    End Function
+
+    ''' <summary>
+    ''' Shows the dialog modally over the main window, as its caller does; the result is read when it closes.
+    ''' </summary>
+    Private Function ShowModal(Dialog As Form) As Func(Of DialogResult)
+        Dim Result As DialogResult = DialogResult.None
+        Dim Closed As New ManualResetEvent(False)
+        Main.BeginInvoke(New Action(Sub()
+                                        Result = Dialog.ShowDialog(Main)
+                                        Closed.Set()
+                                    End Sub))
+        Return Function()
+                   Assert.True(Closed.WaitOne(TimeSpan.FromSeconds(60)), Dialog.Name & " did not close.")
+                   Return Result
+               End Function
+    End Function
+
+    ''' <summary>
+    ''' Waits until the open dialog of this type has run its first activation (its FormIsLoaded field).
+    ''' </summary>
+    Private Function WaitLoaded(Of T As Form)() As T
+        Dim Until As Date = Now.AddSeconds(30)
+        Do
+            Dim Found As T = OnUi(Function() Application.OpenForms.OfType(Of T)().FirstOrDefault())
+            If Found IsNot Nothing AndAlso CBool(OnUi(Function() PrivateField(Found, "FormIsLoaded"))) Then Return Found
+            Assert.True(Now < Until, GetType(T).Name & " did not open.")
+            Thread.Sleep(100)
+        Loop
+    End Function
+
+    ''' <summary>
+    ''' Clicks a button of an open dialog without waiting for what the click opens.
+    ''' </summary>
+    Private Shared Sub Click(Button As Button)
+        Button.BeginInvoke(New Action(AddressOf Button.PerformClick))
+    End Sub
+
+    ''' <summary>
+    ''' The disc type dialog, answered with one of its buttons: the disc type it gives its caller.
+    ''' </summary>
+    Private Function ChooseDiscType(Button As Func(Of FrmSelectDiscType, Button)) As String
+        Dim DiscType As FrmSelectDiscType = OnUi(Function() New FrmSelectDiscType)
+        Dim DiscTypeResult = ShowModal(DiscType)
+        WaitShown(DiscType)
+        Click(Button(DiscType))
+        Assert.Equal(DialogResult.OK, DiscTypeResult())
+        Return DiscType.selectedDiscType
+    End Function
+
+#End Region
+
+    <Fact>
+    Public Sub Dvd_FolderOutputWithAMenu_GivesAVideoTsThatPlaysAndHasTheMenu()
+        AddTwoRows()
+        Assert.Equal("DVD", ChooseDiscType(Function(Dialog) Dialog.Button_DVD))
+
+        Dim Settings As frmDVDFormatSetting = OnUi(Function() New frmDVDFormatSetting With {.SettingValues = MainModule.OutputFormatSetting_DVD})
+        Dim SettingsResult = ShowModal(Settings)
+        WaitLoaded(Of frmDVDFormatSetting)()
+        OnUi(Function()
+                 Settings.ComboBox_TVStandard.SelectedIndex = 1
+                 Settings.Button_Folder.PerformClick()
+                 Return True
+             End Function)
+        Click(Settings.Button_ChooseMenu)
+
+        ' The menu designer: a template chosen by its thumbnail, then OK.
+        Dim Menu As frmDVDSelectMenu = WaitLoaded(Of frmDVDSelectMenu)()
+        Dim Preview As Boolean = Within(Function()
+                                          Dim Thumbnail As Control = Menu.FlowLayoutPanel1.Controls("WANDERLUST2").Controls(0)
+                                          GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Thumbnail, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                                          Return Menu.Panel_Main.Visible
+                                      End Function)
+        Assert.True(Preview)
+        Click(Menu.Button_OK)
+        Assert.Equal("WANDERLUST2", OnUi(Function() MediaTools.GetDVDMenuDesignTag(MainModule.SelectedDVDMenuSource, "MenuTemplate", "")))
+        Assert.NotNull(MainModule.DVDTemplateSnapshot)
+
+        Click(Settings.Button_Convert)
+        Assert.Equal(DialogResult.OK, SettingsResult())
+        Dim Preset As String = Settings.SettingValues
+        Assert.Equal("Folder", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_DVD_OUTPUT_TYPE))
+        Assert.Equal("576", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_VIDEO_HEIGHT))
+
+        Dim Converter As ConverterControl = ConvertedTitles(Preset, "-target pal-dvd -aspect 4:3")
+        Converter.Output_DestFolder = Global.VideoConverterPro.My.Settings.History_SaveVideoFolder
+        Assert.True(CreateDiscOutput())
+
+        Dim VideoTs As String = Path.Combine(Global.VideoConverterPro.My.Settings.History_SaveVideoFolder, "VIDEO_TS")
+        Assert.True(File.Exists(Path.Combine(VideoTs, "VIDEO_TS.VOB")), "The disc has no menu.")
+        Assert.Contains("dvd_subtitle", Run("ffprobe", "-v error -show_entries stream=codec_name -of csv """ & Path.Combine(VideoTs, "VIDEO_TS.VOB") & """"))
+        Dim Played As String = Run("mplayer", "-really-quiet -identify -vo null -ao null -frames 10 -dvd-device """ & Global.VideoConverterPro.My.Settings.History_SaveVideoFolder & """ dvd://2")
+        Assert.Contains("ID_DVD_TITLES=2", Played)
+        Assert.Contains("ID_LENGTH=3", Played)
+    End Sub
+
+    <Fact>
+    Public Sub Dvd_IsoOutput_WritesAnIsoFileHoldingTheVideoTs()
+        AddTwoRows()
+        Dim Preset As String = "Format TypeDVD"
+        Preset = MediaTools.SetPresetInfo(Preset, MediaTools.PresetValue.PRESET_DVD_OUTPUT_TYPE, "ISO")
+        Preset = MediaTools.SetPresetInfo(Preset, MediaTools.PresetValue.PRESET_DVD_TITLE, "Holiday")
+        ConvertedTitles(Preset, "-target ntsc-dvd -aspect 16:9")
+        Assert.True(CreateDiscOutput())
+
+        Dim IsoFile As String = Path.Combine(Global.VideoConverterPro.My.Settings.History_SaveVideoFolder, "Holiday.iso")
+        Using Iso As FileStream = File.OpenRead(IsoFile), Reader As New DiscUtils.Iso9660.CDReader(Iso, True)
+            Assert.True(Reader.FileExists("VIDEO_TS\VIDEO_TS.IFO"))
+            Assert.True(Reader.FileExists("VIDEO_TS\VTS_01_1.VOB"))
+            Assert.Equal("Holiday", Reader.VolumeLabel)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Dvd_DiscOutput_WritesTheVideoTsToTheRecorder()
+        AddTwoRows()
+        Dim Preset As String = MediaTools.SetPresetInfo("Format TypeDVD", MediaTools.PresetValue.PRESET_DVD_OUTPUT_TYPE, "Disc")
+        ConvertedTitles(Preset, "-target ntsc-dvd")
+        Assert.True(CreateDiscOutput())
+
+        Dim Drive As String = Path.Combine(Work, "drive")
+        Assert.True(File.Exists(Path.Combine(Drive, "VIDEO_TS", "VIDEO_TS.IFO")))
+        Assert.Contains("ID_DVD_TITLES=2", Run("mplayer", "-really-quiet -identify -vo null -ao null -frames 0 -dvd-device """ & Drive & """ dvd://1"))
+    End Sub
+
+    <Fact>
+    Public Sub Dvd_AuthoringWithoutTheTitles_ReportsTheFailure()
+        Dim Converter As ConverterControl = CType(OnUi(Function() PrivateField(Main, "Converter")), ConverterControl)
+        Dim Dest As String = Path.Combine(Work, "dvd")
+        Dim Message As String = OnUi(Function()
+                                         Converter.Create_TempFolder()
+                                         Return Converter.CreateDVDAuthor(Dest, "ntsc", "4:3", 2, 0)
+                                     End Function)
+        Assert.NotEqual("", Message)
+        Assert.False(File.Exists(Path.Combine(Dest, "VIDEO_TS", "VIDEO_TS.IFO")))
+    End Sub
+
+    <Fact>
+    Public Sub Bluray_FolderOutput_GivesABdmvFolderWhoseStreamPlays()
+        AddTwoRows()
+        Assert.Equal("BRD", ChooseDiscType(Function(Dialog) Dialog.Button_Bluray))
+
+        ' The size stored last time is selected again.
+        Dim Settings As FrmBluraySetting = OnUi(Function() New FrmBluraySetting With {.SettingValues = "BluRay Disc Size50GB"})
+        Dim SettingsResult = ShowModal(Settings)
+        WaitLoaded(Of FrmBluraySetting)()
+        Assert.Equal(1, OnUi(Function() Settings.ComboBox_BluraySize.SelectedIndex))
+        Click(Settings.Button_Folder)
+        Click(Settings.Button_Convert)
+        Assert.Equal(DialogResult.OK, SettingsResult())
+        Dim Preset As String = Settings.SettingValues
+        Assert.Equal("Folder", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_BLURAY_OUTPUT_TYPE))
+        Assert.Equal("50GB", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_BLURAY_DISC_SIZE))
+
+        Dim Converter As ConverterControl = ConvertedTitles(Preset, "-c:v libx264 -c:a ac3 -f mpegts")
+        Converter.Output_DestFolder = Global.VideoConverterPro.My.Settings.History_SaveVideoFolder
+        Assert.True(CreateDiscOutput())
+
+        Dim Stream As String = Path.Combine(Work, "out", "BDMV", "STREAM", "00000.m2ts")
+        Assert.True(Directory.Exists(Path.Combine(Work, "out", "BDMV", "PLAYLIST")))
+        Dim Played As String = Run("mplayer", "-really-quiet -identify -vo null -ao null -frames 10 """ & Stream & """")
+        Assert.Contains("ID_VIDEO_CODEC=ffh264", Played)
+        Assert.Contains("ID_AUDIO_CODEC=ffac3", Played)
+        ' Both titles, one after the other.
+        Assert.InRange(Val(Run("ffprobe", "-v error -show_entries format=duration -of csv=p=0 """ & Stream & """")), 5.9, 6.5)
+    End Sub
+
+    <Fact>
+    Public Sub Bluray_BurnOutput_WritesTheFolderToTheChosenRecorder()
+        AddTwoRows()
+        Dim Settings As FrmBluraySetting = OnUi(Function() New FrmBluraySetting)
+        Dim SettingsResult = ShowModal(Settings)
+        WaitLoaded(Of FrmBluraySetting)()
+        Click(Settings.Button_Burn)
+        Click(Settings.Button_Convert)
+        Assert.Equal(DialogResult.OK, SettingsResult())
+        Dim Preset As String = Settings.SettingValues
+        Dim Drive As String = Path.Combine(Work, "drive") & Path.DirectorySeparatorChar
+        Assert.Equal("Disc", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_BLURAY_OUTPUT_TYPE))
+        Assert.Equal(Drive, MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_BLURAY_DRIVE_NAME))
+
+        ConvertedTitles(Preset, "-c:v libx264 -c:a ac3 -f mpegts")
+        Assert.True(CreateDiscOutput())
+        Assert.True(File.Exists(Path.Combine(Drive, "BDMV", "STREAM", "00000.m2ts")))
+    End Sub
+
+    Private Shared Sub WaitShown(Dialog As Form)
+        Dim Until As Date = Now.AddSeconds(30)
+        Do Until OnUi(Function() Dialog.Visible)
+            Assert.True(Now < Until, Dialog.Name & " did not open.")
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
+End Class
