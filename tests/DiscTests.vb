@@ -12,6 +12,7 @@ Public Class DiscTests
     Implements IDisposable
 
     Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "disc-tests-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly SavedDrive As String = Environment.GetEnvironmentVariable("IMAPI2_STUB_DRIVE")
 
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(Work, "out"))
@@ -32,6 +33,7 @@ Public Class DiscTests
                  Return True
              End Function)
         Directory.Delete(Work, True)
+        Environment.SetEnvironmentVariable("IMAPI2_STUB_DRIVE", SavedDrive)
     End Sub
 
 #Region "Helpers"
