@@ -155,6 +155,7 @@ Partial Public Class FrmMain
             End If
 
             Form_ElementsStatus()
+            If Not CreateDiscOutput() Then Exit Sub
             FinalAction(FinalFile)
         Catch ex As Exception
             MainModule.LogsForm_Add(ex.Message & " (Converter_Completed)", MainModule.LogsSection.ErrorMsg)

@@ -11,9 +11,9 @@ Partial Module MediaTools
 #Region "These Codes require .net Framework 4.5"
 
     ''' <summary>
-    ''' Fields are "key=value" lines, the keys GetPresetInfo reads. With PRESET_TITLE and "B",
-    ''' "ID=3" + CRLF + "Title:=A" becomes "ID=3" + CRLF + "Title:=B". If no field has the key, the
-    ''' same fields are joined back unchanged.
+    ''' Sets a field in GetPresetInfo's format: one CRLF line, the field's key, "=" and its value. With
+    ''' PRESET_DVD_TITLE and "B", the line "DVD Title=A" becomes "DVD Title=B"; a field that has no line yet gets one
+    ''' at the end.
     ''' </summary>
     Public Function SetPresetInfo(PresetData As String, InfType As PresetValue, NewValue As String) As String
 
@@ -22,79 +22,59 @@ Partial Module MediaTools
             Dim i As Integer = 0
             ' This names the same array as PresetArr, so writes through PresetArr are seen here.
             Dim PresetArrAR As String() = PresetArr
+            Dim Key As String = ""
+            Dim Found As Boolean = False
+
+            Select Case InfType
+                Case PresetValue.PRESET_ID : Key = "ID"
+                Case PresetValue.PRESET_DEVICE_TYPE : Key = "Device Type"
+                Case PresetValue.PRESET_FORMAT_TYPE : Key = "Format Type"
+                Case PresetValue.PRESET_FORMAT : Key = "Format"
+                Case PresetValue.PRESET_MAKER : Key = "Maker:"
+                Case PresetValue.PRESET_TITLE : Key = "Title:"
+                Case PresetValue.PRESET_IMAGE : Key = "Image:"
+                Case PresetValue.PRESET_REMOVABLE : Key = "Removable:"
+                Case PresetValue.PRESET_EDITABLE : Key = "Editable:"
+                Case PresetValue.PRESET_FAVORITE : Key = "Favorite:"
+                Case PresetValue.PRESET_VIDEO_WIDTH : Key = "Video Width"
+                Case PresetValue.PRESET_VIDEO_HEIGHT : Key = "Video Height"
+                Case PresetValue.PRESET_VIDEO_FPS : Key = "Video FPS"
+                Case PresetValue.PRESET_VIDEO_CODEC : Key = "Video Codec"
+                Case PresetValue.PRESET_VIDEO_BITRATE : Key = "Video Bitrate"
+                Case PresetValue.PRESET_VIDEO_ASPECT : Key = "Video Aspect"
+                Case PresetValue.PRESET_AUDIO_CODEC : Key = "Audio Codec"
+                Case PresetValue.PRESET_AUDIO_CHANNELS : Key = "Audio Channels"
+                Case PresetValue.PRESET_AUDIO_SAMPLE_RATE : Key = "Audio Sample Rate"
+                Case PresetValue.PRESET_AUDIO_BITRATE : Key = "Audio Bitrate"
+                Case PresetValue.PRESET_AUDIO_BITSIZE : Key = "Audio Bitsize"
+                Case PresetValue.PRESET_DVD_TITLE : Key = "DVD Title"
+                Case PresetValue.PRESET_DVD_OUTPUT_TYPE : Key = "DVD Output Type"
+                Case PresetValue.PRESET_DVD_QUALITY : Key = "DVD Quality"
+                Case PresetValue.PRESET_DVD_DISC_SIZE : Key = "DVD Disc Size"
+                Case PresetValue.PRESET_DVD_DRIVE_NAME : Key = "DVD Drive Name"
+                Case PresetValue.PRESET_BLURAY_TITLE : Key = "BluRay Title"
+                Case PresetValue.PRESET_BLURAY_OUTPUT_TYPE : Key = "BluRay Output Type"
+                Case PresetValue.PRESET_BLURAY_DISC_SIZE : Key = "BluRay Disc Size"
+                Case PresetValue.PRESET_BLURAY_DRIVE_NAME : Key = "BluRay Drive Name"
+            End Select
 
             While (True)
                 If (i >= PresetArrAR.Length) Then
                     Exit While
                 Else
                     Dim CurVal As String = PresetArrAR(i)
-                    Select Case InfType
-                        Case PresetValue.PRESET_ID
-                            ' Each field that starts with the key is replaced.
-                            If CurVal.StartsWith("ID=") Then PresetArr(i) = "ID=" & NewValue
-                        Case PresetValue.PRESET_DEVICE_TYPE
-                            If CurVal.StartsWith("Device Type=") Then PresetArr(i) = "Device Type=" & NewValue
-                        Case PresetValue.PRESET_FORMAT_TYPE
-                            If CurVal.StartsWith("Format Type=") Then PresetArr(i) = "Format Type=" & NewValue
-                        Case PresetValue.PRESET_FORMAT
-                            If CurVal.StartsWith("Format=") Then PresetArr(i) = "Format=" & NewValue
-                        Case PresetValue.PRESET_MAKER
-                            If CurVal.StartsWith("Maker:=") Then PresetArr(i) = "Maker:=" & NewValue
-                        Case PresetValue.PRESET_TITLE
-                            If CurVal.StartsWith("Title:=") Then PresetArr(i) = "Title:=" & NewValue
-                        Case PresetValue.PRESET_IMAGE
-                            If CurVal.StartsWith("Image:=") Then PresetArr(i) = "Image:=" & NewValue
-                        Case PresetValue.PRESET_REMOVABLE
-                            If CurVal.StartsWith("Removable:=") Then PresetArr(i) = "Removable:=" & NewValue
-                        Case PresetValue.PRESET_EDITABLE
-                            If CurVal.StartsWith("Editable:=") Then PresetArr(i) = "Editable:=" & NewValue
-                        Case PresetValue.PRESET_FAVORITE
-                            If CurVal.StartsWith("Favorite:=") Then PresetArr(i) = "Favorite:=" & NewValue
-                        Case PresetValue.PRESET_VIDEO_WIDTH
-                            If CurVal.StartsWith("Video Width=") Then PresetArr(i) = "Video Width=" & NewValue
-                        Case PresetValue.PRESET_VIDEO_HEIGHT
-                            If CurVal.StartsWith("Video Height=") Then PresetArr(i) = "Video Height=" & NewValue
-                        Case PresetValue.PRESET_VIDEO_FPS
-                            If CurVal.StartsWith("Video FPS=") Then PresetArr(i) = "Video FPS=" & NewValue
-                        Case PresetValue.PRESET_VIDEO_CODEC
-                            If CurVal.StartsWith("Video Codec=") Then PresetArr(i) = "Video Codec=" & NewValue
-                        Case PresetValue.PRESET_VIDEO_BITRATE
-                            If CurVal.StartsWith("Video Bitrate=") Then PresetArr(i) = "Video Bitrate=" & NewValue
-                        Case PresetValue.PRESET_VIDEO_ASPECT
-                            If CurVal.StartsWith("Video Aspect=") Then PresetArr(i) = "Video Aspect=" & NewValue
-                        Case PresetValue.PRESET_AUDIO_CODEC
-                            If CurVal.StartsWith("Audio Codec=") Then PresetArr(i) = "Audio Codec=" & NewValue
-                        Case PresetValue.PRESET_AUDIO_CHANNELS
-                            If CurVal.StartsWith("Audio Channels=") Then PresetArr(i) = "Audio Channels=" & NewValue
-                        Case PresetValue.PRESET_AUDIO_SAMPLE_RATE
-                            If CurVal.StartsWith("Audio Sample Rate=") Then PresetArr(i) = "Audio Sample Rate=" & NewValue
-                        Case PresetValue.PRESET_AUDIO_BITRATE
-                            If CurVal.StartsWith("Audio Bitrate=") Then PresetArr(i) = "Audio Bitrate=" & NewValue
-                        Case PresetValue.PRESET_AUDIO_BITSIZE
-                            If CurVal.StartsWith("Audio Bitsize=") Then PresetArr(i) = "Audio Bitsize=" & NewValue
-                        Case PresetValue.PRESET_DVD_TITLE
-                            If CurVal.StartsWith("DVD Title=") Then PresetArr(i) = "DVD Title=" & NewValue
-                        Case PresetValue.PRESET_DVD_OUTPUT_TYPE
-                            If CurVal.StartsWith("DVD Output Type=") Then PresetArr(i) = "DVD Output Type=" & NewValue
-                        Case PresetValue.PRESET_DVD_QUALITY
-                            If CurVal.StartsWith("DVD Quality=") Then PresetArr(i) = "DVD Quality=" & NewValue
-                        Case PresetValue.PRESET_DVD_DISC_SIZE
-                            If CurVal.StartsWith("DVD Disc Size=") Then PresetArr(i) = "DVD Disc Size=" & NewValue
-                        Case PresetValue.PRESET_DVD_DRIVE_NAME
-                            If CurVal.StartsWith("DVD Drive Name=") Then PresetArr(i) = "DVD Drive Name=" & NewValue
-                        Case PresetValue.PRESET_BLURAY_TITLE
-                            If CurVal.StartsWith("BluRay Title=") Then PresetArr(i) = "BluRay Title=" & NewValue
-                        Case PresetValue.PRESET_BLURAY_OUTPUT_TYPE
-                            If CurVal.StartsWith("BluRay Output Type=") Then PresetArr(i) = "BluRay Output Type=" & NewValue
-                        Case PresetValue.PRESET_BLURAY_DISC_SIZE
-                            If CurVal.StartsWith("BluRay Disc Size=") Then PresetArr(i) = "BluRay Disc Size=" & NewValue
-                        Case PresetValue.PRESET_BLURAY_DRIVE_NAME
-                            If CurVal.StartsWith("BluRay Drive Name=") Then PresetArr(i) = "BluRay Drive Name=" & NewValue
-                    End Select
+                    ' Every line starting with the key is replaced; "Format" leaves the "Format Type" lines alone.
+                    If CurVal.StartsWith(Key) And Not (Key = "Format" And CurVal.StartsWith("Format Type")) Then
+                        PresetArr(i) = Key & "=" & NewValue
+                        Found = True
+                    End If
                 End If
                 i += 1
             End While
 
+            If Not Found Then
+                Return If(PresetData = "", "", PresetData & vbNewLine) & Key & "=" & NewValue
+            End If
             Return String.Join(vbNewLine, PresetArr)
         Catch ex As Exception
             MainModule.LogsForm_Add(ex.Message & vbNewLine & "Preset Data : " & PresetData & vbNewLine & "InfType : " & CInt(InfType) & vbNewLine & "NewValue : " & NewValue & vbNewLine, LogsSection.ErrorMsg)
@@ -118,12 +98,11 @@ Partial Module MediaTools
                     Exit While
                 Else
                     Dim CurrentLine As String = MenuLines(I)
-                    ' Every matching line is read and the last one wins, and the tag matches
-                    ' anywhere in a line, not only at its start.
-                    If (CurrentLine.Contains(TagName.Trim & ":")) Then
-                        ' Replace removes every copy of "Tag:" in the line and keeps any text
-                        ' before it, so "x Title:Main" gives "x Main". The value itself is not
-                        ' trimmed.
+                    ' Every matching line is read and the last one wins. The tag must start the
+                    ' line, so "Button_Text" does not match "Has_Button_Text:".
+                    If (CurrentLine.StartsWith(TagName.Trim & ":")) Then
+                        ' Replace removes every copy of "Tag:" in the line. The value itself is
+                        ' not trimmed.
                         ReturnedVal = CurrentLine.Replace(TagName.Trim & ":", "")
                     End If
                 End If
@@ -154,9 +133,9 @@ Partial Module MediaTools
                 If (I >= MenuLinesAR.Length) Then
                     Exit While
                 Else
-                    ' Every line containing "Tag:" is rewritten, not only the first. If no line
+                    ' Every line starting with "Tag:" is rewritten, not only the first. If no line
                     ' matches, no line is added and the text comes back unchanged.
-                    If MenuLinesAR(I).Contains(TagName.Trim & ":") Then
+                    If MenuLinesAR(I).StartsWith(TagName.Trim & ":") Then
                         ' The whole line becomes "Tag:NewValue", which drops any other text on
                         ' that line.
                         MenuLines(I) = TagName.Trim & ":" & NewValue
