@@ -212,7 +212,9 @@ Partial Public Class ConverterControl
                         Else : DataString = PS2.StandardOutput.ReadToEnd
                         End If
                     End If
-                    PS2_DataString = DataString
+                    ' A read after the end of the output gives "", which must not replace what was
+                    ' read before the process was seen to exit.
+                    If DataString <> "" Then PS2_DataString = DataString
                 Catch ex As Exception
                     ' If a read fails, the completion log gets an empty text.
                     PS2_DataString = ""

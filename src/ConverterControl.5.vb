@@ -162,35 +162,35 @@ Partial Public Class ConverterControl
         Try
             ' This ensures TempFolder is set and exists before any output path is built from it.
             Create_TempFolder()
-            Dim MPlayer_CMD_String As String = "" & Replace(TempFolder, "", "", 1, -1, CompareMethod.Text) & ""
+            Dim MPlayer_CMD_String As String = " -nosound -vo jpeg:outdir=""" & Replace(TempFolder, "\", "/", 1, -1, CompareMethod.Text) & """"
 
             Dim Collectins As String = ""
             Dim Temp_PathStr As String = PathStr
 
-            If Right(Temp_PathStr, 1) = "" Then
+            If Right(Temp_PathStr, 1) = "\" Then
                 Temp_PathStr = Left(Temp_PathStr, Len(Temp_PathStr) - 1)
             End If
 
-            Temp_PathStr = "" & Temp_PathStr & ""
+            Temp_PathStr = """" & Temp_PathStr & """"
             Dim Temp_InputType As InputTypeName = InputType
 
             Select Case Temp_InputType
                 Case InputTypeName.IsVideo
 
-                    Collectins = Path.Combine(TempFolder, MakeRandomeName(10) & ".mp4")
-                    Run_PS2(FFmpeg, " -i " & PathStr & " -ss " & Convert_TimeSecToHHMMSS(FrameSecond, False) & " -frames " & TotalFrame.ToString & " -an -sameq  " & Collectins & "", ProcessReadLineMethod.ReadLine, False, True)
+                    Collectins = Path.Combine(TempFolder, MakeRandomeName(10) & ".jpg")
+                    Run_PS2(FFmpeg, " -i """ & PathStr & """ -ss " & Convert_TimeSecToHHMMSS(FrameSecond, False) & " -frames " & TotalFrame.ToString & " -an """ & Collectins & """", ProcessReadLineMethod.ReadLine, False, True)
 
                 Case InputTypeName.IsDVD
 
-                    Run_PS2(MPlayer, "" & Temp_PathStr & "" & TitleNo.ToString & "" & TotalFrame.ToString & "" & FrameSecond.ToString & "" & MPlayer_CMD_String, ProcessReadLineMethod.ReadLine, False, True)
-                    ' "######" adds no padding, so frame 5 reads "5.jpg", and 0 gives an empty
-                    ' number, ".jpg".
-                    Collectins = Path.Combine(TempFolder, String.Format("{0:######}", TotalFrame) & ".jpg")
+                    Run_PS2(MPlayer, " -dvd-device " & Temp_PathStr & " dvd://" & TitleNo.ToString & " -frames " & TotalFrame.ToString & " -ss " & FrameSecond.ToString & MPlayer_CMD_String, ProcessReadLineMethod.ReadLine, False, True)
+                    ' MPlayer's jpeg output numbers the frames with eight digits, so frame 5 reads
+                    ' "00000005.jpg".
+                    Collectins = Path.Combine(TempFolder, String.Format("{0:00000000}", TotalFrame) & ".jpg")
 
                 Case InputTypeName.IsAudio
 
                     Collectins = Path.Combine(TempFolder, MakeRandomeName(10) & ".jpg")
-                    Run_PS2(FFmpeg, "" & PathStr & "" & Collectins & "", ProcessReadLineMethod.ReadLine, False, True)
+                    Run_PS2(FFmpeg, " -i """ & PathStr & """ -an """ & Collectins & """", ProcessReadLineMethod.ReadLine, False, True)
 
                 Case InputTypeName.IsImage
 
@@ -232,8 +232,8 @@ Partial Public Class ConverterControl
                     ' stale picture. CInt throws past Integer.MaxValue, which ends in the catch
                     ' and returns Nothing.
                     For CurrentFrame As Integer = 1 To MaxFrame
-                        If My.Computer.FileSystem.FileExists(Path.Combine(TempFolder, String.Format("{0:######}", CurrentFrame) & ".jpg")) Then
-                            My.Computer.FileSystem.DeleteFile(Path.Combine(TempFolder, String.Format("{0:######}", CurrentFrame) & ".jpg"))
+                        If My.Computer.FileSystem.FileExists(Path.Combine(TempFolder, String.Format("{0:00000000}", CurrentFrame) & ".jpg")) Then
+                            My.Computer.FileSystem.DeleteFile(Path.Combine(TempFolder, String.Format("{0:00000000}", CurrentFrame) & ".jpg"))
                         End If
                     Next
 

@@ -137,46 +137,59 @@ Partial Public Class ConverterControl
 
             If Trim(Result) <> "" Then
 
-                Result = Replace(Result, "", "")
+                ' The tools end their lines with LF. Each block gets a line end before and after,
+                ' so blocks joined one after another keep their lines apart.
+                Result = Replace(vbLf & Result & vbLf, vbLf, vbCrLf)
 
+                ' Each probe's "key=value" lines become the lines GetMediaInfo reads.
                 Select Case DataType
                     Case "Length"
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
+                        Result = Replace(Result, "filename=", "Title: ")
+                        Result = Replace(Result, "duration=", "Duration:")
+                        Result = Replace(Result, "start_time=", "start:")
+                        Result = Replace(Result, "codec_name=", "Audio: ")
+                        Result = Replace(Result, "sample_rate=", "Audio rate: ")
+                        Result = Replace(Result, "channels=", "Audio channels: ")
                         ' These defaults are set only when the probe gave no start time or length,
                         ' so real values are never overwritten.
-                        If MediaTools.GetMediaInfo(Result, MediaTools.MediaInfoType.START_TIME, "") = "" Then
-                            Result = MediaTools.SetMediaInfo(Result, MediaTools.MediaInfoType.START_TIME, "")
+                        If MediaTools.GetMediaInfo(Result, MediaTools.MediaInfoType.START_TIME, "") = NoneInfoStr Then
+                            Result = MediaTools.SetMediaInfo(Result, MediaTools.MediaInfoType.START_TIME, "0")
                         End If
-                        If MediaTools.GetMediaInfo(Result, MediaTools.MediaInfoType.LENGTH, "") = "" Then
-                            Result = MediaTools.SetMediaInfo(Result, MediaTools.MediaInfoType.LENGTH, "")
+                        If MediaTools.GetMediaInfo(Result, MediaTools.MediaInfoType.LENGTH, "") = NoneInfoStr Then
+                            Result = MediaTools.SetMediaInfo(Result, MediaTools.MediaInfoType.LENGTH, "0")
                         End If
 
-                    Case ""
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
-                        Result = Result & ""
-                        Result = Replace(Result, "", "")
+                    Case "Video"
+                        Result = Replace(Result, "codec_name=", "Video: ")
+                        Result = Replace(Result, "width=", "Width: ")
+                        Result = Replace(Result, "height=", "Height: ")
+                        Result = Replace(Result, "r_frame_rate=", "fps: ")
+                        Result = Replace(Result, "start_time=", "start:")
+                        Result = Replace(Result, "filename=", "Title: ")
+                        Result = Replace(Result, "duration=", "Duration:")
 
-                    Case ""
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
-                        Result = Replace(Result, "", "")
+                    Case "Audio"
+                        Result = Replace(Result, "codec_name=", "Audio: ")
+                        Result = Replace(Result, "sample_rate=", "Audio rate: ")
+                        Result = Replace(Result, "channels=", "Audio channels: ")
+                        Result = Replace(Result, "bit_rate=", "Audio bitrate: ")
+
+                    Case "MPlayer"
+                        ' MPlayer's -identify keys. Its stream IDs, languages, DVD titles and
+                        ' seekable flag are read under their own keys.
+                        Result = Replace(Result, "ID_VIDEO_WIDTH=", "Width: ")
+                        Result = Replace(Result, "ID_VIDEO_HEIGHT=", "Height: ")
+                        Result = Replace(Result, "ID_START_TIME=", "start:")
+                        Result = Replace(Result, "ID_LENGTH=", "Duration:")
+                        Result = Replace(Result, "ID_FILENAME=", "Title: ")
 
                 End Select
 
                 ' A frame rate reported as two parts is turned into one number. For example, 30000
-                ' and 1001 give about 29.97.
-                If InStr(MediaTools.GetMediaInfo(Result, MediaTools.MediaInfoType.VIDEO_FPS, ""), "", CompareMethod.Text) <> 0 Then
-                    Dim FpsParts As String() = Split(MediaTools.GetMediaInfo(Result, MediaTools.MediaInfoType.VIDEO_FPS, ""), "", -1, CompareMethod.Text)
+                ' and 1001 give about 29.97. GetMediaInfo's "N/A" for a block without one also
+                ' holds a "/", so it is left alone.
+                If MediaTools.GetMediaInfo(Result, MediaTools.MediaInfoType.VIDEO_FPS, "") <> NoneInfoStr AndAlso InStr(MediaTools.GetMediaInfo(Result, MediaTools.MediaInfoType.VIDEO_FPS, ""), "/", CompareMethod.Text) <> 0 Then
+                    Dim FpsParts As String() = Split(MediaTools.GetMediaInfo(Result, MediaTools.MediaInfoType.VIDEO_FPS, ""), "/", -1, CompareMethod.Text)
                     ' This is floating-point division, so a zero second part gives Infinity or NaN
                     ' rather than an exception.
                     Dim FpsValue As Double = Val(FpsParts(0)) / Val(FpsParts(1))

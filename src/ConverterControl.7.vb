@@ -18,10 +18,13 @@ Partial Public Class ConverterControl
     Private Const BlurayPathFind As String = """"
     Private Const BlurayPathReplace As String = ""
     Private Const FramesZeroArg As String = " -frames 0"
-    Private Const VideoProbe_Start As String = "-v error -select_streams v:0 -show_entries stream=codec_name,width,height,r_frame_rate,display_aspect_ratio,bit_rate:format=duration,start_time -of default=noprint_wrappers=1 """
-    Private Const AudioStreamProbe_Start As String = "-v error -select_streams a -show_entries stream=index,codec_name,sample_rate,channels,bit_rate:stream_tags=language -of default=noprint_wrappers=1 """
-    Private Const AudioProbe_Start As String = "-v error -select_streams a:0 -show_entries stream=codec_name,sample_rate,channels,bit_rate:format=duration,start_time -of default=noprint_wrappers=1 """
-    Private Const SubtitleProbe_Start As String = "-v error -select_streams s -show_entries stream=index:stream_tags=language -of default=noprint_wrappers=1 """
+    ''' <summary>
+    ''' FFProbe's "key=value" lines, which Translate_FFProbe_Tags turns into GetMediaInfo's lines.
+    ''' </summary>
+    Private Const VideoProbe_Start As String = "-v error -select_streams v:0 -show_entries stream=codec_name,width,height,r_frame_rate:format=filename,duration,start_time -of default=noprint_wrappers=1 """
+    Private Const AudioStreamProbe_Start As String = "-v error -select_streams a -show_entries stream=codec_name,sample_rate,channels,bit_rate -of default=noprint_wrappers=1 """
+    Private Const AudioProbe_Start As String = "-v error -select_streams a:0 -show_entries stream=codec_name,sample_rate,channels:format=filename,duration,start_time -of default=noprint_wrappers=1 """
+    Private Const SubtitleProbe_Start As String = "-v error -select_streams s -show_entries stream=codec_name -of default=noprint_wrappers=1 """
     Private Const SubtitleProbe_End As String = """"
     Private Const TempVideoProbe_Start As String = VideoProbe_Start
     Private Const TempAudioProbe_Start As String = AudioStreamProbe_Start
@@ -32,6 +35,7 @@ Partial Public Class ConverterControl
     Private Const AudioTag As String = "Audio"
     Private Const SubtitleTag As String = "Subtitle"
     Private Const TempVideoTag As String = "Video"
+    Private Const MPlayerTag As String = "MPlayer"
     Private Const Convert_Ext As String = ".SWF"
     Private Const Convert_ExtLower As String = ".swf"
     Private Const NoMPlayer_Ext As String = ".nomplayer"
@@ -48,12 +52,15 @@ Partial Public Class ConverterControl
     Private Const DRM_Tag As String = "Yes"
     Private Const DvdDRM_Tag As String = "Yes"
     Private Const ProtectedMp4_ext As String = "drms"
-    Private Const ErrorInfoCannotFindTrackInfoStr As String = "ERROR"
+    Private Const ErrorInfoCannotFindTrackInfoStr As String = MediaTools.MSG_Error
     Private Const ErrorInfoShortTitleStr As String = "SHORT_TITLE"
     Private Const DefaultFontPath As String = ""
     Private Const FontFileName As String = "\arial.ttf"
-    Private Const InfoTag_Input As String = "SOURCE_MEDIA_PATH "
-    Private Const InfoTag_Name As String = vbCrLf & "ORIGINAL_MEDIA_PATH "
+    ''' <summary>
+    ''' The lines GetMediaInfo reads as SOURCE_MEDIA_PATH and ORIGINAL_MEDIA_PATH.
+    ''' </summary>
+    Private Const InfoTag_Input As String = "Opening '"
+    Private Const InfoTag_Name As String = vbCrLf & "Media Path: "
     Private Const InfoTag_Font As String = vbCrLf & "ASubfont "
     Private Const InfoTag_FontEnd As String = vbCrLf
     Private Const InfoTag_Raw As String = ""
@@ -96,7 +103,7 @@ Partial Public Class ConverterControl
             Case ConverterControl.InputTypeName.IsDVD
                 ' Quotes in the DVD path are replaced before it is embedded in the MPlayer
                 ' argument string.
-                the_RawData = Run_PS2(MPlayer, DvdArgs_Start & Replace(PathStr, QuoteChar, DvdQuoteReplace, 1, -1, CompareMethod.Text) & DvdArgs_Mid & ExParam & FramesZeroArg, ConverterControl.ProcessReadLineMethod.ReadToEnd, False, True)
+                the_RawData = Translate_FFProbe_Tags(Run_PS2(MPlayer, DvdArgs_Start & Replace(PathStr, QuoteChar, DvdQuoteReplace, 1, -1, CompareMethod.Text) & DvdArgs_Mid & ExParam & FramesZeroArg, ConverterControl.ProcessReadLineMethod.ReadToEnd, False, True), MPlayerTag)
 
             Case ConverterControl.InputTypeName.IsAudio
                 the_RawData = Run_PS2(MPlayer, AudioArgs_Start & PathStr & AudioArgs_End, ConverterControl.ProcessReadLineMethod.ReadToEnd, False, False)
@@ -124,7 +131,7 @@ Partial Public Class ConverterControl
                 ' Files with NoMPlayer_Ext skip every probe and reach the dimension check with
                 ' empty data.
                 If Path.GetExtension(PathStr) <> NoMPlayer_Ext Then
-                    the_RawData = Run_PS2(MPlayer, VideoArgs_Start & PathStr & CmdLineEnd, ConverterControl.ProcessReadLineMethod.ReadToEnd, False, False)
+                    the_RawData = Translate_FFProbe_Tags(Run_PS2(MPlayer, VideoArgs_Start & PathStr & CmdLineEnd, ConverterControl.ProcessReadLineMethod.ReadToEnd, False, False), MPlayerTag)
 
                     FFP_Video = Run_PS2(FFProbe, VideoProbe_Start & PathStr & CmdLineEnd, ConverterControl.ProcessReadLineMethod.ReadToEnd, False, False)
                     If MediaTools.WaitForm_PushedCancel Then GoTo NoMedia '->

@@ -154,22 +154,22 @@ Partial Public Class FileListControl
         Try
             ' Borders are painted only in the idle state and only for a positive size.
             If CBool(RowBorderSize > 0 And HostPanelName.Tag = CanvasStatus.List_Idle) Then
-                If Not FilePanelSelect(CInt(CallByName(sender, "", CallType.Get))).Checked Then
+                If Not FilePanelSelect(CInt(CallByName(sender, "Tag", CallType.Get))).Checked Then
                     Using BorderBrush As New SolidBrush(RowBorderColor)
                         ' Integer division sets the inset. With RowBorderSize 3 the shape starts
                         ' at 1,1 and is 3 smaller than each value read from the sender.
-                        CallByName(e.Graphics, "", CallType.Method, New Pen(BorderBrush, RowBorderSize), RowBorderSize \ 2, RowBorderSize \ 2, CallByName(sender, "", CallType.Get) - RowBorderSize, CallByName(sender, "", CallType.Get) - RowBorderSize)
+                        CallByName(e.Graphics, "DrawRectangle", CallType.Method, New Pen(BorderBrush, RowBorderSize), RowBorderSize \ 2, RowBorderSize \ 2, CallByName(sender, "Width", CallType.Get) - RowBorderSize, CallByName(sender, "Height", CallType.Get) - RowBorderSize)
                     End Using
                 Else
                     ' Checked rows get the selected colour as their border instead of
                     ' RowBorderColor.
                     Using SelectedBrush As New SolidBrush(RowBackColorSelected)
-                        CallByName(e.Graphics, "", CallType.Method, New Pen(SelectedBrush, RowBorderSize), RowBorderSize \ 2, RowBorderSize \ 2, CallByName(sender, "", CallType.Get) - RowBorderSize, CallByName(sender, "", CallType.Get) - RowBorderSize)
+                        CallByName(e.Graphics, "DrawRectangle", CallType.Method, New Pen(SelectedBrush, RowBorderSize), RowBorderSize \ 2, RowBorderSize \ 2, CallByName(sender, "Width", CallType.Get) - RowBorderSize, CallByName(sender, "Height", CallType.Get) - RowBorderSize)
                     End Using
                 End If
             End If
         Catch ex As Exception
-            MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
+            MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "Tag", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
         End Try
     End Sub
 

@@ -13,29 +13,29 @@ Partial Public Class FileListControl
     Private Sub FilePanelTitle_Click(sender As Object, e As EventArgs)
         ' While the canvas is locked, handlers ignore user input.
         If CanvasIsLock = True Then Exit Sub
-        ' Every row control carries Ro_Index, and this late-bound access depends on that.
-        ShowRenameBox(sender.Ro_Index, True)
+        ' Every row control carries its row index in Tag.
+        ShowRenameBox(CInt(sender.Tag), True)
     End Sub
 
     Private Sub FilePanelTitle_MouseEnter(sender As Object, e As EventArgs)
         If CanvasIsLock = True Then Exit Sub
         Try
-            ShowMouseHover(sender.Ro_Index)
+            ShowMouseHover(CInt(sender.Tag))
             ' The edit icon is repositioned on hover because the title width may have changed.
-            Refresh(sender.Ro_Index)
-            FilePanelEditTitle(sender.Ro_Index).Visible = True
-            FilePanelEditTitle(sender.Ro_Index).BackgroundImage = My.Resources.row_edit_title
+            Refresh(CInt(sender.Tag))
+            FilePanelEditTitle(CInt(sender.Tag)).Visible = True
+            FilePanelEditTitle(CInt(sender.Tag)).BackgroundImage = My.Resources.row_edit_title
         Catch ex As Exception
-            LogsForm_Add(ex.Message & " >> FilePanelTitle_MouseEnter Error At Row (" & sender.Ro_Index & "), Count=" & Count.ToString & ")", LogsSection.ErrorMsg)
+            LogsForm_Add(ex.Message & " >> FilePanelTitle_MouseEnter Error At Row (" & CInt(sender.Tag) & "), Count=" & Count.ToString & ")", LogsSection.ErrorMsg)
         End Try
     End Sub
     Private Sub FilePanelTitle_MouseLeave(sender As Object, e As EventArgs)
         If CanvasIsLock = True Then Exit Sub
         ' Only the icon image is cleared, and the edit picture box stays visible.
-        FilePanelEditTitle(sender.Ro_Index).BackgroundImage = Nothing
+        FilePanelEditTitle(CInt(sender.Tag)).BackgroundImage = Nothing
     End Sub
     Private Sub FilePanelTitle_SizeChanged(sender As Object, e As EventArgs)
-        Refresh(sender.Ro_Index)
+        Refresh(CInt(sender.Tag))
     End Sub
     Public Sub Refresh(RowIndex As Integer)
         Try
@@ -68,18 +68,18 @@ Partial Public Class FileListControl
             Select Case e.KeyCode
                 Case Keys.Return
                     ' A blank or all-space entry is ignored and the rename box stays open.
-                    If Trim(FilePanelTitleTextBox(sender.Ro_Index).Text) <> String.Empty Then
+                    If Trim(FilePanelTitleTextBox(CInt(sender.Tag)).Text) <> String.Empty Then
                         ' The extension comes from the current title, so "clip.mp4" renamed to
                         ' "movie" becomes "movie.mp4".
-                        Dim FileExt As String = IO.Path.GetExtension(FilePanelTitle(sender.Ro_Index).Text)
-                        FilePanelTitle(sender.Ro_Index).Text = FilePanelTitleTextBox(sender.Ro_Index).Text & FileExt
-                        ShowRenameBox(sender.Ro_Index, False)
+                        Dim FileExt As String = IO.Path.GetExtension(FilePanelTitle(CInt(sender.Tag)).Text)
+                        FilePanelTitle(CInt(sender.Tag)).Text = FilePanelTitleTextBox(CInt(sender.Tag)).Text & FileExt
+                        ShowRenameBox(CInt(sender.Tag), False)
                     End If
             End Select
             ' The key is not consumed, so the text box still handles it normally.
             e.Handled = False
         Catch ex As Exception
-            LogsForm_Add(ex.Message & " >> FilePanelTitleTextBox_KeyDown Error At Row (" & sender.Ro_Index & "), Count=" & Count.ToString & ")", LogsSection.ErrorMsg)
+            LogsForm_Add(ex.Message & " >> FilePanelTitleTextBox_KeyDown Error At Row (" & CInt(sender.Tag) & "), Count=" & Count.ToString & ")", LogsSection.ErrorMsg)
         End Try
     End Sub
     Private Sub FilePanelTitleTextBox_LostFocus(sender As Object, e As EventArgs)
@@ -87,17 +87,17 @@ Partial Public Class FileListControl
 
     Private Sub FilePanelEditButton_Click(sender As Object, e As EventArgs)
         If CanvasIsLock = True Then Exit Sub
-        ' The edit action is allowed only when the list holds at most one row.
-        If Count > 1 Then Exit Sub
-        ShowRenameBox(-1, False)
+        ' As the other row buttons do, an open rename box is closed first when the list holds
+        ' more than one row.
+        If Count() > 1 Then ShowRenameBox(-1, False)
         RaiseEvent FileEdit_Click(sender, e)
     End Sub
     Private Sub FilePanelEditButton_MouseEnter(sender As Object, e As EventArgs)
         If CanvasIsLock = True Then Exit Sub
         Try
-            ShowMouseHover(sender.Ro_Index)
+            ShowMouseHover(CInt(sender.Tag))
         Catch ex As Exception
-            LogsForm_Add(ex.Message & " >> FilePanelEditButton_MouseEnter Error At Row (" & sender.Ro_Index & "), Count=" & Count.ToString & ")", LogsSection.ErrorMsg)
+            LogsForm_Add(ex.Message & " >> FilePanelEditButton_MouseEnter Error At Row (" & CInt(sender.Tag) & "), Count=" & Count.ToString & ")", LogsSection.ErrorMsg)
         End Try
     End Sub
 
@@ -117,19 +117,18 @@ Partial Public Class FileListControl
         Try
             Select Case Status
                 Case RowStatus.List_Ready
-                    ' Ready clears the background image, which removes any earlier done or error
-                    ' image.
-                    FilePanelScreenShot(RowIndex).BackgroundImage = Nothing
+                    ' Ready clears the status image drawn over the thumbnail, which removes any
+                    ' earlier done or error image.
+                    FilePanelScreenShot(RowIndex).Image = Nothing
                     HostPanelName.Tag = CanvasStatus.List_Idle
                 Case RowStatus.List_InProgress
                     HostPanelName.Tag = CanvasStatus.List_Busy
                 Case RowStatus.List_Done
-                    ' The done or error image replaces whatever background the row had, including
-                    ' a thumbnail set by SetScreenShot.
-                    FilePanelScreenShot(RowIndex).BackgroundImage = My.Resources.row_status_done
+                    ' The done or error image is drawn over the thumbnail (the background image).
+                    FilePanelScreenShot(RowIndex).Image = My.Resources.row_status_done
                     HostPanelName.Tag = CanvasStatus.List_Idle
                 Case RowStatus.List_Error
-                    FilePanelScreenShot(RowIndex).BackgroundImage = My.Resources.row_status_error
+                    FilePanelScreenShot(RowIndex).Image = My.Resources.row_status_error
                     HostPanelName.Tag = CanvasStatus.List_Idle
             End Select
             ' The status is stored as its integer value in the row's hidden status label, and
@@ -189,7 +188,7 @@ Partial Public Class FileListControl
     End Function
     Public Function GetScreenShot(ByVal RowIndex As Integer) As Image
         Try
-            GetScreenShot = FilePanelScreenShot(RowIndex).Image
+            GetScreenShot = FilePanelScreenShot(RowIndex).BackgroundImage
         Catch ex As Exception
             LogsForm_Add(ex.Message & " >> GetThumb Error At Row (" & RowIndex & "), Count=" & Count.ToString & ")", LogsSection.ErrorMsg)
             GetScreenShot = Nothing

@@ -6,7 +6,8 @@ Imports System.IO
 ''' </summary>
 Public Class FrmBrowseDisc
     ''' <summary>
-    ''' Stays empty until a tile sets it. A drive tile stores the drive root, such as "E:\".
+    ''' Stays empty until a tile sets it. A drive tile stores the drive root, such as "E:\" (under Mono
+    ''' the mount point, such as "/media/cdrom").
     ''' </summary>
     Public SelectedPath As String = ""
 
@@ -79,12 +80,12 @@ Public Class FrmBrowseDisc
                 ' IsReady is False when the drive has no media. Such tiles are tagged "NoDisc",
                 ' and clicking them does nothing.
                 If ValidDiscFound(DriveIndex).IsReady = False Then
-                    DriveTitrle = "(" + ValidDiscFound(DriveIndex).Name.Substring(0, 2) + ") " + My.Resources.GlobalString.frmBrowseDisc_MakeDriveList_NoDisc
+                    DriveTitrle = "(" + ValidDiscFound(DriveIndex).Name.TrimEnd("\"c) + ") " + My.Resources.GlobalString.frmBrowseDisc_MakeDriveList_NoDisc
                     AddItem(MediaTools.ReplaceImageColor(My.Resources.form_disc_nodisc, Color.Black, Color.DarkGray, 50), DriveTitrle, "NoDisc", Color.Transparent)
                 Else
                     ' VolumeLabel is read only on ready drives, because reading it on a drive with
                     ' no disc raises an IOException.
-                    DriveTitrle = "(" + ValidDiscFound(DriveIndex).Name.Substring(0, 2) + ") " + ValidDiscFound(DriveIndex).VolumeLabel
+                    DriveTitrle = "(" + ValidDiscFound(DriveIndex).Name.TrimEnd("\"c) + ") " + ValidDiscFound(DriveIndex).VolumeLabel
                     AddItem(MediaTools.ReplaceImageColor(My.Resources.form_disc, Color.Black, SkinColors.Color_ButtonIcon, 50), DriveTitrle, ValidDiscFound(DriveIndex).Name, Color.Transparent)
 
                 End If
@@ -144,7 +145,7 @@ Public Class FrmBrowseDisc
                 FolderBrowseDialog.ShowNewFolderButton = False
                 FolderBrowseDialog.SelectedPath = Environment.GetFolderPath(System.Environment.SpecialFolder.MyVideos)
                 ' The saved folder replaces My Videos only if it still exists.
-                If My.Computer.FileSystem.DirectoryExists(My.Settings.History_OpenFolder) Then FolderBrowseDialog.SelectedPath = My.Settings.History_OpenFolder
+                If My.Computer.FileSystem.DirectoryExists(My.Settings.History_OpenDisc) Then FolderBrowseDialog.SelectedPath = My.Settings.History_OpenDisc
                 FolderBrowseDialog.Description = My.Resources.GlobalString.frmBrowseDisc_FlowLayoutPanel_Childs_Click_ChooseDVDFolder
 
                 Try
@@ -172,7 +173,7 @@ Public Class FrmBrowseDisc
                 Else
                     BrowsePicture.InitialDirectory = System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyVideos)
                 End If
-                BrowsePicture.Filter = ""
+                BrowsePicture.Filter = "ISO (*.iso)|*.iso"
                 BrowsePicture.FilterIndex = 1
                 BrowsePicture.FileName = ""
                 BrowsePicture.RestoreDirectory = True

@@ -20,7 +20,7 @@ Partial Public Class FrmMain
 
 #End Region
 
-	Private Sub Buttons_ClickAction(sender As Object, e As EventArgs)
+	Private Sub Buttons_ClickAction(sender As Object, e As EventArgs) Handles AddVideoMenu.Click, Button_AddFiles.Click, AddAudioMenu.Click, Button_AddMusic.Click, AddDVDMenu.Click, Button_AddDVD.Click, AddPhotoMenu.Click, Button_AddPhoto.Click, AddURLMenu.Click, Button_AddURL.Click, AddFolderMenu.Click, Button_GPlus.Click, Button_Twitter.Click, Button_FaceBook.Click, Button_Pause.Click, Button_CompanyLogo.Click, Button_Convert.Click, PropertiesMenu.Click
 
 		' Several buttons and menu items share this handler, so it branches on the sender's
 		' control name. The late-bound sender.Name needs Option Strict Off.
@@ -235,13 +235,13 @@ Partial Public Class FrmMain
 					Return
 				End Try
 
-				' Builds one line per known input format key, each prefixed with "-". For keys avi
-				' and mp4 this gives a newline then "-avi", and a newline then "-mp4".
+				' Builds one pattern per known input format key, each followed by the separator
+				' AddFolder splits on. For keys avi and mp4 this gives "*.avi_*.mp4_".
 				Dim UnauthorizedUploader As String = ""
 
 				For I As Integer = 0 To MediaTools.Dictionary_Input_Format.Count - 1
 
-					UnauthorizedUploader &= vbNewLine & "-" & MediaTools.Dictionary_Input_Format.Keys.ElementAtOrDefault(I)
+					UnauthorizedUploader &= "*." & MediaTools.Dictionary_Input_Format.Keys.ElementAtOrDefault(I) & MediaTools.DarkRedTm
 
 				Next
 

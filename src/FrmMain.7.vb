@@ -53,7 +53,7 @@ Partial Public Class FrmMain
 
 #Region "Timer_CommandLine"
 
-    Private Sub Timer_CommandLine_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer_CommandLine_Tick(sender As Object, e As EventArgs) Handles Timer_CommandLine.Tick
         Try
             ' To avoid multiple calling (triggered too often by the Timer)
             Timer_CommandLine.Enabled = False   ' stop

@@ -24,6 +24,11 @@ Partial Public Class FrmMain
 
     Public Sub New()
         InitializeComponent()
+        ' Drag events don't pass from a control to its parent, so every control a drop can land
+        ' on accepts it.
+        For Each DropTarget As Control In New Control() {Me, Panel_FileList, Panel_FileListMain, Panel_DragFile, Label_DragInstruction, PictureBox_Training1}
+            DropTarget.AllowDrop = True
+        Next
     End Sub
 
 #Region "Events"
@@ -109,7 +114,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Raises every time when you drag a file(s) with the mouse. This event is used to add file(s) in the list.
     ''' </summary>
-    Private Sub FrmMain_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop
+    Private Sub FrmMain_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop, Panel_FileList.DragDrop, Panel_FileListMain.DragDrop, Panel_DragFile.DragDrop, Label_DragInstruction.DragDrop, PictureBox_Training1.DragDrop
         ' Errors here are swallowed without logging, unlike the other handlers.
         Try
             If AllowToAddFile Then
@@ -122,10 +127,10 @@ Partial Public Class FrmMain
                     ' dropped items are ignored.
                     If File.GetAttributes(LocalFilePath(0)) = FileAttributes.Directory Then
                         Dim InputFiles As String = ""
-                        ' Builds a pattern list such as "*.mp4;*.avi;" from the input format keys,
-                        ' with a trailing semicolon.
+                        ' Builds a pattern list such as "*.mp4_*.avi_" from the input format keys,
+                        ' each followed by the separator AddFolder splits on.
                         For i = 0 To MediaTools.Dictionary_Input_Format.Count - 1
-                            InputFiles &= "*." & MediaTools.Dictionary_Input_Format.Keys(i) & ";"
+                            InputFiles &= "*." & MediaTools.Dictionary_Input_Format.Keys(i) & MediaTools.DarkRedTm
                         Next
                         Dim FolderFile As List(Of String) = MediaTools.AddFolder(LocalFilePath(0), 500, InputFiles)
                         If FolderFile.Count > 0 Then MediaTools.AddFile(FolderFile.ToArray, False)
@@ -141,7 +146,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Raises every time when you drag a file(s) with the mouse.
     ''' </summary>
-    Private Sub FrmMain_DragEnter(sender As Object, e As DragEventArgs) Handles Me.DragEnter
+    Private Sub FrmMain_DragEnter(sender As Object, e As DragEventArgs) Handles Me.DragEnter, Panel_FileList.DragEnter, Panel_FileListMain.DragEnter, Panel_DragFile.DragEnter, Label_DragInstruction.DragEnter, PictureBox_Training1.DragEnter
         Try
             If AllowToAddFile Then
                 TrainingMotion.Hide()

@@ -10,8 +10,9 @@ Partial Module MediaTools
             GetMediaType = M_MediaType.MediaType_Unkown
 
             Dim rt As String = UCaseTxt(GetMediaInfo(DataInfo, MediaInfoType.FILENAME_ID, ""))
-            If InStr(rt, "VTSDIR", CompareMethod.Text) <> 0 Then GetMediaType = M_MediaType.MediaType_DVD
-            ' This test runs after the VTSDIR test, so a name holding both markers counts as
+            ' A DVD title's name is the dvd:// address its probe played.
+            If InStr(rt, "DVD://", CompareMethod.Text) <> 0 Then GetMediaType = M_MediaType.MediaType_DVD
+            ' This test runs after the DVD test, so a name holding both markers counts as
             ' Blu-ray.
             If InStr(rt, "BDMV", CompareMethod.Text) <> 0 Then GetMediaType = M_MediaType.MediaType_BD
 

@@ -49,18 +49,19 @@ Partial Module MediaTools
                     Case MediaInfoType.AUDIO_NCH
                         If t.Contains("Audio channels: ") Then Result = t.Replace("Audio channels: ", "")
                     Case MediaInfoType.START_TIME
-                        ' CDbl follows the current culture and throws when the rest of the line is
-                        ' not a number. The Catch then sets "N/A" for the whole call, even if an
-                        ' earlier line had already matched.
-                        If t.Contains("start:") Then Result = Convert_TimeSecToHHMMSS(CDbl(t.Replace("start:", "")), False)
+                        ' Seconds, as the probe wrote them; callers Val() them.
+                        If t.Contains("start:") Then Result = t.Replace("start:", "")
                     Case MediaInfoType.START_TIME_FORMAT
                         If t.Contains("Seekable: ") Then Result = t.Replace("Seekable: ", "")
                     Case MediaInfoType.LENGTH
-                        If t.Contains("Duration:") Then Result = Convert_TimeSecToHHMMSS(CDbl(t.Replace("Duration:", "")), False)
+                        If t.Contains("Duration:") Then Result = t.Replace("Duration:", "")
                     Case MediaInfoType.LENGTH_TIME_FORMAT
-                        If t.Contains("crop_bottom/crop_left/padding_right/padding_left/padding_top/padding_bottom: ") Then Result = t.Replace("crop_bottom/crop_left/padding_right/padding_left/padding_top/padding_bottom: ", "")
+                        ' The same length as hh:mm:ss.ff. CDbl follows the current culture and
+                        ' throws when the rest of the line is not a number. The Catch then sets
+                        ' "N/A" for the whole call, even if an earlier line had already matched.
+                        If t.Contains("Duration:") Then Result = Convert_TimeSecToHHMMSS(CDbl(t.Replace("Duration:", "")), False)
                     Case MediaInfoType.SEEKABLE
-                        If t.Contains("Seekable: ") Then Result = t.Replace("Seekable: ", "")
+                        If t.Contains("ID_SEEKABLE=") Then Result = t.Replace("ID_SEEKABLE=", "")
                     Case MediaInfoType.CHAPTERS
                         If t.Contains("Chapters:") Then Result = t.Replace("Chapters:", "")
                     Case MediaInfoType.CLIP_INFO_TOTAL
@@ -81,33 +82,33 @@ Partial Module MediaTools
                             If t.Contains("value" & ExParam & "=") Then Result = t.Replace("value" & ExParam & "=", "")
                         End If
                     Case MediaInfoType.AUDIO_ID
-                        If t.Contains("Stream #") Then
-                            ' The first stream number replaces "N/A"; later ones are added on new
-                            ' lines only if InStr finds no copy of them in Result. InStr matches
+                        ' The ID lines are MPlayer's own, kept in the probe data.
+                        If t.Contains("ID_AUDIO_ID=") Then
+                            ' The first stream number replaces "N/A"; later ones are added after a
+                            ' DarkRedTm only if InStr finds no copy of them in Result. InStr matches
                             ' substrings, ignoring case, so a number is skipped when it is part of
                             ' one already kept. For example, with Result "0:11", a later "1" is
                             ' dropped.
                             If Result = "N/A" Then
-                                Result = t.Replace("Stream #", "")
-                            ElseIf InStr(Result, t.Replace("Stream #", ""), CompareMethod.Text) = 0 Then
+                                Result = t.Replace("ID_AUDIO_ID=", "")
+                            ElseIf InStr(Result, t.Replace("ID_AUDIO_ID=", ""), CompareMethod.Text) = 0 Then
                                 ' A remainder of exactly "0" is added only when Result is blank.
                                 ' Result cannot be "N/A" at this point, so a "0" after any real
                                 ' entry is never added.
-                                If t.Replace("Stream #", "") = "0" Then
-                                    If Trim(Result) = "" Then Result &= vbCrLf & t.Replace("Stream #", "")
+                                If t.Replace("ID_AUDIO_ID=", "") = "0" Then
+                                    If Trim(Result) = "" Then Result &= DarkRedTm & t.Replace("ID_AUDIO_ID=", "")
                                 Else
-                                    Result &= vbCrLf & t.Replace("Stream #", "")
+                                    Result &= DarkRedTm & t.Replace("ID_AUDIO_ID=", "")
                                 End If
                             End If
                         End If
                     Case MediaInfoType.AUDIO_ID_LANG
-                        ' When ExParam is empty, this looks for "Stream #:", so a stream number
+                        ' When ExParam is empty, this looks for "ID_AID__LANG=", so a stream number
                         ' must be given for a language to be found.
-                        If t.Contains("Stream #" & ExParam & ":") Then
+                        If t.Contains("ID_AID_" & ExParam & "_LANG=") Then
                             ' The text before the first "(" is the language key. For example, with
-                            ' ExParam "2", the line "Stream #2:eng (AC3)" gives t1(0) = "eng ",
-                            ' which is trimmed to "eng" for the lookup.
-                            t1 = Split(t.Replace("Stream #" & ExParam & ":", ""), "(", -1, CompareMethod.Text)
+                            ' ExParam "2", the line "ID_AID_2_LANG=eng" gives t1(0) = "eng".
+                            t1 = Split(t.Replace("ID_AID_" & ExParam & "_LANG=", ""), "(", -1, CompareMethod.Text)
                             ' If the lookup finds no name, Result is left empty or Nothing, and
                             ' both of those equal "" in VB. In that case the next line keeps the
                             ' untrimmed text that came before the "(" instead.
@@ -115,18 +116,18 @@ Partial Module MediaTools
                             If Result = "" Then Result = t1(0)
                         End If
                     Case MediaInfoType.SUBTITLE_ID
-                        If t.Contains("Stream #") Then
+                        If t.Contains("ID_SUBTITLE_ID=") Then
                             ' Unlike AUDIO_ID, there is no duplicate check here, so every matching
                             ' line is added to the list, even repeated ones.
                             If Result = "N/A" Then
-                                Result = t.Replace("Stream #", "")
+                                Result = t.Replace("ID_SUBTITLE_ID=", "")
                             Else
-                                Result &= vbCrLf & t.Replace("Stream #", "")
+                                Result &= DarkRedTm & t.Replace("ID_SUBTITLE_ID=", "")
                             End If
                         End If
                     Case MediaInfoType.SUBTITLE_ID_LANG
-                        If t.Contains("Stream #" & ExParam & ":") Then
-                            t1 = Split(t.Replace("Stream #" & ExParam & ":", ""), "(", -1, CompareMethod.Text)
+                        If t.Contains("ID_SID_" & ExParam & "_LANG=") Then
+                            t1 = Split(t.Replace("ID_SID_" & ExParam & "_LANG=", ""), "(", -1, CompareMethod.Text)
                             Dictionary_LngCultureName.TryGetValue(t1(0).Trim, Result)
                             If Result = "" Then Result = t1(0)
                         End If
@@ -135,7 +136,7 @@ Partial Module MediaTools
                     Case MediaInfoType.DEMUXER_ID
                         If t.Contains("demuxer: ") Then Result = t.Replace("demuxer: ", "")
                     Case MediaInfoType.DVD_TOTAL_TITLES
-                        If t.Contains("Found MPEG PS at disc title ") Then Result = t.Replace("Found MPEG PS at disc title ", "")
+                        If t.Contains("ID_DVD_TITLES=") Then Result = t.Replace("ID_DVD_TITLES=", "")
                     Case MediaInfoType.DVD_TITLE_CHAPTERS
                         ' For an empty ExParam, the test is on "there are" but the removed text is
                         ' "there are " with a trailing space. The numbered form removes the whole
@@ -153,24 +154,26 @@ Partial Module MediaTools
                         End If
                     Case MediaInfoType.DVD_TITLE_LENGTH
                         ' The test is written in reverse of the other numbered cases, but it means
-                        ' the same thing: a non-blank ExParam chooses the "Length: N=" key.
+                        ' the same thing: a non-blank ExParam chooses MPlayer's
+                        ' "ID_DVD_TITLE_N_LENGTH=" key. The result is seconds.
                         If Trim(ExParam) <> "" Then
-                            If t.Contains("Length: " & ExParam & "=") Then Result = Convert_TimeSecToHHMMSS(CDbl(t.Replace("Length: " & ExParam & "=", "")), False)
+                            If t.Contains("ID_DVD_TITLE_" & ExParam & "_LENGTH=") Then Result = t.Replace("ID_DVD_TITLE_" & ExParam & "_LENGTH=", "")
                         Else
-                            If t.Contains("Length: ") Then Result = Convert_TimeSecToHHMMSS(CDbl(t.Replace("Length: ", "")), False)
+                            If t.Contains("Length: ") Then Result = t.Replace("Length: ", "")
                         End If
                     Case MediaInfoType.DVD_TITLE_LENGTH_TIME_FORMAT
+                        ' The same title length as hh:mm:ss.ff.
                         If Trim(ExParam) <> "" Then
-                            If t.Contains("contains " & ExParam & "=") Then Result = t.Replace("contains " & ExParam & "=", "")
+                            If t.Contains("ID_DVD_TITLE_" & ExParam & "_LENGTH=") Then Result = Convert_TimeSecToHHMMSS(CDbl(t.Replace("ID_DVD_TITLE_" & ExParam & "_LENGTH=", "")), False)
                         Else
                             If t.Contains("contains ") Then Result = t.Replace("contains ", "")
                         End If
                     Case MediaInfoType.DVD_DISC_ID
                         If t.Contains("assuming hybrid DVD-ROM video disc labeled ") Then Result = t.Replace("assuming hybrid DVD-ROM video disc labeled ", "")
                     Case MediaInfoType.DVD_VOLUME_ID
-                        If t.Contains("assuming DVD-Audio disc labeled") Then Result = t.Replace("assuming DVD-Audio disc labeled", "")
+                        If t.Contains("ID_DVD_VOLUME_ID=") Then Result = t.Replace("ID_DVD_VOLUME_ID=", "")
                     Case MediaInfoType.DVD_CURRENT_TITLE
-                        If t.Contains("/r  CHAPTER:") Then Result = t.Replace("/r  CHAPTER:", "")
+                        If t.Contains("ID_DVD_CURRENT_TITLE=") Then Result = t.Replace("ID_DVD_CURRENT_TITLE=", "")
                     Case MediaInfoType.DVD_CHAPTERS
                         If t.Contains("Playing chapter ") Then Result = t.Replace("Playing chapter ", "")
                     Case MediaInfoType.DRM_Protected
@@ -197,11 +200,10 @@ Partial Module MediaTools
                         End If
                     Case MediaInfoType.BLURAY_TITLE_LENGTH
                         If Trim(ExParam) <> "" Then
-                            ' The numbered key is "MainPlaylist=N=". The rest of the line must be
-                            ' a number of seconds for CDbl.
-                            If t.Contains("MainPlaylist=" & ExParam & "=") Then Result = Convert_TimeSecToHHMMSS(CDbl(t.Replace("MainPlaylist=" & ExParam & "=", "")), False)
+                            ' The numbered key is "MainPlaylist=N=". The result is seconds.
+                            If t.Contains("MainPlaylist=" & ExParam & "=") Then Result = t.Replace("MainPlaylist=" & ExParam & "=", "")
                         Else
-                            If t.Contains("MainPlaylist=") Then Result = Convert_TimeSecToHHMMSS(CDbl(t.Replace("MainPlaylist=", "")), False)
+                            If t.Contains("MainPlaylist=") Then Result = t.Replace("MainPlaylist=", "")
                         End If
                     Case MediaInfoType.BLURAY_TITLE_LENGTH_TIME_FORMAT
                         If Trim(ExParam) = "" Then

@@ -10,9 +10,9 @@ Partial Module MediaTools
 
 
     ''' <summary>
-    ''' Rewrites every line whose start matches the key for InfType and leaves the other lines as
-    ''' they are. A matched line is rebuilt as "Key : NewValue", which drops any spacing or text it
-    ''' had before.
+    ''' Rewrites every line whose start matches the key GetMediaInfo reads for InfType and leaves the
+    ''' other lines as they are; a text without such a line gets one added at its end. A matched line
+    ''' is rebuilt as Key & NewValue, which drops any spacing or text it had before.
     ''' </summary>
     Public Function SetMediaInfo(ByVal DataStr As String, ByVal InfType As MediaInfoType, ByVal NewValue As String) As String
         Try
@@ -23,138 +23,143 @@ Partial Module MediaTools
             ' The index is kept by hand because a For Each variable cannot be written back into
             ' the array.
             Dim i As Integer = 0
+            Dim Key As String = ""
+            Dim Found As Boolean = False
 
             For Each ss As String In Lines
 
 
                 Select Case InfType
                     Case MediaInfoType.VIDEO_FPS
-
-                        ' StartsWith is case-sensitive, so "Frame rate" here and "Frame Rate" for
-                        ' SLIDESHOW_FPS match different lines.
-                        If ss.StartsWith("Frame rate") Then Lines(i) = ("Frame rate : " & NewValue)
+                        Key = "fps: "
 
                     Case MediaInfoType.SLIDESHOW_IMAGE_COUNT
+                        Key = "SlideshowImageCount_ "
 
                     Case MediaInfoType.SLIDESHOW_IMAGE_FILE
 
 
 
                     Case MediaInfoType.SLIDESHOW_IMAGE_TIME
-                        If ss.StartsWith("Image Duration") Then Lines(i) = ("Image Duration : " & NewValue)
+                        Key = "AslideTime "
 
                     Case MediaInfoType.SLIDESHOW_IMAGE_STYLE
-                        If ss.StartsWith("Image Style") Then Lines(i) = ("Image Style : " & NewValue)
+                        Key = "SlideshowType transition "
 
                     Case MediaInfoType.SLIDESHOW_IMAGE_BACKGROUND
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "EnableBackground "
 
                     Case MediaInfoType.SLIDESHOW_IMAGE_BACKGROUND_COLOR
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "BackgroundColor "
 
                     Case MediaInfoType.SLIDESHOW_AUDIO_FILE
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "ExtraAudioFilename "
 
 
 
                     Case MediaInfoType.EDIT_TRIM_START
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "trim "
 
                     Case MediaInfoType.EDIT_TRIM_DURATION
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "duration "
 
                     Case MediaInfoType.EDIT_CROP_HEIGHT
-                        If ss.StartsWith("Height") Then Lines(i) = ("Height : " & NewValue)
+                        Key = "H "
 
                     Case MediaInfoType.EDIT_CROP_WIDTH
-                        If ss.StartsWith("Width") Then Lines(i) = ("Width : " & NewValue)
+                        Key = "crop "
 
                     Case MediaInfoType.EDIT_CROP_LEFT
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "X "
 
                     Case MediaInfoType.EDIT_CROP_TOP
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "Y "
 
                     Case MediaInfoType.EDIT_ROTATION
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "rotate "
 
                     Case MediaInfoType.EDIT_DEINTERLACE
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "deinterlace "
 
                     Case MediaInfoType.EDIT_ASPECT_RATIO
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "aspect "
 
                     Case MediaInfoType.EDIT_ADJUST_BRIGHTNESS
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "brightness "
 
                     Case MediaInfoType.EDIT_ADJUST_CONTRAST
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "contrast "
 
                     Case MediaInfoType.EDIT_ADJUST_SATURATION
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "saturation "
 
                     Case MediaInfoType.EDIT_ADJUST_HUE
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "hue "
 
                     Case MediaInfoType.EDIT_ADJUST_GAMMA
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "gamma "
 
                     Case MediaInfoType.EDIT_VIDEO_FILTER
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "filter "
 
                     Case MediaInfoType.EDIT_AUDIO_EQ_PRESET
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "AfreqEQ "
 
                     Case MediaInfoType.EDIT_AUDIO_EQ_VALUE
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "AfreqEQ_Custom "
 
                     Case MediaInfoType.EDIT_AUDIO_CHANNELS
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "channels "
 
                     Case MediaInfoType.EDIT_AUDIO_VOLUME
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "AvolEnh_Main"
 
                     Case MediaInfoType.EDIT_AUDIO_ADD
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "AuddExtra "
 
                     Case MediaInfoType.EDIT_SUBTITLE_ADD
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "Asubadd "
 
                     Case MediaInfoType.EDIT_SUBTITLE_FONT_FILE
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "ASubfont "
 
                     Case MediaInfoType.EDIT_SUBTITLE_FONT_NAME
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "Asubfontname "
 
                     Case MediaInfoType.EDIT_SUBTITLE_FONT_SIZE
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "Asubfontsize "
 
                     Case MediaInfoType.EDIT_SUBTITLE_FONT_POS
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "Asubfontpos "
 
 
 
                     Case MediaInfoType.START_TIME
-                        If ss.StartsWith("Start Time") Then Lines(i) = ("Start Time : " & NewValue)
+                        Key = "start:"
+
+                    Case MediaInfoType.LENGTH
+                        Key = "Duration:"
 
 
 
 
                     Case MediaInfoType.SLIDESHOW_WIDTH
-                        ' The width is written to the "Resolution" line as a whole, so NewValue
-                        ' must carry the full resolution text.
-                        If ss.StartsWith("Resolution") Then Lines(i) = ("Resolution : " & NewValue)
+                        Key = "SlideshowVideoWidth "
 
                     Case MediaInfoType.SLIDESHOW_HEIGHT
-                        If ss.StartsWith("") Then Lines(i) = ("" & NewValue)
+                        Key = "SlideshowVideoHeight "
 
 
 
                     Case MediaInfoType.SLIDESHOW_FPS
-                        If ss.StartsWith("Frame Rate") Then Lines(i) = ("Frame Rate : " & NewValue)
+                        Key = "SlideshowFramerate "
 
 
                 End Select
+
+                ' StartsWith is case-sensitive. A type with no key (SLIDESHOW_IMAGE_FILE, whose
+                ' line needs a number) changes nothing.
+                If Key <> "" AndAlso ss.StartsWith(Key) Then Lines(i) = (Key & NewValue) : Found = True
 
                 i = i + 1
 
@@ -162,6 +167,7 @@ Partial Module MediaTools
 
 
             ' Rejoining with CRLF turns any LF-only input into CRLF output.
+            If Key <> "" And Not Found Then Return Microsoft.VisualBasic.Join(Lines, vbNewLine) & vbNewLine & Key & NewValue
             Return Microsoft.VisualBasic.Join(Lines, vbNewLine)
 
         Catch ex As Exception

@@ -49,7 +49,8 @@ Partial Module MediaTools
                 ' the first named one are dropped, while later ones leave an empty slot.
                 If AudioNameList <> "" Then AudioNameList += DarkRedTm
 
-                If GetMediaInfo(FileInfoStr, MediaTools.MediaInfoType.AUDIO_ID_LANG, DarkRedTmAudioID) <> "" Then
+                ' GetMediaInfo answers "N/A" for an ID without a language.
+                If GetMediaInfo(FileInfoStr, MediaTools.MediaInfoType.AUDIO_ID_LANG, DarkRedTmAudioID) <> "N/A" Then
                     AudioNameList += GetMediaInfo(FileInfoStr, MediaTools.MediaInfoType.AUDIO_ID_LANG, DarkRedTmAudioID)
                 End If
             Next
@@ -110,7 +111,9 @@ Partial Module MediaTools
                     Dim PatternSplit As String() = Split(FilePattern, DarkRedTm, -1, CompareMethod.Text)
 
                     For pj As Integer = 0 To PatternSplit.Length - 1
-                        FileListBuff.AddRange(Directory.GetFiles(ReturnFolder, PatternSplit(pj)))
+                        ' The list ends with a separator. Mono refuses the empty pattern after it,
+                        ' which would skip the rest of this folder and its subfolders.
+                        If PatternSplit(pj) <> "" Then FileListBuff.AddRange(Directory.GetFiles(ReturnFolder, PatternSplit(pj)))
                         ' The limit is checked only after a whole pattern's files are added, so
                         ' the list can exceed it: with a limit of 100, 90 files held and 30 more
                         ' found, 120 are returned.

@@ -45,20 +45,20 @@ Partial Module MediaTools
                     InputFormat = ""
                     ' The extension is lowercased, so the dictionary keys must be lowercase.
                     ' The removal ignores case.
-                    ExtensionName = LCase(Replace(Path.GetExtension(FilePath), "[string-01]", "", 1, -1, CompareMethod.Text))
+                    ExtensionName = LCase(Replace(Path.GetExtension(FilePath), ".", "", 1, -1, CompareMethod.Text))
                     Dictionary_Input_Format.TryGetValue(ExtensionName, InputFormat)
                     Select Case InputFormat
-                        Case "[string-02]"
+                        Case "VIDEO"
                             InputType = ConverterControl.InputTypeName.IsVideo
-                        Case "[string-03]"
+                        Case "AUDIO"
                             InputType = ConverterControl.InputTypeName.IsAudio
-                        Case "[string-04]"
-                            If UCaseTxt(Path.GetExtension(FilePath)) = "[string-06]" And GIF_FrameCount(FilePath) > 1 Then
+                        Case "IMAGE"
+                            If UCaseTxt(Path.GetExtension(FilePath)) = ".GIF" And GIF_FrameCount(FilePath) > 1 Then
                                 InputType = ConverterControl.InputTypeName.IsAnimatedGIF
                             Else
                                 InputType = ConverterControl.InputTypeName.IsImage
                             End If
-                        Case "[string-05]"
+                        Case "DVD"
                             ' Only the folder of this file is passed on, and the call ends
                             ' here. Paths after this one are not processed.
                             AddDVD(Path.GetDirectoryName(FilePath))
@@ -68,8 +68,8 @@ Partial Module MediaTools
                     End Select
                     If InputType = ConverterControl.InputTypeName.Undefined Then
                         WaitForm_Hide()
-                        MessageBox.Show(FilePath & "[string-07]" & My.Resources.GlobalString.AddFile_ThisIsAnUnsupportedFileFormat, My.Resources.GlobalString.AddFile_NotSupported, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        MainModule.LogsForm_Add("[string-08]" & ExtensionName & "[string-09]", MainModule.LogsSection.ErrorMsg)
+                        MessageBox.Show(FilePath & vbCrLf & My.Resources.GlobalString.AddFile_ThisIsAnUnsupportedFileFormat, My.Resources.GlobalString.AddFile_NotSupported, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        MainModule.LogsForm_Add("Unsupported file format: " & ExtensionName & " (AddFile)", MainModule.LogsSection.ErrorMsg)
                         ' Exit For rather than skipping this file, so nothing after the
                         ' unsupported file is added either.
                         Exit For
@@ -80,7 +80,7 @@ Partial Module MediaTools
                     If HideAddTitle Then
                         WaitForm_Update("", "", Counter)
                     ElseIf TaskList <> 1 Then
-                        WaitForm_Update(FilePath, Counter.ToString() & "[string-10]" & TaskList.ToString() & My.Resources.GlobalString.AddFile_FilesCount, Counter)
+                        WaitForm_Update(FilePath, Counter.ToString() & "/" & TaskList.ToString() & My.Resources.GlobalString.AddFile_FilesCount, Counter)
                     Else
                         WaitForm_Update(FilePath, "", Counter)
                     End If
@@ -92,22 +92,26 @@ Partial Module MediaTools
                     End If
                     MediaData = Converter.GetMediaInfo_RAW(InputType, FilePath, "")
                     ' This result ends the call. The remaining paths are not processed.
-                    If MediaData = "[string-11]" Then
+                    If MediaData = MSG_Error Then
                         Exit Sub
                     End If
                     FileData = New FileInfo(FilePath)
                     MediaLength = Val(GetMediaInfo(MediaData, MediaInfoType.LENGTH, Counter.ToString()))
                     Select Case InputType
                         Case ConverterControl.InputTypeName.IsVideo
-                            FrameSize = GetMediaInfo(MediaData, MediaInfoType.VIDEO_WIDTH, "") & "[string-12]" & GetMediaInfo(MediaData, MediaInfoType.VIDEO_HEIGHT, "")
+                            FrameSize = GetMediaInfo(MediaData, MediaInfoType.VIDEO_WIDTH, "") & "x" & GetMediaInfo(MediaData, MediaInfoType.VIDEO_HEIGHT, "")
                             SubtitleID = GetMediaInfo(MediaData, MediaInfoType.SUBTITLE_ID, "")
                             SubtitleList = GetSubtitleNameList(GetMediaInfo(MediaData, MediaInfoType.SUBTITLE_ID, ""), MediaData, True)
                             AudioID = GetMediaInfo(MediaData, MediaInfoType.AUDIO_ID, "")
                             AudioList = GetAudioNameList(GetMediaInfo(MediaData, MediaInfoType.AUDIO_ID, ""), MediaData)
-                            If SubtitleID = "" Then
-                                SubtitleID = "[string-11]"
+                            ' GetMediaInfo answers "N/A" when there is no subtitle. Without
+                            ' subtitles the list is the bare separator, which hides the picker;
+                            ' otherwise a trailing separator gives the one extra ID the picker
+                            ' looks ahead to.
+                            If SubtitleID = "N/A" Then
+                                SubtitleID = MSG_Error
                             Else
-                                SubtitleID &= "[string-13]"
+                                SubtitleID &= DarkRedTm
                             End If
                             ' The thumbnail is taken at 8 s, or at half the length for shorter
                             ' clips. For example, 5.9 s is rounded by CLng to 6, and 6 \ 2
@@ -120,12 +124,12 @@ Partial Module MediaTools
                             ' The frame is taken from the source path stored in the media
                             ' data, not from FilePath.
                             ScreenShot = Converter.GetScreenShot(ConverterControl.InputTypeName.IsVideo, GetMediaInfo(MediaData, MediaInfoType.SOURCE_MEDIA_PATH, ""), 1, ScreenShotTime, 0)
-                            If FrameSize = "[string-14]" Then
+                            If FrameSize = "N/AxN/A" Then
                                 FrameSize = My.Resources.GlobalString.AddMedia_FrameSize_Unknown
                             End If
                             LengthText = GetMediaInfo(MediaData, MediaInfoType.LENGTH_TIME_FORMAT, "")
-                            If LengthText = "[string-15]" Then
-                                LengthText = "[string-16]"
+                            If LengthText = "N/A" Then
+                                LengthText = "--:--:--.--"
                             End If
                             ' Pipe-separated display text for the video: length, frame size
                             ' and file size.
@@ -136,26 +140,27 @@ Partial Module MediaTools
                             MediaFileInfo = GetMediaInfo(MediaData, MediaInfoType.LENGTH_TIME_FORMAT, "") & "|" & RoundObjectSize(BytesConvert(CStr(FileData.Length)))
                             AudioScreenShot = Converter.GetScreenShot(ConverterControl.InputTypeName.IsAudio, FilePath, 1, 0, 0)
                             ' Audio and GIF thumbnails use a fixed 250x250 box with AutoResize
-                            ' instead of the list's image size.
-                            MainModule.FileList.Add(Path.GetFileName(FilePath), MediaFileInfo, "[string-17]", "[string-15]", "[string-18]", "[string-15]",
+                            ' instead of the list's image size. The bare separators leave the row
+                            ' without subtitle and audio pickers.
+                            MainModule.FileList.Add(Path.GetFileName(FilePath), MediaFileInfo, DarkRedTm, DarkRedTm, DarkRedTm, DarkRedTm,
                                 GetThumbnail(CType(InputType, M_MediaType), AudioScreenShot, 250, 250, ImageSizeStyle.AutoResize), MediaData)
                         ' All still images go into one slideshow entry. The first list entry
                         ' with a slideshow image count is the one to extend.
                         Case ConverterControl.InputTypeName.IsImage
                             SlideShowIndex = -1
-                            For Counter = 0 To MainModule.FileList.Count() - 1
-                                If GetMediaInfo(MainModule.FileList.GetFileData(CInt(Counter)), MediaInfoType.SLIDESHOW_IMAGE_COUNT, "") <> "[string-15]" Then
-                                    SlideShowIndex = CInt(Counter)
+                            For Row As Integer = 0 To MainModule.FileList.Count() - 1
+                                If GetMediaInfo(MainModule.FileList.GetFileData(Row), MediaInfoType.SLIDESHOW_IMAGE_COUNT, "") <> "N/A" Then
+                                    SlideShowIndex = Row
                                     Exit For
                                 End If
                             Next
                             If SlideShowIndex = -1 Then
                                 ' No slideshow exists yet, so a new entry is created with this
                                 ' file as its only image.
-                                MediaData = "[string-20]" & ImageSizeStyle.AutoResize.ToString() & "[string-21]" & FilePath & "[string-22]"
+                                MediaData = "IMAGESEQUENCE_" & vbCrLf & "SlideshowImageCount_ 1" & vbCrLf & "AslideTime 5" & vbCrLf & "SlideshowType transition " & ImageSizeStyle.AutoResize.ToString() & vbCrLf & "EnableBackground 0" & vbCrLf & "BackgroundColor 255,0,0,0" & vbCrLf & "ExtraAudioFilename " & vbCrLf & "SlideshowVideoWidth 640" & vbCrLf & "SlideshowVideoHeight 480" & vbCrLf & "SlideshowFramerate 25" & vbCrLf & "SlideshowImage_1 " & FilePath & vbCrLf
                                 SlideImage = Image.FromFile(FilePath)
-                                MediaFileInfo = "[string-23]" & My.Resources.GlobalString.AddFile_Image
-                                MainModule.FileList.Add(My.Resources.GlobalString.AddFile_PhotoSlideshow, MediaFileInfo, "[string-19]", "[string-19]", "[string-17]", "[string-17]",
+                                MediaFileInfo = "00:00:05.00|1 " & My.Resources.GlobalString.AddFile_Image
+                                MainModule.FileList.Add(My.Resources.GlobalString.AddFile_PhotoSlideshow, MediaFileInfo, DarkRedTm, DarkRedTm, DarkRedTm, DarkRedTm,
                                     GetThumbnail(CType(InputType, M_MediaType), SlideImage, MainModule.FileList.ImageWidth, MainModule.FileList.ImageHeight, ImageSizeStyle.AutoCropping), MediaData)
                             Else
                                 SlideShowData = MainModule.FileList.GetFileData(SlideShowIndex)
@@ -171,8 +176,8 @@ Partial Module MediaTools
                                 ImageFiles = ""
                                 ' Each existing image path is joined with '|'. A Windows path
                                 ' cannot contain '|', so the later Split recovers each path.
-                                For Counter = 1 To ImageCount
-                                    ImageFiles = ImageFiles & GetMediaInfo(SlideShowData, MediaInfoType.SLIDESHOW_IMAGE_FILE, Counter.ToString()) & "|"
+                                For Index As Integer = 1 To ImageCount
+                                    ImageFiles = ImageFiles & GetMediaInfo(SlideShowData, MediaInfoType.SLIDESHOW_IMAGE_FILE, Index.ToString()) & "|"
                                 Next
                                 ImageFiles &= FilePath
                                 ImageFileList = Split(ImageFiles, "|")
@@ -180,19 +185,19 @@ Partial Module MediaTools
                                 ' The bound is inclusive, so this runs ImageCount + 1 times:
                                 ' the old images plus the new path. Empty entries are dropped
                                 ' but keep their number in the sequence.
-                                For Counter = 0 To ImageCount
-                                    If ImageFileList(CInt(Counter)) <> "" Then
-                                        ImageFiles = ImageFiles & "[string-24]" & (Counter + 1).ToString() & "[string-25]" & ImageFileList(CInt(Counter)) & "[string-26]"
+                                For Index As Integer = 0 To ImageCount
+                                    If ImageFileList(Index) <> "" Then
+                                        ImageFiles = ImageFiles & "SlideshowImage_" & (Index + 1).ToString() & " " & ImageFileList(Index) & vbCrLf
                                     End If
                                 Next
                                 ImageCount = ImageCount + 1
                                 ' Every slideshow setting is rewritten unchanged. Only the
                                 ' count and the image list differ from the stored data.
-                                MediaData = "[string-27]" & ImageCount.ToString() & "[string-28]" & ImageTime.ToString() & "[string-29]" & SlideShowStyle & "[string-30]" & SlideShowBackground & "[string-31]" & SlideShowBackgroundColor & "[string-32]" & SlideShowAudioFile & "[string-33]" & SlideShowWidth & "[string-34]" & SlideShowHeight & "[string-35]" & SlideShowFPS & "[string-36]" & ImageFiles & "[string-36]"
+                                MediaData = "IMAGESEQUENCE_" & vbCrLf & "SlideshowImageCount_ " & ImageCount.ToString() & vbCrLf & "AslideTime " & ImageTime.ToString() & vbCrLf & "SlideshowType transition " & SlideShowStyle & vbCrLf & "EnableBackground " & SlideShowBackground & vbCrLf & "BackgroundColor " & SlideShowBackgroundColor & vbCrLf & "ExtraAudioFilename " & SlideShowAudioFile & vbCrLf & "SlideshowVideoWidth " & SlideShowWidth & vbCrLf & "SlideshowVideoHeight " & SlideShowHeight & vbCrLf & "SlideshowFramerate " & SlideShowFPS & vbCrLf & ImageFiles & vbCrLf
                                 MainModule.FileList.SetFileData(SlideShowIndex, MediaData)
                                 ' The shown duration is the per-image time multiplied by the
                                 ' count. For example, 3 s × 4 images gives 00:00:12.
-                                MainModule.FileList.SetInfo(SlideShowIndex, Convert_TimeSecToHHMMSS(ImageTime * ImageCount, False) & "[string-37]" & ImageCount.ToString() & My.Resources.GlobalString.AddFile_Images)
+                                MainModule.FileList.SetInfo(SlideShowIndex, Convert_TimeSecToHHMMSS(ImageTime * ImageCount, False) & "|" & ImageCount.ToString() & My.Resources.GlobalString.AddFile_Images)
                             End If
                         Case ConverterControl.InputTypeName.IsDVD, ConverterControl.InputTypeName.IsBluray, ConverterControl.InputTypeName.IsSlideShow
                             ' No list entry is added for these types here. The call only lets
@@ -202,9 +207,9 @@ Partial Module MediaTools
                             GifSize = GetMediaInfo(MediaData, MediaInfoType.VIDEO_WIDTH, "") & "x" & GetMediaInfo(MediaData, MediaInfoType.VIDEO_HEIGHT, "")
                             ' GIF_FrameCount is read a second time here to show the frame
                             ' count.
-                            MediaFileInfo = GIF_FrameCount(FilePath).ToString() & My.Resources.GlobalString.AddFile_Frames & "[string-38]" & GifSize & "[string-39]" & RoundObjectSize(BytesConvert(CStr(FileData.Length)))
+                            MediaFileInfo = GIF_FrameCount(FilePath).ToString() & My.Resources.GlobalString.AddFile_Frames & "|" & GifSize & "|" & RoundObjectSize(BytesConvert(CStr(FileData.Length)))
                             GifScreenShot = Converter.GetScreenShot(ConverterControl.InputTypeName.IsAnimatedGIF, FilePath, 1, 0, 0)
-                            MainModule.FileList.Add(Path.GetFileName(FilePath), MediaFileInfo, "[string-15]", "[string-18]", "[string-19]", "[string-19]",
+                            MainModule.FileList.Add(Path.GetFileName(FilePath), MediaFileInfo, "N/A", DarkRedTm, DarkRedTm, DarkRedTm,
                                 GetThumbnail(CType(InputType, M_MediaType), GifScreenShot, 250, 250, ImageSizeStyle.AutoResize), MediaData)
                     End Select
                 Catch Ex As System.Security.SecurityException
@@ -212,9 +217,9 @@ Partial Module MediaTools
                     MessageBox.Show(My.Resources.GlobalString.AddFile_SecurityErrorPleaseContactYourAdministratorForDetails + vbCrLf + "Message:" + Ex.Message + vbCrLf + "Stack trace:" + vbCrLf + Ex.StackTrace, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Catch ex As Exception
                     WaitForm_Hide()
-                    ' The shown name is taken from the last backslash, so it keeps that
-                    ' leading backslash.
-                    MessageBox.Show(My.Resources.GlobalString.AddFile_CannotReadTheFile + FilePath.Substring(FilePath.LastIndexOf("\"c)) + " " + "Because of: " + ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    ' The shown name is taken from the last separator, so it keeps that
+                    ' leading separator.
+                    MessageBox.Show(My.Resources.GlobalString.AddFile_CannotReadTheFile + FilePath.Substring(FilePath.LastIndexOf(Path.DirectorySeparatorChar)) + " " + "Because of: " + ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
         Next

@@ -45,8 +45,9 @@ Partial Module MediaTools
 
             'Getting DVD Name
             DVDName = GetMediaInfo(rs, MediaInfoType.DVD_VOLUME_ID, "")
-            If DVDName <> MSG_Error Then
-                DVDName = DVDName & ""
+            ' GetMediaInfo answers "N/A" for a disc without a volume name.
+            If DVDName <> "N/A" Then
+                DVDName = DVDName & " "
             Else
                 DVDName = ""
             End If
@@ -85,12 +86,12 @@ Partial Module MediaTools
 
                     Dim InStr5 As String = GetAudioNameList(GetMediaInfo(rs, MediaInfoType.AUDIO_ID, ""), rs)
 
-                    If InStr3 = "" Then
-                        ' An empty subtitle ID list is stored as MSG_Error instead of an empty
-                        ' string.
+                    If InStr3 = "N/A" Then
+                        ' A title without subtitles gets MSG_Error, the bare separator that hides
+                        ' the row's subtitle picker.
                         InStr3 = MSG_Error
                     Else
-                        InStr3 &= ""
+                        InStr3 &= DarkRedTm
                     End If
 
                     ShortMovieCount = ShortMovieCount + 1

@@ -63,7 +63,7 @@ Partial Module MediaTools
                 value = Replace(value, "GB", "", 1, -1, CompareMethod.Binary)
             End If
             Dim Size As Double = CDbl(value)
-            Return Size.ToString("")
+            Return Size.ToString("0.##")
         Catch ex As Exception
             LogsForm_Add(ex.Message & " - value : " & value.ToString & " - from Method [BytesConvert]", LogsSection.ErrorMsg)
             ' Failures return "0", the same text a genuine zero size produces.

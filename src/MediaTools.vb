@@ -22,19 +22,24 @@ Partial Module MediaTools
     ''' start empty, and an indexer read before they are filled throws KeyNotFoundException.
     ''' </summary>
     Public Dictionary_LngCultureName As New Dictionary(Of String, String)
-    Public Dictionary_Input_Format As New Dictionary(Of String, String)
+    Public Dictionary_Input_Format As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
     Public Dictionary_ID3Tag As New Dictionary(Of String, String)
     Public Dictionary_FilterValue As New Dictionary(Of String, String)
 
     Public WaitForm_PushedCancel As Boolean
 
     ''' <summary>
-    ''' Separates the entries of the audio and subtitle lists and of AddFolder's file patterns.
+    ''' Separates the entries of the audio and subtitle lists and of AddFolder's file patterns. A row's
+    ''' list that is just this separator has no entries: FileListControl.Add hides its picker.
     ''' </summary>
-    Friend Const DarkRedTm As String = ";"
+    Friend Const DarkRedTm As String = "_"
     Friend Const ByDefault As String = "Default"
-    Friend Const MSG_Error As String = "ERROR"
-    Friend Const FrameSize_Unknown As String = "N/AxN/A"
+    ''' <summary>
+    ''' What GetMediaInfo_RAW answers when a file or disc can't be read, and the ID list of a title
+    ''' without subtitles.
+    ''' </summary>
+    Friend Const MSG_Error As String = DarkRedTm
+    Friend Const FrameSize_Unknown As String = "N/A×N/A"
     Friend Const AllString As String = "N/A"
     Public Const OutputFormat_DVD As String = "DVD"
     Public Const OutputFormat_BluRay As String = "Bluray"

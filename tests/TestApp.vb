@@ -53,6 +53,9 @@ Friend Module TestApp
         GetType(WindowsFormsApplicationBase).GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(App, Nothing)
         Dim Form As FrmMain = CType(GetType(WindowsFormsApplicationBase).GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(App), FrmMain)
         AddHandler Form.Shown, Sub()
+                                   ' The runner's own arguments are no files to add: Load queued
+                                   ' them for Timer_CommandLine, which first ticks a second later.
+                                   MainModule.CommandList.Clear()
                                    MainWindow = Form
                                    Started.Set()
                                End Sub
