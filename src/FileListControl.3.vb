@@ -235,8 +235,9 @@ Partial Public Class FileListControl
                 FilePanelSubtitle(i).Width = 100
                 ' The combo's bottom edge sits 10 px above the thumbnail's bottom edge. Its height
                 ' is read before its font changes. For example, a thumbnail at top 0 with height
-                ' 90 and a combo height of 21 put the combo at top 59.
-                FilePanelSubtitle(i).Top = FilePanelScreenShot(i).Top + FilePanelScreenShot(i).Height - FilePanelSubtitle(i).Height - 10
+                ' 90 and a combo height of 21 put the combo at top 59. The thumbnail's set size is
+                ' used: under Mono the hidden row is not laid out yet, so its docked height is not.
+                FilePanelSubtitle(i).Top = ImageTop + ImageHeight - FilePanelSubtitle(i).Height - 10
                 FilePanelSubtitle(i).Left = 12
                 FilePanelSubtitle(i).Font = New Drawing.Font("Arial", 9, FontStyle.Regular)
                 FilePanelSubtitle(i).DropDownStyle = ComboBoxStyle.DropDownList
@@ -305,7 +306,7 @@ Partial Public Class FileListControl
                 FilePanelAudio(i).Left = FilePanelSubtitle(i).Width + 35
                 FilePanelAudio(i).Font = New Drawing.Font("Arial", 9, FontStyle.Regular)
                 FilePanelAudio(i).Width = 100
-                FilePanelAudio(i).Top = FilePanelScreenShot(i).Top + FilePanelScreenShot(i).Height - FilePanelAudio(i).Height - 10
+                FilePanelAudio(i).Top = ImageTop + ImageHeight - FilePanelAudio(i).Height - 10
                 FilePanelAudio(i).DropDownStyle = ComboBoxStyle.DropDownList
                 FilePanelAudio(i).Tag = i
                 FilePanelAudio(i).FlatStyle = FlatStyle.Flat

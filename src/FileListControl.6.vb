@@ -12,13 +12,13 @@ Partial Public Class FileListControl
                 SelectAll(-1)
                 ' Val turns text that does not start with a number into 0, so the move starts from
                 ' the first row.
-                Move(CInt(Val(CallByName(sender, "", CallType.Get))), CInt(Val(CallByName(sender, "", CallType.Get)) + 1))
+                Move(CInt(Val(CallByName(sender, "Tag", CallType.Get))), CInt(Val(CallByName(sender, "Tag", CallType.Get)) + 1))
                 ' The row is selected at the index one below, where Move was asked to place it.
-                SelectRow(CInt(Val(CallByName(sender, "", CallType.Get)) + 1), False)
+                SelectRow(CInt(Val(CallByName(sender, "Tag", CallType.Get)) + 1), False)
             Catch ex As Exception
                 ' Failures such as an index past either end are logged with the sender value and
                 ' the row count, and are not rethrown.
-                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
+                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "Tag", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
             End Try
         End If
     End Sub
@@ -29,13 +29,13 @@ Partial Public Class FileListControl
                 ' With a single row, no hover image is set and the cursor stays default, since
                 ' there is nowhere to move.
                 If FilePanelRow.Count > 1 Then
-                    ShowMouseHover(CInt(CallByName(sender, "", CallType.Get)))
-                    FilePanelMoveUp(CInt(CallByName(sender, "", CallType.Get))).Image = My.Resources.row_move_up_hover
+                    ShowMouseHover(CInt(CallByName(sender, "Tag", CallType.Get)))
+                    FilePanelMoveUp(CInt(CallByName(sender, "Tag", CallType.Get))).Image = My.Resources.row_move_up_hover
                 Else
-                    FilePanelMoveUp(CInt(CallByName(sender, "", CallType.Get))).Cursor = Cursors.Default
+                    FilePanelMoveUp(CInt(CallByName(sender, "Tag", CallType.Get))).Cursor = Cursors.Default
                 End If
             Catch ex As Exception
-                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
+                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "Tag", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
             End Try
         End If
     End Sub
@@ -44,12 +44,12 @@ Partial Public Class FileListControl
         If Not CanvasIsLock Then
             Try
                 If FilePanelRow.Count > 1 Then
-                    FilePanelMoveUp(CInt(CallByName(sender, "", CallType.Get))).Image = My.Resources.row_move_up
+                    FilePanelMoveUp(CInt(CallByName(sender, "Tag", CallType.Get))).Image = My.Resources.row_move_up
                 Else
-                    FilePanelMoveUp(CInt(CallByName(sender, "", CallType.Get))).Cursor = Cursors.Default
+                    FilePanelMoveUp(CInt(CallByName(sender, "Tag", CallType.Get))).Cursor = Cursors.Default
                 End If
             Catch ex As Exception
-                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
+                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "Tag", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
             End Try
         End If
     End Sub
@@ -59,10 +59,10 @@ Partial Public Class FileListControl
             Try
                 SelectAll(-1)
                 ' The target is one above. The row is selected there after Move.
-                Move(CInt(Val(CallByName(sender, "", CallType.Get))), CInt(Val(CallByName(sender, "", CallType.Get)) - 1))
-                SelectRow(CInt(Val(CallByName(sender, "", CallType.Get)) - 1), False)
+                Move(CInt(Val(CallByName(sender, "Tag", CallType.Get))), CInt(Val(CallByName(sender, "Tag", CallType.Get)) - 1))
+                SelectRow(CInt(Val(CallByName(sender, "Tag", CallType.Get)) - 1), False)
             Catch ex As Exception
-                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
+                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "Tag", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
             End Try
         End If
     End Sub
@@ -126,26 +126,26 @@ Partial Public Class FileListControl
 
     Private Sub Row_MouseEnter(sender As Object, e As EventArgs)
         If Not CBool(CanvasIsLock Or HostPanelName.Tag = CanvasStatus.List_Busy) Then
-            ShowMouseHover(CInt(Val(CallByName(sender, "", CallType.Get))))
+            ShowMouseHover(CInt(Val(CallByName(sender, "Tag", CallType.Get))))
         End If
     End Sub
 
     Private Sub Row_MouseLeave(sender As Object, e As EventArgs)
         ' Not leaving the hover when the pointer is still inside the row: MouseLeave also fires
         ' when it moves onto a child control.
-        If Not (CanvasIsLock Or Val(CallByName(sender, "", CallType.Get)) > Count() - 1 Or Count() = 0) Then
+        If Not (CanvasIsLock Or Val(CallByName(sender, "Tag", CallType.Get)) > Count() - 1 Or Count() = 0) Then
             Dim RowRectangle As Rectangle
             Try
-                RowRectangle = FilePanelRow(CInt(Val(CallByName(sender, "", CallType.Get)))).ClientRectangle
+                RowRectangle = FilePanelRow(CInt(Val(CallByName(sender, "Tag", CallType.Get)))).ClientRectangle
                 ' MousePosition is in screen coordinates, so it is converted to row coordinates
                 ' before the bounds check.
-                If RowRectangle.Contains(FilePanelRow(CInt(Val(CallByName(sender, "", CallType.Get)))).PointToClient(Control.MousePosition)) Then
-                    ShowMouseHover(CInt(Val(CallByName(sender, "", CallType.Get))))
+                If RowRectangle.Contains(FilePanelRow(CInt(Val(CallByName(sender, "Tag", CallType.Get)))).PointToClient(Control.MousePosition)) Then
+                    ShowMouseHover(CInt(Val(CallByName(sender, "Tag", CallType.Get))))
                 Else
                     ShowMouseHover(-1)
                 End If
             Catch ex As Exception
-                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
+                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "Tag", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
             End Try
         End If
     End Sub
@@ -190,7 +190,7 @@ Partial Public Class FileListControl
 
     Private Sub FilePanelInfo_MouseLeave(sender As Object, e As EventArgs)
         If Not CanvasIsLock Then
-            FilePanelInfo(CInt(CallByName(sender, "", CallType.Get))).ForeColor = RowInfo
+            FilePanelInfo(CInt(CallByName(sender, "Tag", CallType.Get))).ForeColor = RowInfo
         End If
     End Sub
 
@@ -198,18 +198,18 @@ Partial Public Class FileListControl
         If Not CanvasIsLock Then
             Try
                 ' An open rename box on this row is handled before the selection changes.
-                If FilePanelTitleTextBox(CInt(CallByName(sender, "", CallType.Get))).Visible Then
+                If FilePanelTitleTextBox(CInt(CallByName(sender, "Tag", CallType.Get))).Visible Then
                     RenameTitleVisible = True
-                    FilePanelTitle(CInt(CallByName(sender, "", CallType.Get))).Visible = True
-                    ShowRenameBox(CInt(CallByName(sender, "", CallType.Get)), False)
+                    FilePanelTitle(CInt(CallByName(sender, "Tag", CallType.Get))).Visible = True
+                    ShowRenameBox(CInt(CallByName(sender, "Tag", CallType.Get)), False)
                 End If
-                SelectRow(CInt(CallByName(sender, "", CallType.Get)), MultiSelect)
+                SelectRow(CInt(CallByName(sender, "Tag", CallType.Get)), MultiSelect)
                 ' MultiSelect applies to a single click and is cleared after use.
                 MultiSelect = False
                 ' Raised after SelectRow, so handlers see the new selection.
                 RaiseEvent FileRow_Click(sender, e)
             Catch ex As Exception
-                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
+                MainModule.LogsForm_Add(ex.Message & "" & CallByName(sender, "Tag", CallType.Get) & "" & Count().ToString & "", MainModule.LogsSection.ErrorMsg)
             End Try
         End If
     End Sub

@@ -74,7 +74,7 @@ Partial Public Class FrmMain
             MainModule.LogsForm_Add(ex.ToString & vbNewLine & sender.Tag, LogsSection.ErrorMsg)
         End Try
     End Sub
-    Private Sub FileList_Edit_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub FileList_Edit_Click(ByVal sender As System.Object, ByVal e As EventArgs)
         ' Set selected index
         MainModule.FileList_SelectedItemIndex = sender.Tag
 

@@ -186,11 +186,6 @@ Public Class MediaTests
         Return Picker
     End Function
 
-    ''' <summary>A mouse click: the program takes the row buttons' clicks as mouse events.</summary>
-    Private Shared Sub Click(Target As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Target, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-    End Sub
-
     Private Shared Function ButtonOf(Dialog As Form, Text As String) As Button
         Return Dialog.Controls.OfType(Of Button).First(Function(b) b.Text = Text)
     End Function
@@ -343,7 +338,8 @@ Public Class MediaTests
         Dim Music As String = Song()
         ClearList()
         Act(Sub() MediaTools.AddFile(Photos))
-        Later(Sub() Click(PrivateField(MainModule.FileList, "FilePanelEditButton")(0)))
+        ' Under Mono a mouse click on a button raises Click with plain EventArgs, as PerformClick does.
+        Later(Sub() CType(PrivateField(MainModule.FileList, "FilePanelEditButton")(0), Button).PerformClick())
         Dim Editor As FrmEditSlideShow = WaitForForm(Function(f) TypeOf f Is FrmEditSlideShow)
         Dim Data As String = OnUi(Function()
                                       Editor.ListBox_Images.SelectedIndex = 1
