@@ -86,7 +86,9 @@ Partial Public Class FileListControl
 
     Private Sub FilePanelEditButton_Click(sender As Object, e As EventArgs)
         If CanvasIsLock = True Then Exit Sub
-        ShowRenameBox(-1, False)
+        ' As the other row buttons do, an open rename box is closed first when the list holds
+        ' more than one row.
+        If Count() > 1 Then ShowRenameBox(-1, False)
         RaiseEvent FileEdit_Click(sender, e)
     End Sub
     Private Sub FilePanelEditButton_MouseEnter(sender As Object, e As EventArgs)

@@ -62,11 +62,11 @@ Public Class FrmProperties
                     Title = MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.DVD_CURRENT_TITLE, "")
                     AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_DVD, Title)
                     AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_DiscVolume, MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.DVD_VOLUME_ID, ""))
-                    AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_Length, MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.DVD_TITLE_LENGTH, Title))
+                    AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_Length, MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.DVD_TITLE_LENGTH_TIME_FORMAT, Title))
                 Case MediaTools.M_MediaType.MediaType_BD
                     Title = MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.BLURAY_CURRENT_TITLE, "")
                     AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_BluRay, Title)
-                    AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_Length, MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.BLURAY_TITLE_LENGTH, Title))
+                    AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_Length, MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.BLURAY_TITLE_LENGTH_TIME_FORMAT, Title))
                 Case MediaTools.M_MediaType.MediaType_SlideShow
                     ' A slideshow lasts the time of one image times the number of images.
                     AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_FrameCount, MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.SLIDESHOW_IMAGE_COUNT, ""))
@@ -74,7 +74,7 @@ Public Class FrmProperties
                     AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_FrameWidth, MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.SLIDESHOW_WIDTH, ""))
                     AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_FrameHeight, MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.SLIDESHOW_HEIGHT, ""))
                 Case Else
-                    AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_Length, MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.LENGTH, ""))
+                    AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_Length, MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.LENGTH_TIME_FORMAT, ""))
             End Select
 
             AddLine(My.Resources.GlobalString.frmProperties_ShowInfo_Video, MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.VIDEO_CODEC, ""))

@@ -74,7 +74,7 @@ Public Class ConvertTests
         OnUi(Function()
                  MediaTools.Dictionary_Input_Format("MP4") = "VIDEO"
                  MainModule.FileList.RowBorderSize = 0
-                 MainModule.FileList.Add(Title, "", "", ";", "", ";", New Bitmap(16, 16), Record)
+                 MainModule.FileList.Add(Title, "", "", "_", "", "_", New Bitmap(16, 16), Record)
                  Return True
              End Function)
     End Sub

@@ -28,7 +28,7 @@ Public Class EditorTests
                  MainModule.FileList.RemoveAll()
                  For Each File As String In Files
                      Dim Record As String = Join({"Title: " & Path.GetFileName(File), "Media Path: " & File, "Opening '" & File, "Video: h264", "Width: 640", "Height: 480", "Duration:20", "Seekable: 1", "Audio: aac"}, vbCrLf)
-                     MainModule.FileList.Add(Path.GetFileName(File), "00:00:20|640x480|1 MB", ";", ";", "Track 1;", "0;", New Bitmap(16, 16), Record)
+                     MainModule.FileList.Add(Path.GetFileName(File), "00:00:20|640x480|1 MB", "_", "_", "Track 1_", "0_", New Bitmap(16, 16), Record)
                  Next
                  Return True
              End Function)

@@ -40,7 +40,7 @@ Friend Module ListSteps
                  For Each File As String In Files
                      Dim Record As String = "Title: " & Path.GetFileName(File) & vbCrLf & "Media Path: " & File & vbCrLf & "Opening '" & File & vbCrLf &
                          "Duration:3" & vbCrLf & "Width: 320" & vbCrLf & "Height: 240" & vbCrLf & "Video: h264" & vbCrLf & "Audio: aac"
-                     MainModule.FileList.Add(Path.GetFileName(File), "00:00:03|320x240", "English;Add...", "1;add;", "Default;None", "1;none", New Bitmap(32, 24), Record)
+                     MainModule.FileList.Add(Path.GetFileName(File), "00:00:03|320x240", "English_Add...", "1_add_", "Default_None", "1_none", New Bitmap(32, 24), Record)
                  Next
                  Return 0
              End Function)
