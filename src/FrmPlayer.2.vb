@@ -5,7 +5,7 @@ Imports System.Windows
 Partial Public Class FrmPlayer
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmPlayer_Activated(sender As Object, e As EventArgs)
+    Private Sub FrmPlayer_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' Activated fires every time the window regains focus, so this flag makes the file load
         ' only once. DoEvents lets the form finish painting before ReadFileInfo runs.
         If FormIsLoaded = 0 Then
@@ -15,11 +15,17 @@ Partial Public Class FrmPlayer
         End If
     End Sub
 
-    Private Sub FrmPlayer_FormClosed(sender As Object, e As FormClosedEventArgs)
+    ' An X11 window manager does not give the focus to a new window kept out of the taskbar, so
+    ' the form asks for it once shown; Activated then loads the file.
+    Private Sub FrmPlayer_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        Me.Activate()
+    End Sub
+
+    Private Sub FrmPlayer_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         GC.Collect()
     End Sub
 
-    Private Sub FrmPlayer_Load(sender As Object, e As EventArgs)
+    Private Sub FrmPlayer_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         FormIsLoaded = False
 
@@ -49,7 +55,7 @@ Partial Public Class FrmPlayer
 
     End Sub
 
-    Private Sub FrmPlayer_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub FrmPlayer_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         ' Any failure during shutdown is ignored, so closing is never blocked. Later steps are
         ' skipped once one of them throws.
@@ -81,7 +87,7 @@ Partial Public Class FrmPlayer
 
     End Sub
 
-    Private Sub FrmPlayer_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub FrmPlayer_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
 
         Try
 
@@ -106,7 +112,7 @@ Partial Public Class FrmPlayer
 
     End Sub
 
-    Private Sub MenuPlayerFullScreen_Click(sender As Object, e As EventArgs)
+    Private Sub MenuPlayerFullScreen_Click(sender As Object, e As EventArgs) Handles MenuPlayerFullScreen.Click
 
         FullSizeScreen()
 
@@ -116,7 +122,7 @@ Partial Public Class FrmPlayer
     ''' The Slow, Normal and Fast items all use this handler and are told apart by sender.Name. When
     ''' the player is not playing, neither the checkmarks nor the speed change.
     ''' </summary>
-    Private Sub ToolStripMenuSpeedSlow_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuSpeedSlow_Click(sender As Object, e As EventArgs) Handles ToolStripMenuSpeedSlow.Click, ToolStripMenuSpeedNormal.Click, ToolStripMenuSpeedFast.Click
 
         If Player.Status = PlayerControl.PlayStatus.Playing Then
 

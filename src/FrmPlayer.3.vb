@@ -4,7 +4,7 @@ Partial Public Class FrmPlayer
 
 #Region "AUDIO/SUBTITLE/ASPECT/RESOLUSION/PLAYER"
 
-    Private Sub ToolStripMenuAspect43_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuAspect43_Click(sender As Object, e As EventArgs) Handles ToolStripMenuAspect43.Click, ToolStripMenuAspect169.Click, ToolStripMenuAspectPanscan.Click, ToolStripMenuAspectAuto.Click
         ' All four aspect items share this handler, which tells them apart by sender.Name. Unless
         ' the player is playing, neither the checks nor the ratio change.
         If Player.Status <> PlayerControl.PlayStatus.PLAYING Then
@@ -30,7 +30,7 @@ Partial Public Class FrmPlayer
         End Select
     End Sub
 
-    Private Sub MenuPlayerSubtitle_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub MenuPlayerSubtitle_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles MenuPlayerSubtitle.DropDownItemClicked
         ' Track changes are ignored unless the player is playing, and the checks stay as they
         ' were.
         If Player.Status <> PlayerControl.PlayStatus.PLAYING Then
@@ -58,7 +58,7 @@ Partial Public Class FrmPlayer
         End Try
     End Sub
 
-    Private Sub MenuPlayerLanguage_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub MenuPlayerLanguage_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles MenuPlayerLanguage.DropDownItemClicked
         If Player.Status <> PlayerControl.PlayStatus.PLAYING Then
             Exit Sub
         End If
@@ -89,7 +89,7 @@ Partial Public Class FrmPlayer
         End Try
     End Sub
 
-    Private Sub ViewToolStripMenuActualSize_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ViewToolStripMenuActualSize_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ViewToolStripMenuActualSize.Click, ViewToolStripMenuFitToWindow.Click
         Try
             ViewToolStripMenuActualSize.Checked = False
             ViewToolStripMenuFitToWindow.Checked = False
@@ -221,16 +221,16 @@ Partial Public Class FrmPlayer
 #End Region
 
 #Region "PLAYER CONTROL FUNCTION"
-    Private Sub Button_FullScreen_Click(sender As Object, e As EventArgs)
+    Private Sub Button_FullScreen_Click(sender As Object, e As EventArgs) Handles Button_FullScreen.Click
         FullSizeScreen()
     End Sub
-    Private Sub Button_Setting_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button_Setting_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Button_Setting.MouseDown
         Try
             ContextMenuPlayer.Show(Button_Setting, New Point(0, Button_Setting.Top + Button_Setting.Height))
         Catch
         End Try
     End Sub
-    Private Sub Button_PlayPause_Click(sender As Object, e As EventArgs)
+    Private Sub Button_PlayPause_Click(sender As Object, e As EventArgs) Handles Button_PlayPause.Click, Button_Backward.Click, Button_Forward.Click
         Try
             ' Both timers are stopped before any branch runs, and nothing here restarts them.
             Timer_CmdReadLine.Stop()

@@ -4,6 +4,8 @@ Partial Public Class FrmPlayer
 #Region "~~~ VARIABLES ~~~"
 
     ' STANDARD PLAYER 
+    ' The window's place before full screen, given back on leaving it.
+    Dim NormalBounds As Rectangle
 
     ' FILE VARIABLES
 #End Region
@@ -17,14 +19,19 @@ Partial Public Class FrmPlayer
                 Button_FullScreen.Image = My.Resources.player_fullscreen
                 MenuPlayerFullScreen.Text = My.Resources.GlobalString.frmPlayer_frmPlayer_Load_FullScreen
                 Me.WindowState = FormWindowState.Normal
+                Me.MinimumSize = Size.Empty
+                Me.Bounds = NormalBounds
                 ' Only paused non-image media hides the canvas; images stay shown.
                 If (Player.Status = PlayerControl.PlayStatus.Paused) And (Not (MediaTools.GetMediaType(FileList.GetFileData(MediaFileIndex)) = MediaTools.M_MediaType.MediaType_IMAGE)) Then
                     PlayCanvas.Visible = False
                 End If
             Else
                 ' Remove the border before maximizing so the maximized window fills the screen
-                ' without a frame.
+                ' without a frame. An X11 window manager keeps a window without a sizable border at
+                ' its size, so the screen size is also made its minimum.
+                NormalBounds = Me.Bounds
                 Me.FormBorderStyle = FormBorderStyle.None
+                Me.MinimumSize = Screen.FromControl(Me).Bounds.Size
                 Me.WindowState = FormWindowState.Maximized
                 Button_FullScreen.Image = My.Resources.player_exit_fullscreen
                 MenuPlayerFullScreen.Text = My.Resources.GlobalString.frmPlayer_FullSizeScreen_ExitFullScreen

@@ -120,11 +120,11 @@ Partial Public Class FrmPlayer
                         And Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_TOP, "")) = 0 And Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_LEFT, "")) = 0 Then
                             Player.Crop = ""
                         Else
-                            Player.Crop = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_WIDTH, "") & "" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT, "") & "" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_LEFT, "") & "" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_TOP, "")
+                            Player.Crop = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_WIDTH, "") & ":" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT, "") & ":" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_LEFT, "") & ":" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_TOP, "")
                         End If
 
-                        ' Deinterlacing is on unless a value has been saved for it.
-                        If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_DEINTERLACE, "") = "" Then
+                        ' Deinterlacing is on only when the saved value is "yes".
+                        If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_DEINTERLACE, "") = "yes" Then
                             Player.Deinterlace = True
                         Else
                             Player.Deinterlace = False
@@ -132,17 +132,17 @@ Partial Public Class FrmPlayer
 
                         Dim Rotation As String = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_ROTATION, "")
                         Select Case Rotation
-                            Case ""
+                            Case "None"
                                 Player.Rotate = PlayerControl.RotationDegree.None
-                            Case ""
+                            Case "90"
                                 Player.Rotate = PlayerControl.RotationDegree.Rotate90
-                            Case ""
+                            Case "180"
                                 Player.Rotate = PlayerControl.RotationDegree.Rotate180
-                            Case ""
+                            Case "270"
                                 Player.Rotate = PlayerControl.RotationDegree.Rotate270
-                            Case ""
+                            Case "Flip"
                                 Player.Rotate = PlayerControl.RotationDegree.Flip
-                            Case ""
+                            Case "Mirror"
                                 Player.Rotate = PlayerControl.RotationDegree.Mirror
                         End Select
 
@@ -163,21 +163,21 @@ Partial Public Class FrmPlayer
 
                         Dim AspectRatio As String = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_ASPECT_RATIO, "")
                         Select Case AspectRatio
-                            Case ""
+                            Case "4:3"
                                 ToolStripMenuAspect43.Checked = True
                                 Player.AspectRatio = PlayerControl.AspectRatioType.Aspect_43
-                            Case ""
+                            Case "16:9"
                                 ToolStripMenuAspect169.Checked = True
                                 Player.AspectRatio = PlayerControl.AspectRatioType.Aspect_169
-                            Case ""
+                            Case "Auto"
                                 ToolStripMenuAspectAuto.Checked = True
                                 Player.AspectRatio = PlayerControl.AspectRatioType.Aspect_Auto
-                            Case ""
+                            Case "PanScan"
                                 ToolStripMenuAspectPanscan.Checked = True
                                 Player.AspectRatio = PlayerControl.AspectRatioType.Aspect_PanScan
                         End Select
 
-                        Player.VideoFilter = MediaTools.Dictionary_FilterValue(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, ""))
+                        MediaTools.Dictionary_FilterValue.TryGetValue(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, ""), Player.VideoFilter)
 
                         ' The range test reads the player's current value, not the saved one, so a
                         ' saved value outside -100..100 is still applied whenever the current
@@ -200,17 +200,17 @@ Partial Public Class FrmPlayer
                                 Player.Channels = PlayerControl.ChannelsType.Stereo
                             Case "Karaoke"
                                 Player.Channels = PlayerControl.ChannelsType.Karaoke
-                            Case ""
+                            Case "Extra Stereo"
                                 Player.Channels = PlayerControl.ChannelsType.ExtraStereo
                         End Select
 
                         '---===Others Audio Setting===---
                         If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, "") <> "" Then
-                            Dim EqValue() As String = Split(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, ""), "", -1, CompareMethod.Text)
+                            Dim EqValue() As String = Split(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, ""), ",", -1, CompareMethod.Text)
                             ' Joining EqValue(0) to EqValue(9) needs at least ten parts. Fewer
                             ' raises IndexOutOfRangeException, which the Catch logs before ending
                             ' the application.
-                            Player.AudioEqualizer = EqValue(0) & "" & EqValue(1) & "" & EqValue(2) & "" & EqValue(3) & "" & EqValue(4) & "" & EqValue(5) & "" & EqValue(6) & "" & EqValue(7) & "" & EqValue(8) & "" & EqValue(9)
+                            Player.AudioEqualizer = EqValue(0) & ":" & EqValue(1) & ":" & EqValue(2) & ":" & EqValue(3) & ":" & EqValue(4) & ":" & EqValue(5) & ":" & EqValue(6) & ":" & EqValue(7) & ":" & EqValue(8) & ":" & EqValue(9)
                         End If
 
                         ' This assigns the track every time, even when it is empty, so an added

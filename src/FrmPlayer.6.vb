@@ -27,7 +27,7 @@ Partial Public Class FrmPlayer
                     Button_PlayPause.Image = My.Resources.edit_player_pause
                     Button_Mute.Enabled = True
                     TrackBar_Volume.Enabled = True
-                    TrackBar_Play.Enabled = CBool(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.SEEKABLE, ""))
+                    TrackBar_Play.Enabled = GetBoolean(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.SEEKABLE, ""))
                     TrackBar_Play.MaxValue = CInt(Player.Length)
                     TrackBar_Play.MinValue = 0
                     TrackBar_Play.Value = 0
@@ -49,11 +49,11 @@ Partial Public Class FrmPlayer
         End Try
     End Sub
 
-    Private Sub PlayCanvas_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub PlayCanvas_DoubleClick(sender As Object, e As EventArgs) Handles PlayCanvas.DoubleClick
         Me.FullSizeScreen()
     End Sub
 
-    Private Sub TimerGetPos_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerGetPos_Tick(sender As Object, e As EventArgs) Handles TimerGetPos.Tick
         Try
             Dim lengthCurrentPos As Double = Player.GetCurrentPos
 
@@ -76,11 +76,11 @@ Partial Public Class FrmPlayer
             End If
         Catch ex As Exception
             Me.Label_PlayTime.Text = "OF " & MediaTools.Convert_TimeSecToHHMMSS(Player.Length, False)
-            Me.TrackBar_Play.Value = 0
+            Me.TrackBar_Play.Value = Me.TrackBar_Play.MinValue
         End Try
     End Sub
 
-    Private Sub Timer_CmdReadLine_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer_CmdReadLine_Tick(sender As Object, e As EventArgs) Handles Timer_CmdReadLine.Tick
         Try
             If Not (Player.HasExited()) Then
                 Player.GetProcessOutputLine()
@@ -99,7 +99,7 @@ Partial Public Class FrmPlayer
                 TrackPosIsDown = False
                 Button_PlayPause.Image = My.Resources.player_play
 
-                TrackBar_Play.Value = 0
+                TrackBar_Play.Value = TrackBar_Play.MinValue
                 TrackBar_Play.Enabled = False
                 TrackBar_Volume.Enabled = False
                 Button_Mute.Enabled = False
@@ -128,11 +128,11 @@ Partial Public Class FrmPlayer
     ''' <summary>
     ''' While the seek bar is held down, this re-seeks on each tick to the last scrolled value.
     ''' </summary>
-    Private Sub Timer_SetPos_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer_SetPos_Tick(sender As Object, e As EventArgs) Handles Timer_SetPos.Tick
         Player.Seek(Play_TempPos)
     End Sub
 
-    Private Sub TrackBar_Play_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TrackBar_Play_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TrackBar_Play.MouseDown
         Try
             ' Seeking is ignored when stopped. A paused clip is resumed first so the seek takes
             ' effect while playing.
@@ -154,7 +154,7 @@ Partial Public Class FrmPlayer
         End Try
     End Sub
 
-    Private Sub TrackBar_Play_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TrackBar_Play_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TrackBar_Play.MouseUp
         Try
             If Button_Mute.Tag = "unmute" Then
                 Player.Mute = False
@@ -167,11 +167,11 @@ Partial Public Class FrmPlayer
         End Try
     End Sub
 
-    Private Sub TrackBar_Play_Scroll(sender As Object, e As ScrollEventArgs)
+    Private Sub TrackBar_Play_Scroll(sender As Object, e As ScrollEventArgs) Handles TrackBar_Play.Scroll
         Play_TempPos = Me.TrackBar_Play.Value
     End Sub
 
-    Private Sub TrackBar_Volume_Scroll(sender As Object, e As ScrollEventArgs)
+    Private Sub TrackBar_Volume_Scroll(sender As Object, e As ScrollEventArgs) Handles TrackBar_Volume.Scroll
         Try
             If Not Player.Status = PlayerControl.PlayStatus.Stopped Then
                 If Player.Status = PlayerControl.PlayStatus.Paused Then PlayButtonAction()
@@ -188,7 +188,7 @@ Partial Public Class FrmPlayer
         End Try
     End Sub
 
-    Private Sub Button_Mute_Click(sender As Object, e As EventArgs)
+    Private Sub Button_Mute_Click(sender As Object, e As EventArgs) Handles Button_Mute.Click
         If Not Player.Status = PlayerControl.PlayStatus.Stopped Then
             If Player.Status = PlayerControl.PlayStatus.Paused Then PlayButtonAction()
 

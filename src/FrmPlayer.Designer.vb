@@ -343,6 +343,7 @@ Partial Class FrmPlayer
         Me.Button_Mute.FlatAppearance.BorderSize = 0
         Me.Button_Mute.Image = Global.VideoConverterPro.My.Resources.Resources.player_vol_on
         Me.Button_Mute.Name = "Button_Mute"
+        Me.Button_Mute.Tag = "mute"
         Me.Button_Mute.UseVisualStyleBackColor = True
         '
         'Button_Forward

@@ -91,8 +91,8 @@ Public Class PlayerControl
         Set(ByVal Value As Integer)
             ' The first command sends the old value negated as a relative step to undo it, and the
             ' second applies the new one. Old 20, new 50 sends -20, then 50.
-            SendCommand("brightness -1000 relative " & -CDbl(_Brightness.ToString))
-            SendCommand("brightness -1000 relative " & Value.ToString)
+            SendCommand("brightness " & -CDbl(_Brightness.ToString) & " 0")
+            SendCommand("brightness " & Value.ToString & " 0")
             _Brightness = Value
         End Set
     End Property
@@ -103,8 +103,8 @@ Public Class PlayerControl
         End Get
         Set(ByVal Value As Integer)
             ' The old contrast is undone first by sending its negation.
-            SendCommand("contrast -1000 relative " & -CDbl(_Contrast.ToString))
-            SendCommand("contrast 1000 1 " & Value.ToString)
+            SendCommand("contrast " & -CDbl(_Contrast.ToString) & " 0")
+            SendCommand("contrast " & Value.ToString & " 1")
             _Contrast = Value
         End Set
     End Property
@@ -115,8 +115,8 @@ Public Class PlayerControl
         End Get
         Set(ByVal Value As Integer)
             ' The old hue is undone first by sending its negation.
-            SendCommand("hue -1000 relative " & -CDbl(_Hue.ToString))
-            SendCommand("hue 1000 1 " & Value.ToString)
+            SendCommand("hue " & -CDbl(_Hue.ToString) & " 0")
+            SendCommand("hue " & Value.ToString & " 1")
             _Hue = Value
         End Set
     End Property
@@ -127,8 +127,8 @@ Public Class PlayerControl
         End Get
         Set(ByVal Value As Integer)
             ' The old saturation is undone first by sending its negation.
-            SendCommand("saturation -1000 relative " & -CDbl(_Saturation.ToString))
-            SendCommand("saturation 1000 1 " & Value.ToString)
+            SendCommand("saturation " & -CDbl(_Saturation.ToString) & " 0")
+            SendCommand("saturation " & Value.ToString & " 1")
             _Saturation = Value
         End Set
     End Property
@@ -140,8 +140,8 @@ Public Class PlayerControl
         Set(ByVal Value As Integer)
             ' The old gamma is undone first by sending its negation, then the new value is applied
             ' the same way.
-            SendCommand("gamma -1000 relative " & -CDbl(_Gamma.ToString))
-            SendCommand("gamma -1000 relative " & Value.ToString)
+            SendCommand("gamma " & -CDbl(_Gamma.ToString) & " 0")
+            SendCommand("gamma " & Value.ToString & " 0")
             _Gamma = Value
         End Set
     End Property
@@ -151,7 +151,7 @@ Public Class PlayerControl
             Return _Volume
         End Get
         Set(ByVal Value As Integer)
-            SendCommand("volume 0 1 " & Value.ToString)
+            SendCommand("volume " & Value.ToString & " 1")
             _Volume = Value
         End Set
     End Property
@@ -179,7 +179,7 @@ Public Class PlayerControl
             Return _Mute
         End Get
         Set(ByVal Value As Boolean)
-            SendCommand("pausing_keep_force switch_mute")
+            SendCommand("pausing_keep_force mute")
             _Mute = Value
         End Set
     End Property
@@ -191,7 +191,7 @@ Public Class PlayerControl
         Set(ByVal Value As String)
             ' An empty value removes the equalizer instead of adding an empty one.
             If Value = "" Then
-                SendCommand("pausing_keep af del equalizer")
+                SendCommand("pausing_keep af_del equalizer")
             Else
                 SendCommand("pausing_keep af_add equalizer=" & Value.ToString)
             End If
@@ -225,7 +225,7 @@ Public Class PlayerControl
             SendCommand("pausing_keep switch_audio -2")
             Select Case Value
                 Case PlayerControl.ChannelsType.Stereo
-                    SendCommand("pausing_keep pan=2:1:0:0:1")
+                    SendCommand("pausing_keep af_add pan=2:1:0:0:1")
                 Case PlayerControl.ChannelsType.Mono
                     SendCommand("pausing_keep af_add channels=1")
                 Case PlayerControl.ChannelsType.Karaoke
@@ -282,7 +282,7 @@ Public Class PlayerControl
                 _AudioTrackFile = ""
                 Exit Property
             End If
-            _AudioTrackFile = """" & Value & ""
+            _AudioTrackFile = """" & Value & """"
         End Set
     End Property
     Private _NoAudioTrack As Boolean
@@ -365,7 +365,7 @@ Public Class PlayerControl
         End Get
         Set(ByVal Value As Integer)
             ' The existing volume filter is removed first so only one stays in the chain.
-            SendCommand("af del volume")
+            SendCommand("af_del volume")
             ' The setting is stored in tenths: 50 becomes volume=5:1.
             SendCommand("pausing_keep_force af_add volume=" & (Value / 10).ToString & ":1")
 
@@ -387,17 +387,17 @@ Public Class PlayerControl
             Return _AspectRatio
         End Get
         Set(ByVal Value As AspectRatioType)
-            ' Pan-and-scan and scaling are reset before the new ratio. Auto sends only these
-            ' resets.
-            SendCommand("pausing_keep panscan 0")
-            SendCommand("pausing_keep_force sws 0")
+            ' Pan-and-scan and the ratio are reset (to the movie's own) before the new ratio. Auto
+            ' sends only these resets.
+            SendCommand("pausing_keep panscan 0 1")
+            SendCommand("pausing_keep_force switch_ratio -1")
             Select Case Value
                 Case AspectRatioType.Aspect_43
-                    SendCommand("pausing_keep aspect 4:3")
+                    SendCommand("pausing_keep switch_ratio 1.3333")
                 Case AspectRatioType.Aspect_169
-                    SendCommand("pausing_keep aspect 16:9")
+                    SendCommand("pausing_keep switch_ratio 1.7778")
                 Case AspectRatioType.Aspect_PanScan
-                    SendCommand("pausing_keep switch_ratio -1")
+                    SendCommand("pausing_keep panscan 1 1")
             End Select
             _AspectRatio = Value
         End Set
@@ -802,11 +802,10 @@ Public Class PlayerControl
             ' Nothing, which VB compares equal to "".
             MediaTools.Dictionary_FilterValue.TryGetValue(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER), VideoFilter)
 
-            ' CBool throws on text that is not a Boolean value. The catch then makes Load return
-            ' False.
-            Deinterlace = CBool(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_DEINTERLACE))
+            ' The editor stores "yes" or "no"; a file without the value is not deinterlaced.
+            Deinterlace = GetBoolean(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_DEINTERLACE))
 
-            Crop = MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_WIDTH) & ":" & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT) & ":" & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_LEFT) & "," & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_TOP)
+            Crop = MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_WIDTH) & ":" & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT) & ":" & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_LEFT) & ":" & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_TOP)
 
             AudioEqualizer = MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE)
 
@@ -927,7 +926,7 @@ Public Class PlayerControl
                 AudioDriverStr = " -ao " & AudioDriverStr
             End If
 
-            OutputStr = ""
+            OutputStr = " -slave"
             ExtraArg = ""
             ' Volume is left out entirely when there is no audio track. Muting starts the player
             ' at volume 0.
@@ -956,14 +955,14 @@ Public Class PlayerControl
                 ExtraArg = ExtraArg & " -nosound"
             End If
             If Not NoAudioTrack Then
-                If SelectAudio <> "No Audio" Then
+                If SelectAudio <> "No Audio" And AudioTrack <> "" Then
                     ExtraArg = ExtraArg & " -audiofile " & AudioTrack
                 End If
             End If
             If Not NoSubtitle Then
                 If SelectSubtitle <> "No Subtitle" Then
                     If SelectSubtitle = "<External Subtitle>" Then
-                        ExtraArg = ExtraArg & " -subfont " & SubtitleFont & " -subpos " & CStr(SubtitlePos) & " -sub " & SubtitleFile & ""
+                        ExtraArg = ExtraArg & If(SubtitleFont <> "", " -subfont " & SubtitleFont, "") & " -subpos " & CStr(SubtitlePos) & " -sub " & SubtitleFile & ""
                     End If
                 End If
             End If
@@ -1044,7 +1043,7 @@ Public Class PlayerControl
                 Case MediaTools.M_MediaType.MediaType_BD
                     Arguments = "-bluray-device """ & Replace(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.SOURCE_MEDIA_PATH), "\", "/", 1, -1, CompareMethod.Text) & """ bluray://" & MediaFile & " -stop-xscreensaver" & VideoDriverStr & AudioDriverStr & CanvasWnd & ExtraArg & VideoFilterStr & AudioFilterStr
                 Case MediaTools.M_MediaType.MediaType_SlideShow
-                    Arguments = "mf://" & Replace(MediaFile, "\", "/", 1, -1, CompareMethod.Text) & " -stop-xscreensaver" & VideoDriverStr & AudioDriverStr & OutputStr & CanvasWnd & ExtraArg & " -mf w=" & CStr(SlideShowWidth) & ":h=" & CStr(SlideShowHeight) & ":fps=" & SlideShowFPS.ToString
+                    Arguments = "mf://@" & Replace(MediaFile, "\", "/", 1, -1, CompareMethod.Text) & " -stop-xscreensaver" & VideoDriverStr & AudioDriverStr & OutputStr & CanvasWnd & ExtraArg & " -mf w=" & CStr(SlideShowWidth) & ":h=" & CStr(SlideShowHeight) & ":fps=" & SlideShowFPS.ToString
                 Case MediaTools.M_MediaType.MediaType_AnimatedGIF
                     PlayCanvas.Image = Image.FromFile(MediaFile)
             End Select
@@ -1074,13 +1073,13 @@ Public Class PlayerControl
                     ' Otherwise each one is pushed only when it lies within -100..100.
                     If VideoFilter = "" Then
                         If Brightness <= 100 And Brightness >= -100 Then
-                            SendCommand("brightness 1000 1 " & Brightness.ToString)
+                            SendCommand("brightness " & Brightness.ToString & " 1")
                         End If
                         If Contrast <= 100 And Contrast >= -100 Then
-                            SendCommand("contrast 1000 1 " & Contrast.ToString)
+                            SendCommand("contrast " & Contrast.ToString & " 1")
                         End If
                         If Saturation <= 100 And Saturation >= -100 Then
-                            SendCommand("saturation 1000 1 " & Saturation.ToString)
+                            SendCommand("saturation " & Saturation.ToString & " 1")
                         End If
                     End If
                 Case MediaTools.M_MediaType.MediaType_AUDIO
@@ -1123,8 +1122,8 @@ Public Class PlayerControl
         End Try
     End Sub
     Sub Pause()
-        ' switch_pause toggles, so Status flips to match.
-        SendCommand("pausing_keep_force switch_pause")
+        ' pause toggles, so Status flips to match.
+        SendCommand("pause")
         If Status = PlayStatus.Playing Then
             Status = PlayStatus.Paused
         Else
@@ -1280,8 +1279,8 @@ Public Class PlayerControl
     Public Function Create_TempFolder() As String
         Dim Root As String
         Root = IO.Path.GetTempPath()
-        ' When IsUnicode rejects the temp path, the system drive root is used instead.
-        If Not IsUnicode(Root) Then
+        ' A temp path holding non-ASCII characters is replaced by the system drive root.
+        If IsUnicode(Root) Then
             Root = IO.Path.GetPathRoot(Environment.SystemDirectory)
         End If
 
