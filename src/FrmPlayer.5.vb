@@ -123,8 +123,8 @@ Partial Public Class FrmPlayer
                             Player.Crop = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_WIDTH, "") & ":" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT, "") & ":" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_LEFT, "") & ":" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_TOP, "")
                         End If
 
-                        ' Deinterlacing is on only when the saved value is "yes".
-                        If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_DEINTERLACE, "") = "yes" Then
+                        ' Deinterlacing is on only when the saved value is "1".
+                        If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_DEINTERLACE, "") = "1" Then
                             Player.Deinterlace = True
                         Else
                             Player.Deinterlace = False
@@ -206,7 +206,7 @@ Partial Public Class FrmPlayer
 
                         '---===Others Audio Setting===---
                         If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, "") <> "" Then
-                            Dim EqValue() As String = Split(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, ""), ",", -1, CompareMethod.Text)
+                            Dim EqValue() As String = Split(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, ""), ":", -1, CompareMethod.Text)
                             ' Joining EqValue(0) to EqValue(9) needs at least ten parts. Fewer
                             ' raises IndexOutOfRangeException, which the Catch logs before ending
                             ' the application.

@@ -802,10 +802,10 @@ Public Class PlayerControl
             ' Nothing, which VB compares equal to "".
             MediaTools.Dictionary_FilterValue.TryGetValue(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_VIDEO_FILTER), VideoFilter)
 
-            ' The editor stores "yes" or "no"; a file without the value is not deinterlaced.
+            ' The editor stores "1" or "0"; an unedited item has none ("N/A"), which reads as False.
             Deinterlace = GetBoolean(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_DEINTERLACE))
 
-            Crop = MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_WIDTH) & ":" & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT) & ":" & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_LEFT) & ":" & MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_TOP)
+            Crop = Val(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_WIDTH)) & ":" & Val(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT)) & ":" & Val(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_LEFT)) & ":" & Val(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_CROP_TOP))
 
             AudioEqualizer = MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE)
 
@@ -926,6 +926,7 @@ Public Class PlayerControl
                 AudioDriverStr = " -ao " & AudioDriverStr
             End If
 
+            ' The setters' commands reach the player on its standard input.
             OutputStr = " -slave"
             ExtraArg = ""
             ' Volume is left out entirely when there is no audio track. Muting starts the player
