@@ -151,7 +151,7 @@ Public Class PlayerControl
             Return _Volume
         End Get
         Set(ByVal Value As Integer)
-            SendCommand("volume 0 1 " & Value.ToString)
+            SendCommand("volume " & Value.ToString & " 1")
             _Volume = Value
         End Set
     End Property
@@ -179,7 +179,7 @@ Public Class PlayerControl
             Return _Mute
         End Get
         Set(ByVal Value As Boolean)
-            SendCommand("pausing_keep_force switch_mute")
+            SendCommand("pausing_keep_force mute")
             _Mute = Value
         End Set
     End Property
@@ -191,7 +191,7 @@ Public Class PlayerControl
         Set(ByVal Value As String)
             ' An empty value removes the equalizer instead of adding an empty one.
             If Value = "" Then
-                SendCommand("pausing_keep af del equalizer")
+                SendCommand("pausing_keep af_del equalizer")
             Else
                 SendCommand("pausing_keep af_add equalizer=" & Value.ToString)
             End If
@@ -225,7 +225,7 @@ Public Class PlayerControl
             SendCommand("pausing_keep switch_audio -2")
             Select Case Value
                 Case PlayerControl.ChannelsType.Stereo
-                    SendCommand("pausing_keep pan=2:1:0:0:1")
+                    SendCommand("pausing_keep af_add pan=2:1:0:0:1")
                 Case PlayerControl.ChannelsType.Mono
                     SendCommand("pausing_keep af_add channels=1")
                 Case PlayerControl.ChannelsType.Karaoke
@@ -365,7 +365,7 @@ Public Class PlayerControl
         End Get
         Set(ByVal Value As Integer)
             ' The existing volume filter is removed first so only one stays in the chain.
-            SendCommand("af del volume")
+            SendCommand("af_del volume")
             ' The setting is stored in tenths: 50 becomes volume=5:1.
             SendCommand("pausing_keep_force af_add volume=" & (Value / 10).ToString & ":1")
 
@@ -387,17 +387,17 @@ Public Class PlayerControl
             Return _AspectRatio
         End Get
         Set(ByVal Value As AspectRatioType)
-            ' Pan-and-scan and scaling are reset before the new ratio. Auto sends only these
-            ' resets.
-            SendCommand("pausing_keep panscan 0")
-            SendCommand("pausing_keep_force sws 0")
+            ' Pan-and-scan and the ratio are reset (to the movie's own) before the new ratio. Auto
+            ' sends only these resets.
+            SendCommand("pausing_keep panscan 0 1")
+            SendCommand("pausing_keep_force switch_ratio -1")
             Select Case Value
                 Case AspectRatioType.Aspect_43
-                    SendCommand("pausing_keep aspect 4:3")
+                    SendCommand("pausing_keep switch_ratio 1.3333")
                 Case AspectRatioType.Aspect_169
-                    SendCommand("pausing_keep aspect 16:9")
+                    SendCommand("pausing_keep switch_ratio 1.7778")
                 Case AspectRatioType.Aspect_PanScan
-                    SendCommand("pausing_keep switch_ratio -1")
+                    SendCommand("pausing_keep panscan 1 1")
             End Select
             _AspectRatio = Value
         End Set
@@ -963,7 +963,7 @@ Public Class PlayerControl
             If Not NoSubtitle Then
                 If SelectSubtitle <> "No Subtitle" Then
                     If SelectSubtitle = "<External Subtitle>" Then
-                        ExtraArg = ExtraArg & " -subfont " & SubtitleFont & " -subpos " & CStr(SubtitlePos) & " -sub " & SubtitleFile & ""
+                        ExtraArg = ExtraArg & If(SubtitleFont <> "", " -subfont " & SubtitleFont, "") & " -subpos " & CStr(SubtitlePos) & " -sub " & SubtitleFile & ""
                     End If
                 End If
             End If
@@ -1044,7 +1044,7 @@ Public Class PlayerControl
                 Case MediaTools.M_MediaType.MediaType_BD
                     Arguments = "-bluray-device """ & Replace(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.SOURCE_MEDIA_PATH), "\", "/", 1, -1, CompareMethod.Text) & """ bluray://" & MediaFile & " -stop-xscreensaver" & VideoDriverStr & AudioDriverStr & CanvasWnd & ExtraArg & VideoFilterStr & AudioFilterStr
                 Case MediaTools.M_MediaType.MediaType_SlideShow
-                    Arguments = "mf://" & Replace(MediaFile, "\", "/", 1, -1, CompareMethod.Text) & " -stop-xscreensaver" & VideoDriverStr & AudioDriverStr & OutputStr & CanvasWnd & ExtraArg & " -mf w=" & CStr(SlideShowWidth) & ":h=" & CStr(SlideShowHeight) & ":fps=" & SlideShowFPS.ToString
+                    Arguments = "mf://@" & Replace(MediaFile, "\", "/", 1, -1, CompareMethod.Text) & " -stop-xscreensaver" & VideoDriverStr & AudioDriverStr & OutputStr & CanvasWnd & ExtraArg & " -mf w=" & CStr(SlideShowWidth) & ":h=" & CStr(SlideShowHeight) & ":fps=" & SlideShowFPS.ToString
                 Case MediaTools.M_MediaType.MediaType_AnimatedGIF
                     PlayCanvas.Image = Image.FromFile(MediaFile)
             End Select
@@ -1123,8 +1123,8 @@ Public Class PlayerControl
         End Try
     End Sub
     Sub Pause()
-        ' switch_pause toggles, so Status flips to match.
-        SendCommand("pausing_keep_force switch_pause")
+        ' pause toggles, so Status flips to match.
+        SendCommand("pause")
         If Status = PlayStatus.Playing Then
             Status = PlayStatus.Paused
         Else
@@ -1280,8 +1280,8 @@ Public Class PlayerControl
     Public Function Create_TempFolder() As String
         Dim Root As String
         Root = IO.Path.GetTempPath()
-        ' When IsUnicode rejects the temp path, the system drive root is used instead.
-        If Not IsUnicode(Root) Then
+        ' A temp path holding non-ASCII characters is replaced by the system drive root.
+        If IsUnicode(Root) Then
             Root = IO.Path.GetPathRoot(Environment.SystemDirectory)
         End If
 
