@@ -394,7 +394,7 @@ Public Class ListTests
     ''' Duplicate (Edit menu and context menu) adds the row's original file again through
     ''' MediaTools.AddFile.
     ''' </summary>
-    <Fact(Skip:="MediaTools.AddFile makes no rows on this branch yet (adding-media work).")>
+    <Fact>
     Public Sub Duplicate_AddsTheRowsFileAgain()
         NewList("one.mp4", "two.mp4")
         Try
