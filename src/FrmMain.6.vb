@@ -20,7 +20,7 @@ Partial Public Class FrmMain
 
 #End Region
 
-	Private Sub Buttons_ClickAction(sender As Object, e As EventArgs)
+	Private Sub Buttons_ClickAction(sender As Object, e As EventArgs) Handles AddVideoMenu.Click, Button_AddFiles.Click, AddAudioMenu.Click, Button_AddMusic.Click, AddDVDMenu.Click, Button_AddDVD.Click, AddPhotoMenu.Click, Button_AddPhoto.Click, AddURLMenu.Click, Button_AddURL.Click, AddFolderMenu.Click, Button_GPlus.Click, Button_Twitter.Click, Button_FaceBook.Click, Button_Pause.Click, Button_CompanyLogo.Click, Button_Convert.Click, PropertiesMenu.Click
 
 		' Several buttons and menu items share this handler, so it branches on the sender's
 		' control name. The late-bound sender.Name needs Option Strict Off.
