@@ -56,7 +56,7 @@ Public Class frmNewOffer
                 ' SecurityProtocol is process-wide, so this affects every later request in the
                 ' application.
                 System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls12
-                Call New System.Net.WebClient().DownloadString(String.Concat("http://download.example/offers/dontshow.php?param=", ReportStr))
+                Call New System.Net.WebClient().DownloadString(String.Concat(My.Settings.URL_Offers, "dontshow.php?param=", ReportStr))
 
             End If
 
@@ -90,7 +90,7 @@ Public Class frmNewOffer
                 ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
                 wc = New WebClient()
                 wc.Encoding = Encoding.UTF8
-                WebData = wc.DownloadString("http://download.example/offers/get.php")
+                WebData = wc.DownloadString(My.Settings.URL_Offers & "get.php")
             End If
 
             If Trim(WebData) = "" Then
@@ -185,7 +185,7 @@ Public Class frmNewOffer
     Private Function CheckInternetConnection() As Boolean
         Try
             ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
-            System.Net.WebRequest.Create("http://download.example").GetResponse().Close()
+            System.Net.WebRequest.Create(My.Settings.URL_Offers).GetResponse().Close()
         Catch ex As System.Net.WebException
             Return False
         End Try
@@ -272,7 +272,7 @@ Public Class frmNewOffer
 
                     ReportStr = String.Concat(VideoConverterPro.Activate.App_Sign, ";", ActivateStatus, ";", MainModule.Original_OS_Language, ";", Replace(Replace(APP_LINK, "http://", ""), "/", ""))
 
-                    Call New System.Net.WebClient().DownloadString(String.Concat("http://download.example/offers/click.php?param=", ReportStr))
+                    Call New System.Net.WebClient().DownloadString(String.Concat(My.Settings.URL_Offers, "click.php?param=", ReportStr))
 
                 End If
 

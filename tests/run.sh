@@ -1,7 +1,12 @@
 #!/usr/bin/env bash
-# Builds the program and its tests, then runs the tests under Xvfb with a window manager.
+# Builds the program and its tests, then runs the tests under Xvfb with a window manager, with
+# the web stand-in serving the program's servers on 127.0.0.1:8642 (the port src/app.config names).
 set -e
 cd "$(dirname "$0")"
 dotnet build -nologo -v q
-export PATH="$(cd ../stubs/bin && pwd):$PATH" STUBS_LOG="${STUBS_LOG:-$(mktemp)}"
+export PATH="$(cd ../stubs/bin && pwd):$PATH" STUBS_LOG="${STUBS_LOG:-$(mktemp)}" WEB_STUB_ROOT="${WEB_STUB_ROOT:-$(mktemp -d)}"
+mono ../stubs/WebServer/bin/Debug/net48/WebServer.exe 8642 bin/Debug/net48/VideoConverterPro.exe >/dev/null 2>&1 &
+WEB=$!
+trap 'kill $WEB' EXIT
+for i in $(seq 100); do (echo >/dev/tcp/127.0.0.1/8642) 2>/dev/null && break; sleep 0.1; done
 xvfb-run -a sh -c 'openbox >/dev/null 2>&1 & MONO_IOMAP=all mono bin/Debug/net48/xunit.console.exe bin/Debug/net48/VideoConverterPro.Tests.dll -noappdomain'

@@ -178,7 +178,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("AutoRename")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Rename")>  _
         Public Property Setting_OutputFileNameAction() As String
             Get
                 Return CType(Me("Setting_OutputFileNameAction"),String)
@@ -190,7 +190,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Yes")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
         Public Property Setting_AutomaticallyCheckUpdate() As String
             Get
                 Return CType(Me("Setting_AutomaticallyCheckUpdate"),String)
@@ -392,6 +392,16 @@ Namespace My
         Public ReadOnly Property App_Activated_Title() As String
             Get
                 Return CType(Me("App_Activated_Title"),String)
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://download.example/offers/")>  _
+        Public ReadOnly Property URL_Offers() As String
+            Get
+                Return CType(Me("URL_Offers"),String)
             End Get
         End Property
     End Class
