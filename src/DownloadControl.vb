@@ -111,9 +111,9 @@ Process_Exited:
         Try
             If InStr(ProcessLine, "[download]") Then
                 If Not _DownloadCompleted Then
-                    ' Reads four characters starting five before the first "]" and keeps their
-                    ' leading number; Val gives 0 for non-numeric text.
-                    Percent = Val(Mid(ProcessLine, InStr(ProcessLine, "]") - 5, 4))
+                    ' Reads four characters starting five before the "%" and keeps their leading
+                    ' number; Val gives 0 for non-numeric text.
+                    Percent = Val(Mid(ProcessLine, InStr(ProcessLine, "%") - 5, 4))
                     ' Once 100 is seen, later [download] lines report 100 without parsing; Start
                     ' and InfoProcess reset this latch.
                     If Percent = 100 Then _DownloadCompleted = True
@@ -151,7 +151,7 @@ Process_Exited:
 
         CheckProcessErrorResult()
 
-        RaiseEvent Download_Log(_ProcessResult)
+        RaiseEvent Download_Log(_ProcessResult & PS.StandardError.ReadToEnd)
         ' Suppressed while InfoProcess runs, so only real downloads raise Download_Completed.
         If Not _DisableCompleteEvent Then RaiseEvent Download_Completed(sender, e)
     End Sub
@@ -190,7 +190,7 @@ Process_Exited:
                     _ProcessErrorMessage = sArray(iCount)
                 End If
 
-                _ProcessErrorMessage = Replace(_ProcessErrorMessage, "", "", 1, -1, CompareMethod.Binary)
+                _ProcessErrorMessage = Replace(_ProcessErrorMessage, "ERROR: ", "", 1, -1, CompareMethod.Binary)
                 GoTo EXIT_LOOP
 
 CONTINUE_NEXTLINE:
@@ -313,7 +313,7 @@ EXIT_LOOP:
             End If
 
             ' Order is playlist range, format, URL, -o output, then -c to continue a partial file.
-            _ProcessParameters = String.Concat("", PlaylistCommand, Format, QuoteArgument(URL), " -o ", QuoteArgument(OutputDestination), " -c")
+            _ProcessParameters = String.Concat("--newline ", PlaylistCommand, Format, QuoteArgument(URL), " -o ", QuoteArgument(OutputDestination), " -c")
             _DownloadCompleted = False
             PS.StartInfo.Arguments = _ProcessParameters
 
@@ -329,7 +329,7 @@ EXIT_LOOP:
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            MainModule.LogsForm_Add(ex.Message & "" & _ProcessParameters & vbCrLf, LogsSection.ErrorMsg)
+            MainModule.LogsForm_Add(ex.Message & " " & _ProcessParameters & vbCrLf, LogsSection.ErrorMsg)
             Start = False
         End Try
     End Function
@@ -375,7 +375,7 @@ EXIT_LOOP:
 
             End Select
 
-            GetInfo = Trim(InfoProcess(Format & "" & _ProcessParameters))
+            GetInfo = Trim(InfoProcess(Format & " " & _ProcessParameters))
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             MainModule.LogsForm_Add(ex.Message & "GetInfo Youtube-dl", LogsSection.ErrorMsg)

@@ -105,7 +105,7 @@ Public Class FrmDownload
             ElseIf sender.Tag = "Cancel" Then
                 Download.Cancel(False)
                 FormElementsStatus(FormStatus.Idle)
-                Me.Dispose()
+                Me.Close()
             End If
         Catch ex As Exception
             ' Restore all status
@@ -145,8 +145,10 @@ Public Class FrmDownload
             ' The licence prompt runs only for the first item; playlist items started from
             ' Download_Completed pass StartAt > 0 and skip it.
             If VideoConverterPro.Activate.App_IsActivated <> VideoConverterPro.Activate.LicenseReportType.Activated And StartAt = 0 Then
+                ' The reminder answers Retry for Activate, OK for Continue and Buy Now, Cancel when
+                ' closed.
                 result = New FrmTrialReminder().ShowDialog(Me)
-                If result = DialogResult.OK Then
+                If result = DialogResult.Retry Then
                     My.Forms.FrmActivate.ShowDialog(Me)
                     If VideoConverterPro.Activate.IsAppActivated() <> VideoConverterPro.Activate.LicenseReportType.Activated Then
                         Exit Sub
@@ -324,7 +326,7 @@ Public Class FrmDownload
                 If PlayListIndex + 1 >= PlayListTotal Then
                     ' Restore all status
                     FormElementsStatus(FormStatus.Idle)
-                    Me.Dispose()
+                    Me.Close()
                 Else
                     ' Download the next item of the playlist
                     PlayListIndex += 1

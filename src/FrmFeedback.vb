@@ -69,6 +69,7 @@ Public Class FrmFeedback
                     LogsForm_Add(ex.Message & ". " & vbNewLine, LogsSection.ErrorMsg)
                 End Try
 
+                ' The system folder is empty under Mono: with a separator after it, its root is "/" there.
                 _FormCommand = My.Application.Info.ProductName & ". " &
                                "Version: " & My.Application.Info.Version.ToString & ". " & vbNewLine &
                                VideoConverterPro.Activate.IsAppActivated.ToString & ", " &
@@ -86,8 +87,8 @@ Public Class FrmFeedback
                                "MaxClockSpeed: " & ProcessorSpeed() & ", " &
                                "TotalPhysicalMemory: " & _InstalledRAM & ", " &
                                "Capacity: " & MediaTools.RoundObjectSize(MediaTools.BytesConvert(_HardDisk)) & ". " & vbNewLine &
-                               "FreeSpace(" & Path.GetPathRoot(Environment.SystemDirectory).ToString &
-                               GetDriveFreeSize(Path.GetPathRoot(Environment.SystemDirectory).ToString, ShowDiscSize.ConvertedSize) & ". " & vbNewLine &
+                               "FreeSpace(" & Path.GetPathRoot(Environment.SystemDirectory & Path.DirectorySeparatorChar).ToString &
+                               GetDriveFreeSize(Path.GetPathRoot(Environment.SystemDirectory & Path.DirectorySeparatorChar).ToString, ShowDiscSize.ConvertedSize) & ". " & vbNewLine &
                                "Like: " & TextBox_Like.Text & ", " &
                                "Dislike: " & TextBox_Dislike.Text & ", " &
                                "Email: " & TextBox_Email.Text & ", "

@@ -3,7 +3,7 @@ Imports System.Threading
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub Timer_CheckUpdate_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer_CheckUpdate_Tick(sender As Object, e As EventArgs) Handles Timer_CheckUpdate.Tick
         ' Disabled before checking so the tick fires once and cannot repeat while the check runs.
         Timer_CheckUpdate.Enabled = False
         VideoConverterPro.Activate.CheckUpdate(False)

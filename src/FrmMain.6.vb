@@ -343,7 +343,7 @@ Partial Public Class FrmMain
 
 	End Sub
 
-	Private Sub ActivateToolStripMenuItem_Click(sender As Object, e As EventArgs)
+	Private Sub ActivateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ActivateToolStripMenuItem.Click
 
 		TrainingMotion.Hide()
 

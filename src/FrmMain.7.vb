@@ -10,7 +10,7 @@ Partial Public Class FrmMain
 
 #Region "Header Menu"
 
-    Private Sub HelpMenu_Click(sender As Object, e As EventArgs)
+    Private Sub HelpMenu_Click(sender As Object, e As EventArgs) Handles HelpMenu.Click, ContactSupportMenu.Click, EvlaRixMoreProductMenu.Click, CheckForUpdatesMenu.Click, PreferencesMenu.Click, FeedbackMenu.Click, AboutMenu.Click
         Try
             ' Menu entries are matched by their names, so an item whose name matches no case does
             ' nothing.

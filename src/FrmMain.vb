@@ -106,6 +106,10 @@ Partial Public Class FrmMain
         End Try
     End Sub
 
+    Private Sub ExitMenu_Click(sender As Object, e As EventArgs) Handles ExitMenu.Click
+        Me.Close()
+    End Sub
+
     ''' <summary>
     ''' Raises every time when you drag a file(s) with the mouse. This event is used to add file(s) in the list.
     ''' </summary>

@@ -120,46 +120,46 @@ Public Class FrmPreferences
                 ' This value is saved whenever SelectedIndex matches no case, for example -1 with
                 ' nothing selected.
                 Dim Language As String = "čeština (Czech)"
+                Dim Culture As String = "cs-CZ"
 
                 'Langues
                 Select Case ComboBox_Languages.SelectedIndex
                     Case 0
-                        Language = ("Български (Bulgarian)")
+                        Language = ("Български (Bulgarian)") : Culture = "bg-BG"
                     Case 1
-                        Language = ("čeština (Czech)")
+                        Language = ("čeština (Czech)") : Culture = "cs-CZ"
                     Case 2
-                        Language = ("Nederlands (Dutch)")
+                        Language = ("Nederlands (Dutch)") : Culture = "nl-NL"
                     Case 3
-                        Language = ("English")
+                        Language = ("English") : Culture = "en-US"
                     Case 4
-                        Language = ("Suomalainen (Finnish)")
+                        Language = ("Suomalainen (Finnish)") : Culture = "fi-FI"
                     Case 5
-                        Language = ("Français (French)")
+                        Language = ("Français (French)") : Culture = "fr-FR"
                     Case 6
-                        Language = ("Deutsch (German)")
+                        Language = ("Deutsch (German)") : Culture = "de-DE"
                     Case 7
-                        Language = ("עברית (Hebrew)")
+                        Language = ("עברית (Hebrew)") : Culture = "he-IL"
                     Case 8
-                        Language = ("Italiano (Italian)")
+                        Language = ("Italiano (Italian)") : Culture = "it-IT"
                     Case 9
-                        Language = ("Lietuvių (Lithuanian)")
+                        Language = ("Lietuvių (Lithuanian)") : Culture = "lt-LT"
                     Case 10
-                        Language = ("Português (Portuguese)")
+                        Language = ("Português (Portuguese)") : Culture = "pt-PT"
                     Case 11
-                        Language = ("русский (Russian)")
+                        Language = ("русский (Russian)") : Culture = "ru-RU"
                     Case 12
-                        Language = ("Español (Spanish)")
+                        Language = ("Español (Spanish)") : Culture = "es-ES"
                     Case 13
-                        Language = ("Ελληνική (Greek)")
+                        Language = ("Ελληνική (Greek)") : Culture = "el-GR"
                 End Select
 
                 'Enregistre la language
                 My.Computer.Registry.SetValue(My.Settings.RegistryPath, "Language", Language)
 
-                ' The registry value is already written by this point. If CultureInfo rejects the
-                ' name, the exception skips the settings below and Close, and the form stays open.
-                Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(Language)
-                Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(Language)
+                ' The culture of the stored name, as FrmMain_Load maps it at start.
+                Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(Culture)
+                Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(Culture)
 
                 'Vérifie la mise à jour automatique
                 If Chk_CheckUpdates.Checked = True Then

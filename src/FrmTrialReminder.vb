@@ -3,7 +3,7 @@ Public Class FrmTrialReminder
     Private Sub FrmTrialReminder_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Closing with the title-bar button returns Cancel, apart from the three button results.
         If e.CloseReason = CloseReason.UserClosing Then
-            Me.DialogResult = DialogResult.Cancel
+            If Me.DialogResult = DialogResult.None Then Me.DialogResult = DialogResult.Cancel
             Me.Dispose()
         End If
     End Sub
@@ -17,18 +17,18 @@ Public Class FrmTrialReminder
         Select Case sender.Name
             Case "Button_Continue"
                 Me.DialogResult = DialogResult.OK
-                Me.Dispose()
+                Me.Close()
             Case "Button_Activate"
                 ' Retry, rather than OK, is what lets the caller tell Activate apart from
                 ' Continue.
                 Me.DialogResult = DialogResult.Retry
-                Me.Dispose()
+                Me.Close()
             Case "Button_BuyNow"
                 Process.Start(My.Settings.URL_Buy_App)
                 ' Buying returns the same result as Continue, so the trial goes on while the
                 ' purchase page is open.
                 Me.DialogResult = DialogResult.OK
-                Me.Dispose()
+                Me.Close()
         End Select
     End Sub
 
