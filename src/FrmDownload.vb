@@ -105,7 +105,7 @@ Public Class FrmDownload
             ElseIf sender.Tag = "Cancel" Then
                 Download.Cancel(False)
                 FormElementsStatus(FormStatus.Idle)
-                Me.Dispose()
+                Me.Close()
             End If
         Catch ex As Exception
             ' Restore all status
@@ -324,7 +324,7 @@ Public Class FrmDownload
                 If PlayListIndex + 1 >= PlayListTotal Then
                     ' Restore all status
                     FormElementsStatus(FormStatus.Idle)
-                    Me.Dispose()
+                    Me.Close()
                 Else
                     ' Download the next item of the playlist
                     PlayListIndex += 1
