@@ -116,13 +116,13 @@ Partial Public Class FrmPlayer
             ' When an added audio track exists, each "A_" marker becomes a bare separator. The
             ' split then yields an empty ID at that slot, and that empty ID is the tag of the
             ' added track's item. CompareMethod.Text makes the match case-insensitive.
-            If EditAudio <> "No" Then
+            If EditAudio <> "N/A" Then
                 MediaAudioID = Replace(MediaAudioID, "A_", "_", 1, -1, CompareMethod.Text)
             End If
             MediaAudioTEXT = MediaTools.GetAudioNameList(MediaAudioID, MediaData)
             ' The added track's name is put where the "A_" marker stands, or at the front if there
             ' is none. This keeps the names aligned with the IDs after the split.
-            If EditAudio <> "No" Then
+            If EditAudio <> "N/A" Then
                 If InStr(MediaAudioTEXT, "A_", CompareMethod.Text) = 0 Then
                     MediaAudioTEXT = CStr(EditAudio) & "_" & MediaAudioTEXT
                 Else
@@ -177,11 +177,11 @@ Partial Public Class FrmPlayer
             EditSubtitle = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_SUBTITLE_ADD, "")
             ' This follows the same slot rule as the audio menu, using the "S_" marker for an
             ' added subtitle.
-            If EditSubtitle <> "No" Then
+            If EditSubtitle <> "N/A" Then
                 MediaSubtitleID = Replace(MediaSubtitleID, "S_", "_", 1, -1, CompareMethod.Text)
             End If
             MediaSubtitleTEXT = MediaTools.GetSubtitleNameList(MediaSubtitleID, MediaData, True)
-            If EditSubtitle <> "No" Then
+            If EditSubtitle <> "N/A" Then
                 If InStr(MediaSubtitleTEXT, "S_", CompareMethod.Text) = 0 Then
                     MediaSubtitleTEXT = CStr(EditSubtitle) & "_" & MediaSubtitleTEXT
                 Else

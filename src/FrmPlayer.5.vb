@@ -41,7 +41,7 @@ Partial Public Class FrmPlayer
             MediaTrim_Start = "0"
             '---===Calculate Image Slide Time===---
             MediaTrim_End = Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.SLIDESHOW_IMAGE_TIME, "")) * Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.SLIDESHOW_IMAGE_COUNT, ""))
-            If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.SLIDESHOW_AUDIO_FILE, "") <> "" Then
+            If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.SLIDESHOW_AUDIO_FILE, "") <> "N/A" Then
                 '---===Music Video===---
                 Player.AudioTrack = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.SLIDESHOW_AUDIO_FILE, "")
             End If
@@ -55,7 +55,7 @@ Partial Public Class FrmPlayer
                         MediaWidth = Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.VIDEO_WIDTH, ""))
                         MediaHeight = Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.VIDEO_HEIGHT, ""))
 
-                        If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_TRIM_START, "") = "" Then
+                        If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_TRIM_START, "") = "N/A" Then
                             Select Case MediaType
                                 Case M_MediaType.MediaType_VIDEO, M_MediaType.MediaType_AUDIO
                                     MediaTrim_Start = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.START_TIME, "")
@@ -80,7 +80,7 @@ Partial Public Class FrmPlayer
                         ' With no saved duration the full length is used. For DVD and Blu-ray this
                         ' is the length of the current title, which is passed as the lookup
                         ' argument.
-                        If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "") = "" Then
+                        If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "") = "N/A" Then
                             Select Case MediaType
                                 Case M_MediaType.MediaType_VIDEO, M_MediaType.MediaType_AUDIO
                                     MediaTrim_End = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.LENGTH, "")
@@ -105,9 +105,9 @@ Partial Public Class FrmPlayer
                             Exit Sub
                         End If
 
-                        ' A file with no FILENAME_ID, or one that is only blanks, is rejected with
-                        ' the same message and also ends the application.
-                        If Trim(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.FILENAME_ID, "")) = "" Then
+                        ' A file with no FILENAME_ID ("N/A") is rejected with the same message and
+                        ' also ends the application.
+                        If Trim(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.FILENAME_ID, "")) = "N/A" Then
                             MessageBox.Show(My.Resources.GlobalString.frmEditVideo_ReadFileInfo_TheTimeDurationOfThisFileIsNotCorrect & "" & My.Resources.GlobalString.frmEditVideo_ReadFileInfo_PleaseConvertItFirstThenYouCanEditYourConvertedFile, "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                             End
                             Exit Sub
@@ -120,7 +120,7 @@ Partial Public Class FrmPlayer
                         And Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_TOP, "")) = 0 And Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_LEFT, "")) = 0 Then
                             Player.Crop = ""
                         Else
-                            Player.Crop = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_WIDTH, "") & ":" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT, "") & ":" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_LEFT, "") & ":" & MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_TOP, "")
+                            Player.Crop = Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_WIDTH, "")) & ":" & Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_HEIGHT, "")) & ":" & Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_LEFT, "")) & ":" & Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_CROP_TOP, ""))
                         End If
 
                         ' Deinterlacing is on only when the saved value is "1".
@@ -205,7 +205,7 @@ Partial Public Class FrmPlayer
                         End Select
 
                         '---===Others Audio Setting===---
-                        If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, "") <> "" Then
+                        If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, "") <> "N/A" Then
                             Dim EqValue() As String = Split(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, ""), ":", -1, CompareMethod.Text)
                             ' Joining EqValue(0) to EqValue(9) needs at least ten parts. Fewer
                             ' raises IndexOutOfRangeException, which the Catch logs before ending

@@ -278,7 +278,8 @@ Public Class PlayerControl
             Return _AudioTrackFile
         End Get
         Set(ByVal Value As String)
-            If Value = "" Then
+            ' No added track: the editor passes "", a row without one reads "N/A".
+            If Value = "" Or Value = "N/A" Then
                 _AudioTrackFile = ""
                 Exit Property
             End If
