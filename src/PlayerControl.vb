@@ -222,7 +222,7 @@ Public Class PlayerControl
             Return _Channels
         End Get
         Set(ByVal Value As ChannelsType)
-            SendCommand("pausing_keep switch_audio -2")
+            SendCommand("pausing_keep af_del pan,channels,extrastereo")
             Select Case Value
                 Case PlayerControl.ChannelsType.Stereo
                     SendCommand("pausing_keep af_add pan=2:1:0:0:1")

@@ -47,6 +47,8 @@ Public Class PlayerTests
         ' The position read back from mplayer moves the thumb and the time label.
         Assert.True(WaitFor(Function() Form.TrackBar_Play.Value >= 2, 20), "The position did not advance.")
         Assert.Matches("^00:00:0[2-8]\.\d\d OF 00:00:08\.\d\d$", OnUi(Function() Form.Label_PlayTime.Text))
+        ' The row's saved channels reach mplayer as a filter; its audio track stays on.
+        Assert.Equal("0", Ask(Player, "switch_audio"))
 
         OnUi(Function()
                  Form.Close()
