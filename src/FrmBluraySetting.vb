@@ -53,7 +53,8 @@ Partial Public Class FrmBluraySetting
             ' an unchecked size.
             Button_Convert.Enabled = False
 
-            If MediaTools.GetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_TITLE) = "" Or MediaTools.GetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_TITLE) = "MyBluRay" Then
+            ' GetPresetInfo answers "unknown" (or "Unknown" when blank) for a preset without a title.
+            If LCase(MediaTools.GetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_TITLE)) = "unknown" Or MediaTools.GetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_TITLE) = "MyBluRay" Then
                 TextBox_BlurayTitle.Text = My.Resources.GlobalString.FrmBluraySetting_FrmBluraySetting_Activated_MyBluray
             Else
                 TextBox_BlurayTitle.Text = MediaTools.GetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_TITLE)
@@ -162,9 +163,9 @@ Partial Public Class FrmBluraySetting
 
             For J As Integer = 0 To MainModule.FileList.Count - 1
 
-                ' A trim duration of -1 means no trim, so the full length is counted. Each file is
+                ' A trim duration of -1 (or none, "N/A") means no trim, so the full length is counted. Each file is
                 ' rounded up, so 10.2 s counts as 11.
-                If Val(MediaTools.GetMediaInfo(MainModule.FileList.GetFileData(J), MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "")) = -1 Then
+                If Val(MediaTools.GetMediaInfo(MainModule.FileList.GetFileData(J), MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "")) <= 0 Then
                     TotalMovieTimeInSecond += Math.Ceiling(Val(MediaTools.GetMediaInfo(MainModule.FileList.GetFileData(J), MediaTools.MediaInfoType.LENGTH, "")))
                 Else
                     TotalMovieTimeInSecond += Math.Ceiling(Val(MediaTools.GetMediaInfo(MainModule.FileList.GetFileData(J), MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "")))
@@ -425,6 +426,16 @@ Partial Public Class FrmBluraySetting
 
             Dim OutputType As String = If(Final_BlurayOutputType = BlurayOutputType.BURN, MediaTools.BluRay, If(Final_BlurayOutputType = BlurayOutputType.ISO_FILE, "ISO", "Folder"))
             SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_FORMAT_TYPE, MediaTools.OutputFormat_BluRay)
+            ' Blu-ray video: H.264 and AC-3 in MPEG-TS at 1920x1080 (GetFormatInfo's "Bluray" entry), the streams the muxer
+            ' is told of; after Format Type, whose line GetPresetInfo would read as the format if it came last.
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_FORMAT, MediaTools.OutputFormat_BluRay)
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_VIDEO_CODEC, "libx264")
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_VIDEO_WIDTH, "1920")
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_VIDEO_HEIGHT, "1080")
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_AUDIO_CODEC, "ac3")
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_AUDIO_CHANNELS, "2")
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_AUDIO_SAMPLE_RATE, "48000")
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_AUDIO_BITRATE, "192")
             SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_TITLE, TextBox_BlurayTitle.Text)
             SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_OUTPUT_TYPE, OutputType)
             SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_BLURAY_DISC_SIZE, (Final_BluraySize / 1000).ToString & "GB")

@@ -41,6 +41,8 @@ Partial Public Class FrmMain
                 Return True
             End If
 
+            ' GetPresetInfo answers "unknown" for a preset without a title.
+            If LCase(Title) = "unknown" Then Title = ""
             If Msg = "" And OutputType = "ISO" Then
                 Dim IsoFile As String = Path.Combine(My.Settings.History_SaveVideoFolder, If(Title = "", Converter.Output_FormatType, Title) & ".iso")
                 Msg = Converter.CreateISO(DiscFolder, Title, Converter.GetOutputFileName(IsoFile))

@@ -268,6 +268,7 @@ Partial Class frmDVDFormatSetting
         '
         Me.ComboBox_Recorder.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_Recorder.Font = New System.Drawing.Font("Tahoma", 9.0!)
+        Me.ComboBox_Recorder.FormattingEnabled = True
         Me.ComboBox_Recorder.Location = New System.Drawing.Point(22, 138)
         Me.ComboBox_Recorder.Name = "ComboBox_Recorder"
         Me.ComboBox_Recorder.Size = New System.Drawing.Size(530, 23)

@@ -108,8 +108,8 @@ Partial Public Class frmDVDFormatSetting
             Button_ChooseMenu.BackColor = If(MainModule.SelectedDVDMenuSource = "", SkinColors.Color_Button, SkinColors.Color_ButtonSelected)
 
             For J As Integer = 0 To MainModule.FileList.Count - 1
-                ' A trim duration of -1 means no trim, so the full length is counted, rounded up.
-                If Val(MediaTools.GetMediaInfo(MainModule.FileList.GetFileData(J), MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "")) = -1 Then
+                ' A trim duration of -1 (or none, "N/A") means no trim, so the full length is counted, rounded up.
+                If Val(MediaTools.GetMediaInfo(MainModule.FileList.GetFileData(J), MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "")) <= 0 Then
                     TotalMovieTimeInSecond += Math.Ceiling(Val(MediaTools.GetMediaInfo(MainModule.FileList.GetFileData(J), MediaTools.MediaInfoType.LENGTH, "")))
                 Else
                     TotalMovieTimeInSecond += Math.Ceiling(Val(MediaTools.GetMediaInfo(MainModule.FileList.GetFileData(J), MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "")))
@@ -233,6 +233,14 @@ Partial Public Class frmDVDFormatSetting
             Dim OutputType As String = If(Final_DVDOutputType = DVDOutputType.BURN, MediaTools.DVD, If(Final_DVDOutputType = DVDOutputType.ISO_FILE, "ISO", "Folder"))
             Dim Quality As String = If(CheckBox_FitToDisc.Checked, "FitToDisc", If(ComboBox_Quality.SelectedIndex = 1, "High", "Standard"))
             SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_FORMAT_TYPE, MediaTools.OutputFormat_DVD)
+            ' DVD video: MPEG-2 and AC-3 in a DVD program stream (GetFormatInfo's "DVD" entry); after Format Type, whose
+            ' line GetPresetInfo would read as the format if it came last.
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_FORMAT, MediaTools.OutputFormat_DVD)
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_VIDEO_CODEC, "mpeg2video")
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_AUDIO_CODEC, "ac3")
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_AUDIO_CHANNELS, "2")
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_AUDIO_SAMPLE_RATE, "48000")
+            SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_AUDIO_BITRATE, AudioBitrate.ToString)
             SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_DVD_TITLE, TextBox_DVDTitle.Text)
             SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_DVD_OUTPUT_TYPE, OutputType)
             SettingValues = MediaTools.SetPresetInfo(SettingValues, MediaTools.PresetValue.PRESET_DVD_QUALITY, Quality)

@@ -2,10 +2,10 @@ Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
-''' DVD and Blu-ray output (jobs 21 and 22): the disc type, DVD and Blu-ray dialogs, the menu designer, and the end
-''' of a disc job (authoring or muxing, then folder, ISO file or the recorder stand-in's drive folder). The rows'
-''' conversion passes belong to the conversion route; here the converted titles are made with ffmpeg under the
-''' names the converter's Start gives them.
+''' DVD and Blu-ray output (jobs 21 and 22): the whole route from the Disc button (disc type, settings, trial reminder,
+''' the rows' conversion passes, authoring or muxing, the finished dialog), then the branches of the end of a disc job
+''' (menu, folder, ISO file or the recorder stand-in's drive folder), for which the converted titles are made with
+''' ffmpeg under the names the converter's Start gives them.
 ''' </summary>
 <Collection("Program")>
 Public Class DiscTests
@@ -28,6 +28,9 @@ Public Class DiscTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         OnUi(Function()
+                 For Each Finished As FrmFinished In Application.OpenForms.OfType(Of FrmFinished).ToList()
+                     Finished.Close()
+                 Next
                  MainModule.FileList.RemoveAll()
                  CType(PrivateField(Main, "Converter"), ConverterControl).Clear_Temp(ConverterControl.ClearTempPart.Folder)
                  Return True
@@ -129,12 +132,12 @@ Public Class DiscTests
     ''' <summary>
     ''' Waits until the open dialog of this type has run its first activation (its FormIsLoaded field).
     ''' </summary>
-    Private Function WaitLoaded(Of T As Form)() As T
-        Dim Until As Date = Now.AddSeconds(30)
+    Private Function WaitLoaded(Of T As Form)(Optional HasFormIsLoaded As Boolean = True, Optional Seconds As Integer = 30) As T
+        Dim Until As Date = Now.AddSeconds(Seconds)
         Do
-            Dim Found As T = OnUi(Function() Application.OpenForms.OfType(Of T)().FirstOrDefault())
-            If Found IsNot Nothing AndAlso CBool(OnUi(Function() PrivateField(Found, "FormIsLoaded"))) Then Return Found
-            Assert.True(Now < Until, GetType(T).Name & " did not open.")
+            Dim Found As T = OnUi(Function() Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible))
+            If Found IsNot Nothing AndAlso (Not HasFormIsLoaded OrElse CBool(OnUi(Function() PrivateField(Found, "FormIsLoaded")))) Then Return Found
+            Assert.True(Now < Until, GetType(T).Name & " did not open. " & OnUi(Function() Global.VideoConverterPro.My.MyProject.Forms.frmLogs.TextBox_ErrorMsg.Text))
             Thread.Sleep(100)
         Loop
     End Function
@@ -158,7 +161,69 @@ Public Class DiscTests
         Return DiscType.selectedDiscType
     End Function
 
+    ''' <summary>
+    ''' Two 3-second clips added through the program's add route, as the Add Files button adds them.
+    ''' </summary>
+    Private Sub AddTwoClips()
+        Dim Clips As New List(Of String)
+        For i As Integer = 1 To 2
+            Clips.Add(Path.Combine(Work, "clip" & i.ToString & ".mp4"))
+            Run("ffmpeg", "-v error -y -f lavfi -i testsrc=duration=3:size=320x240:rate=25 -f lavfi -i sine=duration=3 -shortest -c:v libx264 -pix_fmt yuv420p -c:a aac """ & Clips.Last & """")
+        Next
+        OnUi(Function()
+                 MediaTools.AddFile(Clips.ToArray())
+                 Return True
+             End Function)
+        Dim Until As Date = Now.AddSeconds(60)
+        Do Until OnUi(Function() MainModule.FileList.Count() = 2 AndAlso MainModule.AllowToAddFile AndAlso MainModule.FileList.GetFileData(1) <> "")
+            Assert.True(Now < Until, "The clips were not added.")
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' The Disc button, answered in the disc type dialog with one of its buttons: the settings dialog it opens, once
+    ''' set up.
+    ''' </summary>
+    Private Function DiscButton(Of T As Form)(Button As Func(Of FrmSelectDiscType, Button)) As T
+        Main.BeginInvoke(New Action(AddressOf Main.Button_Output8.PerformClick))
+        Click(Button(WaitLoaded(Of FrmSelectDiscType)(False)))
+        Return WaitLoaded(Of T)()
+    End Function
+
+    ''' <summary>
+    ''' Clicks the settings dialog's Convert, continues the trial in its reminder, and waits for the finished dialog
+    ''' that ends the job.
+    ''' </summary>
+    Private Function ConvertAndFinish(Convert As Button) As FrmFinished
+        Click(Convert)
+        Click(WaitLoaded(Of FrmTrialReminder)(False).Button_Continue)
+        Return WaitLoaded(Of FrmFinished)(False, 120)
+    End Function
+
 #End Region
+
+    <Fact>
+    Public Sub Dvd_DiscButtonToFolder_ConvertsTheRowsIntoAVideoTsThatPlays()
+        AddTwoClips()
+        Dim Settings As frmDVDFormatSetting = DiscButton(Of frmDVDFormatSetting)(Function(Dialog) Dialog.Button_DVD)
+        ' Both rows counted, at their whole length.
+        Assert.Equal("0:00:06", OnUi(Function() Settings.Label_TotalTime.Text))
+        Click(Settings.Button_Folder)
+        Dim Finished As FrmFinished = ConvertAndFinish(Settings.Button_Convert)
+
+        Dim Output As String = Global.VideoConverterPro.My.Settings.History_SaveVideoFolder
+        Assert.Equal(Output, Finished.ShowPath)
+        Assert.Equal(FileListControl.RowStatus.List_Done, OnUi(Function() MainModule.FileList.GetStatus(1)))
+        Assert.False(File.Exists(Path.Combine(Output, "VIDEO_TS", "VIDEO_TS.VOB")), "A menu was made though none was chosen.")
+        For Title As Integer = 1 To 2
+            Dim Played As String = Run("mplayer", "-really-quiet -identify -vo null -ao null -frames 10 -dvd-device """ & Output & """ dvd://" & Title.ToString)
+            Assert.Contains("ID_DVD_TITLES=2", Played)
+            Assert.Contains("ID_VIDEO_WIDTH=720", Played)
+            Assert.Contains("ID_AUDIO_CODEC=ffac3", Played)
+            Assert.Contains("ID_LENGTH=3", Played)
+        Next
+    End Sub
 
     <Fact>
     Public Sub Dvd_FolderOutputWithAMenu_GivesAVideoTsThatPlaysAndHasTheMenu()
@@ -247,37 +312,31 @@ Public Class DiscTests
     End Sub
 
     <Fact>
-    Public Sub Bluray_FolderOutput_GivesABdmvFolderWhoseStreamPlays()
-        AddTwoRows()
-        Assert.Equal("BRD", ChooseDiscType(Function(Dialog) Dialog.Button_Bluray))
-
+    Public Sub Bluray_DiscButtonToFolder_ConvertsTheRowsIntoABdmvFolderWhoseStreamPlays()
+        AddTwoClips()
         ' The size stored last time is selected again.
-        Dim Settings As FrmBluraySetting = OnUi(Function() New FrmBluraySetting With {.SettingValues = "BluRay Disc Size50GB"})
-        Dim SettingsResult = ShowModal(Settings)
-        WaitLoaded(Of FrmBluraySetting)()
+        OnUi(Function()
+                 MainModule.OutputFormatSetting_Bluray = "BluRay Disc Size=50GB"
+                 Return True
+             End Function)
+        Dim Settings As FrmBluraySetting = DiscButton(Of FrmBluraySetting)(Function(Dialog) Dialog.Button_Bluray)
         Assert.Equal(1, OnUi(Function() Settings.ComboBox_BluraySize.SelectedIndex))
         Click(Settings.Button_Folder)
-        Click(Settings.Button_Convert)
-        Assert.Equal(DialogResult.OK, SettingsResult())
-        Dim Preset As String = Settings.SettingValues
-        Assert.Equal("Folder", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_BLURAY_OUTPUT_TYPE))
-        Assert.Equal("50GB", MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_BLURAY_DISC_SIZE))
-
-        Dim Converter As ConverterControl = ConvertedTitles(Preset, "-c:v libx264 -c:a ac3 -f mpegts")
-        Converter.Output_DestFolder = Global.VideoConverterPro.My.Settings.History_SaveVideoFolder
-        Assert.True(CreateDiscOutput())
+        ConvertAndFinish(Settings.Button_Convert)
+        Assert.Equal("50GB", MediaTools.GetPresetInfo(MainModule.OutputFormatSetting_Bluray, MediaTools.PresetValue.PRESET_BLURAY_DISC_SIZE))
 
         Dim Stream As String = Path.Combine(Work, "out", "BDMV", "STREAM", "00000.m2ts")
         Assert.True(Directory.Exists(Path.Combine(Work, "out", "BDMV", "PLAYLIST")))
         Dim Played As String = Run("mplayer", "-really-quiet -identify -vo null -ao null -frames 10 """ & Stream & """")
         Assert.Contains("ID_VIDEO_CODEC=ffh264", Played)
+        Assert.Contains("ID_VIDEO_WIDTH=1920", Played)
         Assert.Contains("ID_AUDIO_CODEC=ffac3", Played)
         ' Both titles, one after the other.
         Assert.InRange(Val(Run("ffprobe", "-v error -show_entries format=duration -of csv=p=0 """ & Stream & """")), 5.9, 6.5)
     End Sub
 
     <Fact>
-    Public Sub Bluray_BurnOutput_WritesTheFolderToTheChosenRecorder()
+    Public Sub Bluray_BurnOutput_WritesTheFolderToTheChosenRecorderAndSaysBurned()
         AddTwoRows()
         Dim Settings As FrmBluraySetting = OnUi(Function() New FrmBluraySetting)
         Dim SettingsResult = ShowModal(Settings)
@@ -293,6 +352,13 @@ Public Class DiscTests
         ConvertedTitles(Preset, "-c:v libx264 -c:a ac3 -f mpegts")
         Assert.True(CreateDiscOutput())
         Assert.True(File.Exists(Path.Combine(Drive, "BDMV", "STREAM", "00000.m2ts")))
+
+        ' The final action that follows: a burned disc has no output folder to open.
+        Dim OpenFolder As Boolean = Within(Function()
+                                               GetType(FrmMain).GetMethod("FinalAction", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, {""})
+                                               Return Application.OpenForms.OfType(Of FrmFinished).Single().Button_OpenFolder.Visible
+                                           End Function)
+        Assert.False(OpenFolder)
     End Sub
 
     Private Shared Sub WaitShown(Dialog As Form)
