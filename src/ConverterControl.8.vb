@@ -68,12 +68,13 @@ Partial Public Class ConverterControl
 
             'SET INPUT OR DVD AND TITLE NUMBER
             Select Case _Input_FormatType
-                ' Only DVD and Blu-ray sources put the input and title number on the command line.
+                ' Only DVD and Blu-ray sources put the input and title number on the command line: the title as
+                ' dvd://N or br://N, the disc folder or image as its device.
                 Case InputTypeName.IsDVD
-                    Command &= " " & Chr(34) & _Input_FileName & Chr(34) & " -t " & _Input_DiscTitle.ToString
+                    Command &= " dvd://" & _Input_DiscTitle.ToString & " -dvd-device " & Chr(34) & _Input_FileName & Chr(34)
 
                 Case InputTypeName.IsBluray
-                    Command &= " " & Chr(34) & _Input_FileName & Chr(34) & " -t " & _Input_DiscTitle.ToString
+                    Command &= " br://" & _Input_DiscTitle.ToString & " -bluray-device " & Chr(34) & _Input_FileName & Chr(34)
 
             End Select
 
@@ -128,8 +129,10 @@ Partial Public Class ConverterControl
                     AudioCmd = " -aid 0"
                 Case -30
                     AudioCmd = " -audiofile """ & _Edit_Audio_Add & """"
+                Case ""
+                    ' No track chosen: MEncoder takes the title's first.
                 Case Else
-                    AudioCmd = "/map:0,0," & _Edit_Audio_Selected.ToString
+                    AudioCmd = " -aid " & _Edit_Audio_Selected.ToString
             End Select
 
 
@@ -140,14 +143,14 @@ Partial Public Class ConverterControl
 
                     Command &= " -ovc frameno -oac mp3lame" & AudioCmd & IOcmd & TrimCmd
 
-                    ' The output name is always a random 10-character name in the temp subfolder,
+                    ' The output name is always a random 10-character name in the temp folder, after the TempFolder setting,
                     ' and pass 1 writes to the same file.
-                    _Output_FileName = Path.Combine(Path.GetTempPath, My.Settings.TempFolder & "\" & LCase(MediaTools.MakeRandomeName(10)) & ".mp3")
+                    _Output_FileName = Path.Combine(Path.GetTempPath, My.Settings.TempFolder & LCase(MediaTools.MakeRandomeName(10)) & ".mp3")
                     _ConvertPass1_FileName = _Output_FileName
 
                 Case Else
 
-                    _Output_FileName = Path.Combine(Path.GetTempPath, My.Settings.TempFolder & "\" & LCase(MediaTools.MakeRandomeName(10)) & ".avi")
+                    _Output_FileName = Path.Combine(Path.GetTempPath, My.Settings.TempFolder & LCase(MediaTools.MakeRandomeName(10)) & ".avi")
                     _ConvertPass1_FileName = _Output_FileName
 
                     '-SET SUBTITLE
@@ -158,6 +161,7 @@ Partial Public Class ConverterControl
                             SubTitleCmd = " -nosub"
                         Case -30
                             SubTitleCmd = " -sub """ & _Edit_Subtitle_Add & """ -subfont-text-scale " & _Edit_Subtitle_FontSize & " -font " & _Edit_Subtitle_Font & " -subpos " & _Edit_Subtitle_Position
+                        Case ""
                         Case Else
                             SubTitleCmd = " -sid " & _Edit_Subtitle_Selected.ToString
                     End Select

@@ -21,6 +21,8 @@ Partial Public Class FrmMain
                 .Input_VideoHeight = CInt(Val(MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.VIDEO_HEIGHT, "")))
                 .Input_VideoFPS = Val(MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.VIDEO_FPS, ""))
                 .Input_AudioChannels = CStr(Val(MediaTools.GetMediaInfo(Data, MediaTools.MediaInfoType.AUDIO_NCH, "")))
+                ' A disc row's title number, for MEncoder's dvd://N or br://N.
+                .Input_DiscTitle = CInt(Val(MediaTools.GetMediaInfo(Data, If(.Input_FormatType = ConverterControl.InputTypeName.IsBluray, MediaTools.MediaInfoType.BLURAY_CURRENT_TITLE, MediaTools.MediaInfoType.DVD_CURRENT_TITLE), "")))
                 ' A slideshow's pictures are made into a video first, which is then converted.
                 If .Input_FormatType = ConverterControl.InputTypeName.IsSlideShow Then
                     .Input_FileName = .CreateSlideshowVideo(Data)

@@ -226,6 +226,37 @@ Public Class DiscTests
     End Sub
 
     <Fact>
+    Public Sub Dvd_TitlesOfADvdToAFolder_AreRippedByMEncoderFirstAndCutToTheTrialsThird()
+        ' A DVD of two 3-second titles, added as a row per title.
+        Dim Source As String = Path.Combine(Work, "source")
+        Directory.CreateDirectory(Source)
+        For i As Integer = 1 To 2
+            Run("ffmpeg", "-v error -y -f lavfi -i testsrc=duration=3:size=320x240:rate=25 -f lavfi -i sine=duration=3 -shortest -target ntsc-dvd """ & Path.Combine(Source, "t" & i.ToString & ".mpg") & """")
+        Next
+        File.WriteAllText(Path.Combine(Source, "dvd.xml"), "<dvdauthor dest=""" & Source & """><vmgm><menus><video format=""ntsc""/></menus></vmgm><titleset><titles><video format=""ntsc""/>" &
+                          "<pgc><vob file=""" & Path.Combine(Source, "t1.mpg") & """/></pgc><pgc><vob file=""" & Path.Combine(Source, "t2.mpg") & """/></pgc></titles></titleset></dvdauthor>")
+        Run("dvdauthor", "-x """ & Path.Combine(Source, "dvd.xml") & """")
+        OnUi(Function()
+                 MediaTools.AddFile({Path.Combine(Source, "VIDEO_TS", "VIDEO_TS.IFO")})
+                 Return MainModule.FileList.Count()
+             End Function)
+        Assert.Equal(2, OnUi(Function() MainModule.FileList.Count()))
+
+        Dim Settings As frmDVDFormatSetting = DiscButton(Of frmDVDFormatSetting)(Function(Dialog) Dialog.Button_DVD)
+        Click(Settings.Button_Folder)
+        ConvertAndFinish(Settings.Button_Convert)
+
+        Dim Output As String = Global.VideoConverterPro.My.Settings.History_SaveVideoFolder
+        For Title As Integer = 1 To 2
+            Dim Played As String = Run("mplayer", "-really-quiet -identify -vo null -ao null -frames 10 -dvd-device """ & Output & """ dvd://" & Title.ToString)
+            Assert.Contains("ID_DVD_TITLES=2", Played)
+            Assert.Contains("ID_AUDIO_CODEC=ffac3", Played)
+            ' Not activated: a third of each title.
+            Assert.Contains("ID_LENGTH=1.", Played)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Dvd_FolderOutputWithAMenu_GivesAVideoTsThatPlaysAndHasTheMenu()
         AddTwoRows()
         Assert.Equal("DVD", ChooseDiscType(Function(Dialog) Dialog.Button_DVD))

@@ -114,14 +114,14 @@ Namespace IMAPI2.Interop
             Dim Disc As String = CStr(Recorder.VolumePathNames(0))
             For Each Entry As KeyValuePair(Of String, String) In CType(data, List(Of KeyValuePair(Of String, String)))
                 Dim Target As String = Path.Combine(Disc, Entry.Value)
-                Directory.CreateDirectory(Path.GetDirectoryName(Target))
-                File.Copy(Entry.Key, Target, True)
+                Directory.CreateDirectory(If(Directory.Exists(Entry.Key), Target, Path.GetDirectoryName(Target)))
+                If File.Exists(Entry.Key) Then File.Copy(Entry.Key, Target, True)
             Next
         End Sub
 
     End Class
 
-    ' A file system image: the files added to its root, each with its path on the disc.
+    ' A file system image: the folders and files added to its root, each with its path on the disc.
     Public Class MsftFileSystemImage
         Implements IFsiDirectoryItem, IFileSystemImageResult
 
@@ -136,7 +136,8 @@ Namespace IMAPI2.Interop
         Public Sub AddTree(sourceDirectory As String, includeBaseDirectory As Boolean) Implements IFsiDirectoryItem.AddTree
             Dim Source As String = Path.GetFullPath(sourceDirectory).TrimEnd(Path.DirectorySeparatorChar)
             Dim Base As String = If(includeBaseDirectory, Path.GetDirectoryName(Source), Source)
-            For Each FileName As String In Directory.GetFiles(Source, "*", SearchOption.AllDirectories)
+            ' Folders first, so that empty ones are on the disc too.
+            For Each FileName As String In Directory.GetDirectories(Source, "*", SearchOption.AllDirectories).Concat(Directory.GetFiles(Source, "*", SearchOption.AllDirectories))
                 Files.Add(New KeyValuePair(Of String, String)(FileName, FileName.Substring(Base.Length + 1)))
             Next
         End Sub
