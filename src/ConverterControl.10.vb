@@ -55,7 +55,7 @@ Partial Public Class ConverterControl
 
             For i As Integer = 0 To UBound(Item)
                 If a <> "" And Trim(Item(i)) <> "" Then
-                    a &= ":"
+                    a &= ","
                 End If
 
                 a &= Trim(Item(i))

@@ -104,6 +104,17 @@ Partial Public Class ConverterControl
                     _add = PostSync & "hflip"
             End Select
 
+            'Aspect Filter: the editor's 4:3, 16:9 or pan-and-scan (the middle 4:3 of a wider picture)
+            Select Case _Edit_Aspect_Ratio
+                Case AspectRatioType.Aspect_43
+                    _Vaspect_Force = PostSync & "setdar=4/3"
+                Case AspectRatioType.Aspect_169
+                    _Vaspect_Force = PostSync & "setdar=16/9"
+                Case AspectRatioType.Aspect_PanScan
+                    ' The crop width is the smaller of iw and ih*4/3, written without commas.
+                    _Vaspect_Force = PostSync & "crop=(iw+ih*4/3-abs(iw-ih*4/3))/2:ih" & PostSync & "setdar=4/3"
+            End Select
+
             '3D Filter: the picture side by side, or the two sides as red/cyan anaglyph
             Select Case _Output_Format
                 Case "3D_SBS"
@@ -121,9 +132,9 @@ Partial Public Class ConverterControl
                 _Output_FormatType <> "vfw" And
                 _Output_Format <> "adoc" And _Output_Format <> "opendivx" Then
 
-                ' The percentage becomes a multiplier, so 50 gives volume=1.5. Zero or negative
-                ' values add no volume filter.
-                If _Edit_Audio_Volume > 0 Then
+                ' The percentage becomes a multiplier, so 50 gives volume=1.5 and -20 gives
+                ' volume=0.8. Zero adds no volume filter.
+                If _Edit_Audio_Volume <> 0 Then
                     _Audio_Volume = _Edit_Audio_Volume + 100
                     _Audio_Volume /= 100
                 Else
@@ -134,6 +145,20 @@ Partial Public Class ConverterControl
                     _afilter_audio_add = "volume="
                     _afilter_audio_add &= _Audio_Volume.ToString
                 End If
+
+                ' Channels and equaliser as the editor stores them: Karaoke takes out what both
+                ' sides share (the voice), Extra Stereo widens; ten gains in dB joined with ":", for
+                ' mplayer's bands 31.25 Hz to 16 kHz.
+                Select Case _Edit_Audio_Channels
+                    Case "Karaoke"
+                        _afilter_audio_add &= PostSync & "stereotools=mlev=0.015625"
+                    Case "Extra Stereo"
+                        _afilter_audio_add &= PostSync & "extrastereo=6"
+                End Select
+                Dim _Bands() As String = Split(_Edit_AudioEqualizer, ":")
+                For _b As Integer = 0 To UBound(_Bands)
+                    If Val(_Bands(_b)) <> 0 Then _afilter_audio_add &= PostSync & "equalizer=f=" & Trim(Str(31.25 * 2 ^ _b)) & ":t=o:w=1:g=" & Trim(Str(Val(_Bands(_b))))
+                Next
 
                 _afilter_mix = AddAudioFilter(_Audio_Normalize_Filter & _Audio_Noise_Reduce_Filter & _afilter_audio_add)
 
@@ -180,7 +205,7 @@ Partial Public Class ConverterControl
                 _Channel_Selected = _Edit_Audio_Channels
                 ' An empty value or "2" falls back to the input channel count. One preset entry is
                 ' appended per channel, so 6 appends entries 0 to 5.
-                If _Channel_Selected = "" Or _Channel_Selected = "2" Then _Channel_Selected = _Input_AudioChannels 'Don't Resize Channel When input channel <> output channel.
+                If Not IsNumeric(_Channel_Selected) Or _Channel_Selected = "2" Then _Channel_Selected = _Input_AudioChannels 'Don't Resize Channel When input channel <> output channel.
                 For _n As Integer = 1 To CInt(_Channel_Selected)
                     _Audio_Preset_ChannelPP1 &= _Audio_Preset_ChannelPP_List(_n - 1)
                 Next
@@ -209,6 +234,8 @@ Partial Public Class ConverterControl
                 If _Edit_Trim_Start > 0 Then _Ass = " -ss " & Trim(Str(_Edit_Trim_Start))
                 If _Edit_Trim_Duration > 0 Then _Ass &= " -t " & Trim(Str(_Edit_Trim_Duration))
                 _Vs = " -i " & Quote & _Input_FileName & Quote
+                ' An added audio file (the editor's external audio) is the sound of the output.
+                If _Edit_Audio_Add <> "" Then _Vs &= " -i " & Quote & _Edit_Audio_Add & Quote & " -map 0:v:0? -map 1:a:0 -shortest"
             ElseIf _ConvertPassCurrent = 2 Then
                 _Vs = " -i " & Quote & _ConvertPass1_FileName & Quote
             Else
@@ -223,7 +250,12 @@ Partial Public Class ConverterControl
                 _Vpre = " -c:v " & _Output_VideoCodec & " -pix_fmt yuv420p"
                 If _Output_VideoBitrate > 0 Then _Vpre &= " -b:v " & _Output_VideoBitrate.ToString & "k"
                 _scale = AddVideoFilter(_vfilter & PostSync & _cropfilter)
-                If _Output_VideoWidth > 0 And _Output_VideoHeight > 0 Then _scale &= " -s " & _Output_VideoWidth.ToString & "x" & _Output_VideoHeight.ToString
+                ' A cropped or turned picture keeps its shape inside the preset's frame size.
+                If _Output_VideoWidth > 0 And _Output_VideoHeight > 0 And (_Edit_Crop_Width > 0 Or _Edit_Rotation = RotationDegree.Rotate90 Or _Edit_Rotation = RotationDegree.Rotate270) Then
+                    _scale = AddVideoFilter(_vfilter & PostSync & _cropfilter & PostSync & "scale=" & _Output_VideoWidth.ToString & ":" & _Output_VideoHeight.ToString & ":force_original_aspect_ratio=decrease:force_divisible_by=2")
+                ElseIf _Output_VideoWidth > 0 And _Output_VideoHeight > 0 Then
+                    _scale &= " -s " & _Output_VideoWidth.ToString & "x" & _Output_VideoHeight.ToString
+                End If
                 If _Output_VideoFPS > 0 Then _vrate = " -r " & Trim(Str(_Output_VideoFPS))
             End If
             _Vpre2 = _Vpre
@@ -236,6 +268,7 @@ Partial Public Class ConverterControl
                 If _Output_AudioBitrate > 0 Then _Acc2 &= " -b:a " & _Output_AudioBitrate.ToString & "k"
                 If Val(_Output_AudioSampleRate) > 0 Then _srate = " -ar " & _Output_AudioSampleRate
                 If Val(_Output_AudioChannels) > 0 Then _chan = " -ac " & _Output_AudioChannels
+                If _Edit_Audio_Channels = "Mono" Then _chan = " -ac 1"
                 _afilter = _afilter_mix
             End If
             _Acc3 = _Acc2

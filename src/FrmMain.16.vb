@@ -58,10 +58,12 @@ Partial Public Class FrmMain
                 .Edit_Crop_Left = CInt(Val(Edit(MediaTools.MediaInfoType.EDIT_CROP_LEFT)))
                 .Edit_Crop_Top = CInt(Val(Edit(MediaTools.MediaInfoType.EDIT_CROP_TOP)))
                 Dim Rotation As ConverterControl.RotationDegree = ConverterControl.RotationDegree.None
-                [Enum].TryParse(Edit(MediaTools.MediaInfoType.EDIT_ROTATION), Rotation)
+                ' Stored as the player reads it: "90", "180", "270", "Flip", "Mirror" or "None".
+                [Enum].TryParse(If(IsNumeric(Edit(MediaTools.MediaInfoType.EDIT_ROTATION)), "Rotate", "") & Edit(MediaTools.MediaInfoType.EDIT_ROTATION), Rotation)
                 .Edit_Rotation = Rotation
                 Dim Aspect As ConverterControl.AspectRatioType = ConverterControl.AspectRatioType.Aspect_Auto
-                [Enum].TryParse(Edit(MediaTools.MediaInfoType.EDIT_ASPECT_RATIO), Aspect)
+                ' Stored as "4:3", "16:9", "PanScan" or "Auto".
+                If Not [Enum].TryParse("Aspect_" & Replace(Edit(MediaTools.MediaInfoType.EDIT_ASPECT_RATIO), ":", ""), Aspect) Then Aspect = ConverterControl.AspectRatioType.Aspect_Auto
                 .Edit_Aspect_Ratio = Aspect
                 .Edit_Deinterlace = GetBoolean(Edit(MediaTools.MediaInfoType.EDIT_DEINTERLACE))
                 .Edit_Brightness = Val(Edit(MediaTools.MediaInfoType.EDIT_ADJUST_BRIGHTNESS))

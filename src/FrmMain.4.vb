@@ -200,9 +200,9 @@ Partial Public Class FrmMain
                     Process.Start("explorer.exe", "/select,""" & file_path & """")
 
                 Case "NewSlideShow"
-                    ' This is a string compare. Only "0" opens the video editor; any other value,
-                    ' including an empty one, opens the slideshow editor.
-                    If (MediaTools.GetMediaInfo(FileList.GetFileData(CInt(Index)), MediaTools.MediaInfoType.SLIDESHOW_IMAGE_COUNT, "") = "0") Then
+                    ' This is a string compare. Only a row without an image count ("N/A") opens the
+                    ' video editor; a slideshow row opens the slideshow editor.
+                    If (MediaTools.GetMediaInfo(FileList.GetFileData(CInt(Index)), MediaTools.MediaInfoType.SLIDESHOW_IMAGE_COUNT, "") = "N/A") Then
                         FrmEditVideo.Show(Me)
                     Else
                         FrmEditSlideShow.Show(Me)
@@ -231,7 +231,7 @@ Partial Public Class FrmMain
                         FrmPlayer.Show(Me)
 
                     Case "NewSlideShow"
-                        If (MediaTools.GetMediaInfo(FileList.GetFileData(CInt(Index)), MediaTools.MediaInfoType.SLIDESHOW_IMAGE_COUNT, "") = "0") Then
+                        If (MediaTools.GetMediaInfo(FileList.GetFileData(CInt(Index)), MediaTools.MediaInfoType.SLIDESHOW_IMAGE_COUNT, "") = "N/A") Then
                             FrmEditVideo.Show(Me)
                         Else
                             FrmEditSlideShow.Show(Me)

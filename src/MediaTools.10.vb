@@ -62,8 +62,9 @@ Partial Module MediaTools
 
     ''' <summary>
     ''' Each check can only set the flag to True, never back, so the order of checks does not
-    ''' matter. Any setting that differs from its default marks the file as edited. An exception
-    ''' gives False.
+    ''' matter. Any setting that differs from its default marks the file as edited: what the editor
+    ''' writes for an untouched setting, or "N/A" for a key it clears or never writes. A subtitle's
+    ''' font counts only with a subtitle. An exception gives False.
     ''' </summary>
     Public Function IsFileEdited(ByVal RowIndex As Integer) As Boolean
         Try
@@ -76,28 +77,29 @@ Partial Module MediaTools
             If My.Computer.FileSystem.FileExists(Environment.GetFolderPath(Environment.SpecialFolder.Fonts) + GlobalString.vFontsDir) Then
                 _FontName = Environment.GetFolderPath(Environment.SpecialFolder.Fonts) + GlobalString.vFontsDir
             End If
-            If GetMediaInfo(_File, MediaInfoType.EDIT_TRIM_START, "") <> "" Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_TRIM_DURATION, "") <> "" Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_TRIM_START, "") <> "N/A" Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_TRIM_DURATION, "") <> "N/A" Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_ADJUST_BRIGHTNESS, "") <> GlobalString.Default0 Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_ADJUST_CONTRAST, "") <> GlobalString.Default0 Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_ADJUST_GAMMA, "") <> GlobalString.Default0 Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_ADJUST_HUE, "") <> GlobalString.Default0 Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_ADJUST_GAMMA, "") <> "N/A" Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_ADJUST_HUE, "") <> "N/A" Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_ADJUST_SATURATION, "") <> GlobalString.Default0 Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_ASPECT_RATIO, "") <> GlobalString.vAspect Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_ROTATION, "") <> "0" Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_VIDEO_FILTER, "") <> "" Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_ROTATION, "") <> "None" Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_VIDEO_FILTER, "") <> "N/A" Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_DEINTERLACE, "") <> "0" Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_CROP_HEIGHT, "") <> "0" Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_CROP_WIDTH, "") <> "0" Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_CROP_LEFT, "") <> "0" Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_CROP_TOP, "") <> "0" Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_CHANNELS, "") <> "" Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_EQ_VALUE, "") <> "" Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_CROP_HEIGHT, "") <> "N/A" Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_CROP_WIDTH, "") <> "N/A" Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_CROP_LEFT, "") <> "N/A" Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_CROP_TOP, "") <> "N/A" Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_CHANNELS, "") <> "Stereo" Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_EQ_VALUE, "") <> "N/A" Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_VOLUME, "") <> GlobalString.Default0 Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_FILE, "") <> _FontName Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_NAME, "") <> GlobalString.vFontName Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_POS, "") <> GlobalString.Out_Middle Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_SIZE, "") <> GlobalString.Font_DefaultSize Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" And GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_FILE, "") <> _FontName Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" And GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_NAME, "") <> GlobalString.vFontName Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" And GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_POS, "") <> GlobalString.Out_Middle Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" And GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_SIZE, "") <> GlobalString.Font_DefaultSize Then _IsEdited = True
+            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" Or GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_ADD, "") <> "N/A" Then _IsEdited = True
             If FileList.SelectedAudio(RowIndex) = "" Then _IsEdited = True
             If FileList.SelectedAudio(RowIndex) = "" And GetMediaInfo(_File, MediaInfoType.AUDIO_FORMAT, "") <> "" Then _IsEdited = True
             If FileList.SelectedSubtitle(RowIndex) = GlobalString.NoSubtitleItem Then _IsEdited = True

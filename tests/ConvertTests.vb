@@ -382,7 +382,7 @@ Public Class ConvertTests
         Dim Arguments As String = CStr(CallPrivate(C, "Get_FFMpegParameter"))
         Assert.StartsWith(" -y -ss 1.5 -t 2 -i ""/in/clip.mp4""", Arguments)
         Assert.Contains(" -c:v libx264 -pix_fmt yuv420p -b:v ", Arguments)
-        Assert.Contains(" -vf crop=200:100:10:20,transpose=1 -s 640x360", Arguments)
+        Assert.Contains(" -vf crop=200:100:10:20,transpose=1,scale=640:360:force_original_aspect_ratio=decrease:force_divisible_by=2 ", Arguments)
         Assert.Contains(" -r 25", Arguments)
         Assert.Contains(" -c:a aac -b:a 128k", Arguments)
         Assert.Contains(" -ar 44100", Arguments)

@@ -20,16 +20,13 @@ Public Class EditorTests
     End Function
 
     ''' <summary>
-    ''' An empty list, then one row per name, each holding its record in GetMediaInfo's format.
+    ''' An empty list, then one row per name, added as the program's add buttons do (MediaTools.AddFile).
     ''' </summary>
     Private Shared Sub MakeRows(ParamArray Names() As String)
         Dim Files As String() = Names.Select(AddressOf MakeVideo).ToArray
         OnUi(Function()
                  MainModule.FileList.RemoveAll()
-                 For Each File As String In Files
-                     Dim Record As String = Join({"Title: " & Path.GetFileName(File), "Media Path: " & File, "Opening '" & File, "Video: h264", "Width: 640", "Height: 480", "Duration:20", "Seekable: 1", "Audio: aac"}, vbCrLf)
-                     MainModule.FileList.Add(Path.GetFileName(File), "00:00:20|640x480|1 MB", "_", "_", "Track 1_", "0_", New Bitmap(16, 16), Record)
-                 Next
+                 MediaTools.AddFile(Files)
                  Return True
              End Function)
     End Sub
