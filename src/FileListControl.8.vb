@@ -126,6 +126,8 @@ Partial Public Class FileListControl
 
     Public Sub AddAudioTrack(RowIndex As Integer, Name As String)
         Try
+            ' The row's combo is changed here, not by the user: its handlers stay out of it.
+            CanvasIsLock = True
             Dim TmpIndex As Integer = -1
             Dim InsertIndex As Integer
 
@@ -179,11 +181,15 @@ Partial Public Class FileListControl
             ' Failures are shown to the user as well as logged.
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
             MainModule.LogsForm_Add(ex.Message & "Add new AudioTrack: RowIndex: " & RowIndex.ToString & " Count: " & Count.ToString & "Audio Title: " & Name & BlankLine, LogsSection.ErrorMsg)
+        Finally
+            CanvasIsLock = False
         End Try
     End Sub
 
     Public Sub AddSubtitle(RowIndex As Integer, Name As String)
         Try
+            ' The row's combo is changed here, not by the user: its handlers stay out of it.
+            CanvasIsLock = True
             Dim TmpIndex As Integer = -1
             Dim InsertIndex As Integer
 
@@ -236,6 +242,8 @@ Partial Public Class FileListControl
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
             MainModule.LogsForm_Add(ex.Message & "Add new subtitle: RowIndex: " & RowIndex.ToString & " Count: " & Count.ToString & "Audio Title: " & Name & BlankLine, LogsSection.ErrorMsg)
+        Finally
+            CanvasIsLock = False
         End Try
     End Sub
 

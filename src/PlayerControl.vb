@@ -711,7 +711,7 @@ Public Class PlayerControl
             AudioFilter = ""
 
             ' Unrecognised rotation text leaves Rotate as it was for the previous item. The same
-            ' holds for channels and aspect ratio below.
+            ' holds for channels and aspect ratio below. No stored value ("N/A") is the default.
             RotationText = MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_ROTATION)
             If RotationText = "90" Then
                 Rotate = RotationDegree.Rotate90
@@ -723,12 +723,12 @@ Public Class PlayerControl
                 Rotate = RotationDegree.Flip
             ElseIf RotationText = "Mirror" Then
                 Rotate = RotationDegree.Mirror
-            ElseIf RotationText = "None" Then
+            ElseIf RotationText = "None" Or RotationText = "N/A" Then
                 Rotate = RotationDegree.None
             End If
 
             AudioChannels = MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.EDIT_AUDIO_CHANNELS)
-            If AudioChannels = "Stereo" Then
+            If AudioChannels = "Stereo" Or AudioChannels = "N/A" Then
                 Channels = PlayerControl.ChannelsType.Stereo
             ElseIf AudioChannels = "Mono" Then
                 Channels = PlayerControl.ChannelsType.Mono
@@ -745,7 +745,7 @@ Public Class PlayerControl
                 AspectRatio = AspectRatioType.Aspect_PanScan
             ElseIf AspectRatioText = "4:3" Then
                 AspectRatio = AspectRatioType.Aspect_43
-            ElseIf AspectRatioText = "Auto" Then
+            ElseIf AspectRatioText = "Auto" Or AspectRatioText = "N/A" Then
                 AspectRatio = AspectRatioType.Aspect_Auto
             End If
 

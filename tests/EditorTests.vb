@@ -73,6 +73,20 @@ Public Class EditorTests
     End Function
 
     ''' <summary>
+    ''' Stores edits on the first row in the editor's formats, as its save does.
+    ''' </summary>
+    Private Shared Sub StoreEdits(Stored As Dictionary(Of MediaTools.MediaInfoType, String))
+        OnUi(Function()
+                 Dim Record As String = MainModule.FileList.GetFileData(0)
+                 For Each Pair In Stored
+                     Record = MediaTools.SetMediaInfo(Record, Pair.Key, Pair.Value)
+                 Next
+                 MainModule.FileList.SetFileData(0, Record)
+                 Return True
+             End Function)
+    End Sub
+
+    ''' <summary>
     ''' Waits for a modal dialog of the given type to show, then lets Answer run on it.
     ''' </summary>
     Private Shared Sub AnswerDialog(TypeName As String, Answer As Action(Of Form))
@@ -153,14 +167,7 @@ Public Class EditorTests
             {MediaTools.MediaInfoType.EDIT_DEINTERLACE, "1"}, {MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "GrayScale"},
             {MediaTools.MediaInfoType.EDIT_AUDIO_VOLUME, "-20"}, {MediaTools.MediaInfoType.EDIT_AUDIO_CHANNELS, "Extra Stereo"},
             {MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, "1:2:3:4:5:6:7:8:9:10"}}
-        OnUi(Function()
-                 Dim Record As String = MainModule.FileList.GetFileData(0)
-                 For Each Pair In Stored
-                     Record = MediaTools.SetMediaInfo(Record, Pair.Key, Pair.Value)
-                 Next
-                 MainModule.FileList.SetFileData(0, Record)
-                 Return True
-             End Function)
+        StoreEdits(Stored)
         Dim Form As FrmEditVideo = OpenEditor(0)
         Try
             Dim Shown = OnUi(Function() New With {
@@ -280,9 +287,63 @@ Public Class EditorTests
                  End Function)
             Assert.Equal("two.mp4", OnUi(Function() Form.Text))
             Assert.True(OnUi(Function() Form.Button_Rotation1.BackColor = SkinColors.Color_ButtonSelected))
+            ' Leaving the first row saved it untouched: it does not count as edited.
+            Assert.False(OnUi(Function() CType(PrivateField(MainModule.FileList, "FilePanelEditedTag")(0), Control).Visible))
         Finally
             CloseEditor(Form)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A row's edits as the editor stores them reach the encoder: StartConversion hands them to the
+    ''' converter, whose inputs and filters carry them, and the output shows them.
+    ''' </summary>
+    <Fact>
+    Public Sub StoredEdits_ReachTheEncodersArguments_AndShowInTheOutput()
+        MakeRows("one.mp4")
+        Dim Tone As String = Path.Combine(Folder, "tone.wav")
+        Process.Start(New ProcessStartInfo("ffmpeg", "-loglevel error -y -f lavfi -i sine=f=1500:duration=5 """ & Tone & """") With {.UseShellExecute = False}).WaitForExit()
+        Dim Out As String = Path.Combine(Folder, "out")
+        If Directory.Exists(Out) Then Directory.Delete(Out, True)
+        Directory.CreateDirectory(Out)
+        ' Trimmed to 1-3 s, cropped to the left half, turned 90 degrees, grey, mono, a fifth quieter,
+        ' bass up and treble down, with the tone as its sound.
+        StoreEdits(New Dictionary(Of MediaTools.MediaInfoType, String) From {{MediaTools.MediaInfoType.EDIT_TRIM_START, "1"},
+            {MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "2"}, {MediaTools.MediaInfoType.EDIT_CROP_WIDTH, "320"}, {MediaTools.MediaInfoType.EDIT_CROP_HEIGHT, "480"},
+            {MediaTools.MediaInfoType.EDIT_CROP_LEFT, "0"}, {MediaTools.MediaInfoType.EDIT_CROP_TOP, "0"}, {MediaTools.MediaInfoType.EDIT_ROTATION, "90"},
+            {MediaTools.MediaInfoType.EDIT_ASPECT_RATIO, "Auto"}, {MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "GrayScale"}, {MediaTools.MediaInfoType.EDIT_AUDIO_CHANNELS, "Mono"},
+            {MediaTools.MediaInfoType.EDIT_AUDIO_VOLUME, "-20"}, {MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, "6:0:0:0:0:0:0:0:0:-3"}, {MediaTools.MediaInfoType.EDIT_AUDIO_ADD, Tone}})
+        Dim Arguments As String = OnUi(Function()
+                                           Global.VideoConverterPro.My.Settings.History_SaveVideoFolder = Out
+                                           MainModule.MergeOutputFiles = False
+                                           MainModule.OutputFormatSetting_Current = Join({"Format Type=Video", "Format=MP4", "Video Codec=libx264", "Video Width=640", "Video Height=480", "Video FPS=25", "Audio Codec=aac", "Audio Channels=2", "Audio Sample Rate=44100", "Audio Bitrate=128"}, vbCrLf)
+                                           Main.GetType.GetField("Converter_FileIndex", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, 0)
+                                           Main.GetType.GetMethod("StartConversion", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, Nothing)
+                                           Return CType(PrivateField(PrivateField(Main, "Converter"), "PS"), Process).StartInfo.Arguments
+                                       End Function)
+        Assert.Contains(" -ss 1 -t 2 -i """, Arguments)
+        Assert.Contains(" -i """ & Tone & """ -map 0:v:0? -map 1:a:0 ", Arguments)
+        Assert.Contains(" -vf crop=320:480:0:0,hue=0:0,transpose=1,scale=640:480:", Arguments)
+        Assert.Contains(" -af volume=0.8,equalizer=f=31.25:t=o:w=1:g=6,equalizer=f=16000:t=o:w=1:g=-3 ", Arguments)
+        Assert.Contains(" -ac 1 ", Arguments)
+
+        Dim Until As Date = Now.AddSeconds(60)
+        Do Until OnUi(Function() MainModule.FileList.GetStatus(0) = FileListControl.RowStatus.List_Done)
+            Assert.True(Now < Until, "The row did not convert.")
+            Thread.Sleep(200)
+        Loop
+        OnUi(Function()
+                 For Each Finished In Application.OpenForms.OfType(Of FrmFinished).ToList
+                     Finished.Close()
+                 Next
+                 Return True
+             End Function)
+        Dim Probe As New ProcessStartInfo("ffprobe", "-v error -show_entries stream=width,height,channels:format=duration -of default=nw=1 """ & Path.Combine(Out, "one.mp4") & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim Shown As String = Process.Start(Probe).StandardOutput.ReadToEnd()
+        ' Half the width, turned a quarter: 480x320, fitted in the preset's 640x480.
+        Assert.Contains("width=640" & vbLf & "height=426", Shown)
+        Assert.Contains("channels=1", Shown)
+        Assert.InRange(Val(Split(Shown, "duration=")(1)), 1.9, 2.1)
     End Sub
 
 End Class
