@@ -203,8 +203,7 @@ Partial Public Class FrmEditVideo
 
     ''' <summary>
     ''' Returns the file name registered for the font under the HKLM Fonts key, or Nothing when no
-    ''' entry matches; under Mono, the font's name. Throws ApplicationException when no registry key
-    ''' can be opened.
+    ''' entry matches. Throws ApplicationException when no registry key can be opened.
     ''' </summary>
     Public Function GetFontFileName(font As Font) As String
         Dim _result As String = Nothing
@@ -214,8 +213,6 @@ Partial Public Class FrmEditVideo
                 "SOFTWARE\Microsoft\Windows NT\CurrentVersion\Fonts", False)
             If fontKey Is Nothing Then
                 fontKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Fonts", False)
-                ' Mono's registry holds no font table; fontconfig finds a font by its name.
-                If fontKey Is Nothing AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then Return font.Name
                 If fontKey Is Nothing Then _
                     Throw New ApplicationException(My.Resources.GlobalString.frmEditVideo_GetFontFileName_CanTFindFontRegistryDatabase)
             End If
