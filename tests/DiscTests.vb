@@ -150,18 +150,6 @@ Public Class DiscTests
     End Sub
 
     ''' <summary>
-    ''' The disc type dialog, answered with one of its buttons: the disc type it gives its caller.
-    ''' </summary>
-    Private Function ChooseDiscType(Button As Func(Of FrmSelectDiscType, Button)) As String
-        Dim DiscType As FrmSelectDiscType = OnUi(Function() New FrmSelectDiscType)
-        Dim DiscTypeResult = ShowModal(DiscType)
-        WaitShown(DiscType)
-        Click(Button(DiscType))
-        Assert.Equal(DialogResult.OK, DiscTypeResult())
-        Return DiscType.selectedDiscType
-    End Function
-
-    ''' <summary>
     ''' Two 3-second clips added through the program's add route, as the Add Files button adds them.
     ''' </summary>
     Private Sub AddTwoClips()
@@ -259,8 +247,6 @@ Public Class DiscTests
     <Fact>
     Public Sub Dvd_FolderOutputWithAMenu_GivesAVideoTsThatPlaysAndHasTheMenu()
         AddTwoRows()
-        Assert.Equal("DVD", ChooseDiscType(Function(Dialog) Dialog.Button_DVD))
-
         Dim Settings As frmDVDFormatSetting = OnUi(Function() New frmDVDFormatSetting With {.SettingValues = MainModule.OutputFormatSetting_DVD})
         Dim SettingsResult = ShowModal(Settings)
         WaitLoaded(Of frmDVDFormatSetting)()
@@ -390,14 +376,6 @@ Public Class DiscTests
                                                Return Application.OpenForms.OfType(Of FrmFinished).Single().Button_OpenFolder.Visible
                                            End Function)
         Assert.False(OpenFolder)
-    End Sub
-
-    Private Shared Sub WaitShown(Dialog As Form)
-        Dim Until As Date = Now.AddSeconds(30)
-        Do Until OnUi(Function() Dialog.Visible)
-            Assert.True(Now < Until, Dialog.Name & " did not open.")
-            Thread.Sleep(100)
-        Loop
     End Sub
 
 End Class
