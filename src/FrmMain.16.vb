@@ -119,6 +119,8 @@ Partial Public Class FrmMain
             Else
                 FileList.SetStatus(Converter_FileIndex, FileListControl.RowStatus.List_Done)
                 Converter(-1, "OutputFile") = Converter.Output_FileName
+                ' The earlier passes' files (a disc title's MEncoder rip) are not needed any more.
+                Converter.Clear_Temp(ConverterControl.ClearTempPart.File)
             End If
             If Converter_FileIndex < FileList.Count() - 1 Then
                 Converter_FileIndex += 1

@@ -230,11 +230,14 @@ Public Class DiscTests
              End Function)
         Assert.Equal(2, OnUi(Function() MainModule.FileList.Count()))
 
+        Dim Rips As Integer = Directory.GetFiles(Path.GetTempPath(), Global.VideoConverterPro.My.Settings.TempFolder & "*.avi").Length
         Dim Settings As frmDVDFormatSetting = DiscButton(Of frmDVDFormatSetting)(Function(Dialog) Dialog.Button_DVD)
         Click(Settings.Button_Folder)
         ConvertAndFinish(Settings.Button_Convert)
 
         Dim Output As String = Global.VideoConverterPro.My.Settings.History_SaveVideoFolder
+        ' The rips are removed once their titles are converted.
+        Assert.Equal(Rips, Directory.GetFiles(Path.GetTempPath(), Global.VideoConverterPro.My.Settings.TempFolder & "*.avi").Length)
         For Title As Integer = 1 To 2
             Dim Played As String = Run("mplayer", "-really-quiet -identify -vo null -ao null -frames 10 -dvd-device """ & Output & """ dvd://" & Title.ToString)
             Assert.Contains("ID_DVD_TITLES=2", Played)
