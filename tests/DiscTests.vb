@@ -150,18 +150,6 @@ Public Class DiscTests
     End Sub
 
     ''' <summary>
-    ''' The disc type dialog, answered with one of its buttons: the disc type it gives its caller.
-    ''' </summary>
-    Private Function ChooseDiscType(Button As Func(Of FrmSelectDiscType, Button)) As String
-        Dim DiscType As FrmSelectDiscType = OnUi(Function() New FrmSelectDiscType)
-        Dim DiscTypeResult = ShowModal(DiscType)
-        WaitShown(DiscType)
-        Click(Button(DiscType))
-        Assert.Equal(DialogResult.OK, DiscTypeResult())
-        Return DiscType.selectedDiscType
-    End Function
-
-    ''' <summary>
     ''' Two 3-second clips added through the program's add route, as the Add Files button adds them.
     ''' </summary>
     Private Sub AddTwoClips()
@@ -242,11 +230,14 @@ Public Class DiscTests
              End Function)
         Assert.Equal(2, OnUi(Function() MainModule.FileList.Count()))
 
+        Dim Rips As Integer = Directory.GetFiles(Path.GetTempPath(), Global.VideoConverterPro.My.Settings.TempFolder & "*.avi").Length
         Dim Settings As frmDVDFormatSetting = DiscButton(Of frmDVDFormatSetting)(Function(Dialog) Dialog.Button_DVD)
         Click(Settings.Button_Folder)
         ConvertAndFinish(Settings.Button_Convert)
 
         Dim Output As String = Global.VideoConverterPro.My.Settings.History_SaveVideoFolder
+        ' The rips are removed once their titles are converted.
+        Assert.Equal(Rips, Directory.GetFiles(Path.GetTempPath(), Global.VideoConverterPro.My.Settings.TempFolder & "*.avi").Length)
         For Title As Integer = 1 To 2
             Dim Played As String = Run("mplayer", "-really-quiet -identify -vo null -ao null -frames 10 -dvd-device """ & Output & """ dvd://" & Title.ToString)
             Assert.Contains("ID_DVD_TITLES=2", Played)
@@ -259,8 +250,6 @@ Public Class DiscTests
     <Fact>
     Public Sub Dvd_FolderOutputWithAMenu_GivesAVideoTsThatPlaysAndHasTheMenu()
         AddTwoRows()
-        Assert.Equal("DVD", ChooseDiscType(Function(Dialog) Dialog.Button_DVD))
-
         Dim Settings As frmDVDFormatSetting = OnUi(Function() New frmDVDFormatSetting With {.SettingValues = MainModule.OutputFormatSetting_DVD})
         Dim SettingsResult = ShowModal(Settings)
         WaitLoaded(Of frmDVDFormatSetting)()
@@ -390,14 +379,6 @@ Public Class DiscTests
                                                Return Application.OpenForms.OfType(Of FrmFinished).Single().Button_OpenFolder.Visible
                                            End Function)
         Assert.False(OpenFolder)
-    End Sub
-
-    Private Shared Sub WaitShown(Dialog As Form)
-        Dim Until As Date = Now.AddSeconds(30)
-        Do Until OnUi(Function() Dialog.Visible)
-            Assert.True(Now < Until, Dialog.Name & " did not open.")
-            Thread.Sleep(100)
-        Loop
     End Sub
 
 End Class
