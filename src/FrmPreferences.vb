@@ -163,8 +163,7 @@ Public Class FrmPreferences
 
                 'Vérifie la mise à jour automatique
                 If Chk_CheckUpdates.Checked = True Then
-                    ' Only the in-memory My.Settings values change here; this form never calls
-                    ' Save.
+                    ' My.Settings are saved when the program ends (SaveMySettingsOnExit).
                     My.Settings.Setting_AutomaticallyCheckUpdate = "True"
                 Else
                     My.Settings.Setting_AutomaticallyCheckUpdate = "False"

@@ -46,6 +46,10 @@ Public Class ServicesTests
             Assert.Equal("Deutsch (German)", My.Computer.Registry.GetValue(Settings.RegistryPath, "Language", Nothing))
             Assert.Equal("de-DE de-DE", UiCulture())
             Assert.Equal({"False", "Overwrite", "False"}, {Settings.Setting_AutomaticallyCheckUpdate, Settings.Setting_OutputFileNameAction, Settings.SendReport})
+            ' The program ends: what it saves, the settings of its next start read, untouched ones too.
+            GetType(Global.VideoConverterPro.My.MySettings).GetMethod("AutoSaveSettings", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, {Nothing, EventArgs.Empty})
+            Dim Restarted As New Global.VideoConverterPro.My.MySettings()
+            Assert.Equal({"False", "Overwrite", "False", "0"}, {Restarted.Setting_AutomaticallyCheckUpdate, Restarted.Setting_OutputFileNameAction, Restarted.SendReport, Restarted.FeedBack_Time})
 
             Preferences = OpenFromMenu(Of FrmPreferences)(Main.PreferencesMenu)
             Assert.Equal(6, OnForm(Preferences, Function() Preferences.ComboBox_Languages.SelectedIndex))
@@ -67,6 +71,9 @@ Public Class ServicesTests
     <Fact>
     Public Sub Activate_RefusesTheKeyAndTheProgramStaysNotActivated()
         Dim Activation As FrmActivate = OpenFromMenu(Of FrmActivate)(Main.ActivateToolStripMenuItem)
+        Dim Mark As Integer = StubsLog().Length
+        Click(Activation.Button_BuyNow)
+        WaitForBrowser(Mark, Settings.URL_Buy_App)
         OnForm(Activation, Sub() Activation.TextBox_Code.Text = "ABCDE-12345-FGHIJ")
         Click(Activation.Button_Activate)
         CloseMessageBox()
@@ -78,9 +85,10 @@ Public Class ServicesTests
         Assert.True(OnUi(Function() Main.ActivateToolStripMenuItem.Visible))
     End Sub
 
-    <Fact(Skip:="Written for the reminder answering Retry for Activate; the merged reminder answers OK (its callers open activation on OK). To be brought in line.")>
-    Public Sub TrialReminder_ActivateOpensActivationAndCloseCancels_BeforeADownload()
+    <Fact>
+    Public Sub TrialReminder_ActivateOpensActivationCloseCancelsBuyNowOpensTheBuyPageAndGoesOn_BeforeADownload()
         OnUi(Function() Clear())
+        File.Delete(Path.Combine(Path.GetTempPath(), Settings.TempFolder, "clip [clip].mp4"))
         Dim Mark As Integer = StubsLog().Length
         Dim Download As FrmDownload = OpenDownload(Site & "clip.mp4")
         Try
@@ -94,11 +102,22 @@ Public Class ServicesTests
 
             Click(Download.Button_Download)
             Dim Reminder As FrmTrialReminder = WaitForForm(Of FrmTrialReminder)()
-            CloseForm(Reminder)
+            WaitUntil(Function() OnUi(Function() Form.ActiveForm Is Reminder))
+            Post(Reminder, Sub() Reminder.Close())
+            WaitUntil(Function() OnUi(Function() Not Reminder.Visible))
             Assert.Equal("Download", OnForm(Download, Function() Download.Button_Download.Tag))
             Assert.DoesNotContain("http GET /clip.mp4", StubsLog().Substring(Mark))
+
+            Click(Download.Button_Download)
+            Click(WaitForForm(Of FrmTrialReminder)().Button_BuyNow)
+            WaitForBrowser(Mark, Settings.URL_Buy_App)
+            WaitUntil(Function()
+                          If FindMessageBox() IsNot Nothing Then CloseMessageBox()
+                          Return Download.IsDisposed
+                      End Function, 60)
+            Assert.Contains("http GET /clip.mp4", StubsLog().Substring(Mark))
         Finally
-            CloseForm(Download)
+            If Not Download.IsDisposed Then CloseForm(Download)
         End Try
     End Sub
 
@@ -136,9 +155,19 @@ Public Class ServicesTests
         Dim About As frmAbout = OpenFromMenu(Of frmAbout)(Main.AboutMenu)
         WaitUntil(Function() OnForm(About, Function() About.Button_Site.Visible And About.Button_FaceBook.Visible And About.Label_EULA.Visible), 20)
         Assert.NotNull(PrivateField(About, "SecondImage"))
+        Dim Mark As Integer = StubsLog().Length
+        Post(About, Sub() About.GetType.GetMethod("Label_EULA_LinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(About, {About.Label_EULA, New LinkLabelLinkClickedEventArgs(Nothing)}))
+        WaitForBrowser(Mark, Settings.URL_Policy)
+        ClickLinks({About.Button_FaceBook, About.Button_Twitter, About.Button_GPlus, About.Button_Site}, {Settings.URL_Facebook, Settings.URL_Twitter, Settings.URL_GPlus, Settings.URL_Home})
         WaitUntil(Function() OnUi(Function() Form.ActiveForm Is About))
         Post(About, Sub() About.GetType.GetMethod("FrmAbout_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(About, {About, New KeyEventArgs(Keys.Escape)}))
         WaitUntil(Function() About.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub Links_HelpMenuSocialAndLogoButtonsOpenTheirPagesInTheBrowser()
+        ClickLinks({Main.HelpMenu, Main.ContactSupportMenu, Main.EvlaRixMoreProductMenu, Main.Button_FaceBook, Main.Button_Twitter, Main.Button_GPlus, Main.Button_CompanyLogo},
+                   {Settings.URL_Help, Settings.URL_Support, Settings.URL_MoreProduct, Settings.URL_Facebook, Settings.URL_Twitter, Settings.URL_GPlus, Settings.URL_Home})
     End Sub
 
     <Fact>
@@ -336,6 +365,25 @@ Public Class ServicesTests
             Return Reader.ReadToEnd()
         End Using
     End Function
+
+    ''' <summary>
+    ''' Waits until the browser stand-in has recorded the address since the log's length Mark.
+    ''' </summary>
+    Private Shared Sub WaitForBrowser(Mark As Integer, Address As String)
+        WaitUntil(Function() StubsLog().Substring(Mark).Contains("xdg-open " & Address & Environment.NewLine))
+    End Sub
+
+    ''' <summary>
+    ''' Clicks each link in turn and waits for the browser to get its address (browsers started
+    ''' at once would write the log at once).
+    ''' </summary>
+    Private Shared Sub ClickLinks(Links As Object(), Addresses As String())
+        For I As Integer = 0 To Links.Length - 1
+            Dim Mark As Integer = StubsLog().Length
+            Click(Links(I))
+            WaitForBrowser(Mark, Addresses(I))
+        Next
+    End Sub
 
     Private Shared Sub WriteUpdateFile(Version As String)
         File.WriteAllText(Path.Combine(Environment.GetEnvironmentVariable("WEB_STUB_ROOT"), "update", "video_converter_pro.inf"), Version)

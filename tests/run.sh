@@ -4,7 +4,8 @@
 set -e
 cd "$(dirname "$0")"
 dotnet build -nologo -v q
-export PATH="$(cd ../stubs/bin && pwd):$PATH" STUBS_LOG="${STUBS_LOG:-$(mktemp)}" WEB_STUB_ROOT="${WEB_STUB_ROOT:-$(mktemp -d)}"
+# The browser: the address programs of stubs/addresses.sh hand the program's links to stubs/bin/xdg-open.
+export PATH="$(cd ../stubs/bin && pwd):$PATH:$(sh ../stubs/addresses.sh ../src/app.config)" STUBS_LOG="${STUBS_LOG:-$(mktemp)}" WEB_STUB_ROOT="${WEB_STUB_ROOT:-$(mktemp -d)}"
 mono ../stubs/WebServer/bin/Debug/net48/WebServer.exe 8642 bin/Debug/net48/VideoConverterPro.exe >/dev/null 2>&1 &
 WEB=$!
 trap 'kill $WEB' EXIT

@@ -20,6 +20,10 @@ Namespace My
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
     Private Shared Sub AutoSaveSettings(ByVal sender As Global.System.Object, ByVal e As Global.System.EventArgs)
         If My.Application.SaveMySettingsOnExit Then
+            ' Mono saves a setting still at its default as an empty value: each is set first.
+            For Each Value As Global.System.Configuration.SettingsPropertyValue In My.Settings.PropertyValues
+                Value.PropertyValue = Value.PropertyValue
+            Next
             My.Settings.Save()
         End If
     End Sub

@@ -3,8 +3,9 @@
 ' error reports), the offers service behind the new-offer popup, and a site with a video for
 ' youtube-dl. One HttpListener bound to 127.0.0.1 on the port given as first argument (or
 ' WEB_STUB_PORT, default 8642) serves the files of its folder (WEB_STUB_ROOT, default web-stub in
-' the temp folder), making at start what is missing: clip.mp4 and offers/banner.png (ffmpeg), and
-' update/video_converter_pro.inf naming the version of the program given as second argument.
+' the temp folder), making at start what is missing: the home page index.html, clip.mp4 and
+' offers/banner.png (ffmpeg), and update/video_converter_pro.inf naming the version of the program
+' given as second argument.
 ' Every request is recorded as "http <method> <path and query>" in the file named by STUBS_LOG
 ' (default stubs.log in the temp folder), as stubs/Recorder records the desktop programs.
 Imports System.Net
@@ -27,6 +28,7 @@ Module WebServer
 
         IO.Directory.CreateDirectory(IO.Path.Combine(Root, "update"))
         IO.Directory.CreateDirectory(IO.Path.Combine(Root, "offers"))
+        If Not IO.File.Exists(IO.Path.Combine(Root, "index.html")) Then IO.File.WriteAllText(IO.Path.Combine(Root, "index.html"), "<html><body><a href=""clip.mp4"">clip.mp4</a></body></html>")
         MakeWithFfmpeg("clip.mp4", "-f lavfi -i testsrc=duration=3:size=320x240:rate=25 -f lavfi -i sine=duration=3 -shortest")
         MakeWithFfmpeg(IO.Path.Combine("offers", "banner.png"), "-f lavfi -i testsrc=size=480x270 -frames:v 1")
         Dim UpdateFile As String = IO.Path.Combine(Root, "update", "video_converter_pro.inf")
@@ -94,7 +96,7 @@ Module WebServer
         For Each Language As String In Globalization.CultureInfo.GetCultures(Globalization.CultureTypes.NeutralCultures).Select(Function(Culture) UCase(Culture.TwoLetterISOLanguageName)).Distinct()
             Dim Prefix As String = "LINK_0_" & Language & "_"
             Lines.Add(Prefix & "BANNER:" & Base & "offers/banner.png")
-            Lines.Add(Prefix & "URL:" & Base)
+            Lines.Add(Prefix & "URL:" & Base & "index.html")
             Lines.Add(Prefix & "DONTSHOW:Do not show again;#000000;True")
             Lines.Add(Prefix & "BUTTON:Open;#FFFFFF;#FF8000")
             Lines.Add(Prefix & "BUTTONCLOSE:Close;#FFFFFF;#808080")
