@@ -23,7 +23,7 @@ Partial Public Class ConverterControl
             Select Case InputType
                 Case InputTypeName.IsDVD, InputTypeName.IsBluray
 
-                    If (CDbl(MediaTools.GetMediaInfo(InputFileData, MediaTools.MediaInfoType.START_TIME, "")) > CDbl(MediaTools.GetMediaInfo(InputFileData, MediaTools.MediaInfoType.LENGTH, ""))) Then
+                    If (Val(MediaTools.GetMediaInfo(InputFileData, MediaTools.MediaInfoType.START_TIME, "")) > Val(MediaTools.GetMediaInfo(InputFileData, MediaTools.MediaInfoType.LENGTH, ""))) Then
                         SetNewData = MediaTools.SetMediaInfo(InputFileData, MediaTools.MediaInfoType.START_TIME, "0")
                     End If
 

@@ -241,6 +241,8 @@ Partial Module MediaTools
             If frmWait.Visible Then
                 ' The owner is re-enabled before Close so it can be activated again.
                 WaitForm_ShowedForm.Enabled = True
+                ' Mono ignores Close while another form is modal (FrmDownload adding its download).
+                frmWait.Hide()
                 frmWait.Close()
                 WaitForm_ShowedForm.Activate()
             End If

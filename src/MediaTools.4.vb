@@ -56,10 +56,9 @@ Partial Module MediaTools
                     Case MediaInfoType.LENGTH
                         If t.Contains("Duration:") Then Result = t.Replace("Duration:", "")
                     Case MediaInfoType.LENGTH_TIME_FORMAT
-                        ' The same length as hh:mm:ss.ff. CDbl follows the current culture and
-                        ' throws when the rest of the line is not a number. The Catch then sets
-                        ' "N/A" for the whole call, even if an earlier line had already matched.
-                        If t.Contains("Duration:") Then Result = Convert_TimeSecToHHMMSS(CDbl(t.Replace("Duration:", "")), False)
+                        ' The same length as hh:mm:ss.ff. Val reads the probe's seconds whatever the interface
+                        ' language (CDbl would read "20.000000" as 20000000 under a German culture).
+                        If t.Contains("Duration:") Then Result = Convert_TimeSecToHHMMSS(Val(t.Replace("Duration:", "")), False)
                     Case MediaInfoType.SEEKABLE
                         If t.Contains("ID_SEEKABLE=") Then Result = t.Replace("ID_SEEKABLE=", "")
                     Case MediaInfoType.CHAPTERS
@@ -164,7 +163,7 @@ Partial Module MediaTools
                     Case MediaInfoType.DVD_TITLE_LENGTH_TIME_FORMAT
                         ' The same title length as hh:mm:ss.ff.
                         If Trim(ExParam) <> "" Then
-                            If t.Contains("ID_DVD_TITLE_" & ExParam & "_LENGTH=") Then Result = Convert_TimeSecToHHMMSS(CDbl(t.Replace("ID_DVD_TITLE_" & ExParam & "_LENGTH=", "")), False)
+                            If t.Contains("ID_DVD_TITLE_" & ExParam & "_LENGTH=") Then Result = Convert_TimeSecToHHMMSS(Val(t.Replace("ID_DVD_TITLE_" & ExParam & "_LENGTH=", "")), False)
                         Else
                             If t.Contains("contains ") Then Result = t.Replace("contains ", "")
                         End If

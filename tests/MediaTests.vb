@@ -368,6 +368,11 @@ Public Class MediaTests
         Dim Read = Function(Type As MediaTools.MediaInfoType) MediaTools.GetMediaInfo(Video, Type)
         Assert.InRange(Val(Read(MediaTools.MediaInfoType.LENGTH)), 3.9, 4.1)
         Assert.Equal("00:00:04.00", Read(MediaTools.MediaInfoType.LENGTH_TIME_FORMAT))
+        ' Under an interface language with a decimal comma (Preferences) the length reads the same.
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Assert.Equal("00:00:04.00", Read(MediaTools.MediaInfoType.LENGTH_TIME_FORMAT))
+        Threading.Thread.CurrentThread.CurrentCulture = Culture
         Assert.Equal(0, Val(Read(MediaTools.MediaInfoType.START_TIME)))
         Assert.Equal({"320", "240", "25"}, {Read(MediaTools.MediaInfoType.VIDEO_WIDTH), Read(MediaTools.MediaInfoType.VIDEO_HEIGHT), Read(MediaTools.MediaInfoType.VIDEO_FPS)})
         Assert.Equal("0_1", Read(MediaTools.MediaInfoType.AUDIO_ID))

@@ -28,6 +28,9 @@ Public Class ServicesTests
                   End Function, 60)
         Assert.True(File.Exists(Target))
         Assert.Equal(New FileInfo(Path.Combine(Environment.GetEnvironmentVariable("WEB_STUB_ROOT"), "clip.mp4")).Length, New FileInfo(Target).Length)
+        ' The clip is a row, and the wait window shown while it was added is gone.
+        Assert.Equal(1, OnUi(Function() MainModule.FileList.Count))
+        Assert.False(OnUi(Function() Application.OpenForms.OfType(Of frmWait).Any(Function(Form) Form.Visible)))
     End Sub
 
     <Fact>

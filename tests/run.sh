@@ -12,8 +12,6 @@ trap 'kill $WEB' EXIT
 for i in $(seq 100); do (echo >/dev/tcp/127.0.0.1/8642) 2>/dev/null && break; sleep 0.1; done
 # A home of their own keeps the runs apart from Mono's settings and registry on this machine.
 export HOME="$(mktemp -d)" && mkdir -p "$HOME/Desktop"
-# The video editor lists subtitle fonts from Windows' font table in the registry; Mono's registry
-# (its machine part under this home) gets each font family of this machine with its file.
-export MONO_REGISTRY_PATH="$HOME/registry" && FONTS="$MONO_REGISTRY_PATH/LocalMachine/software/microsoft/windows nt/currentversion/fonts" && mkdir -p "$FONTS"
-{ echo '<values>'; fc-list : family | cut -d, -f1 | sort -u | while IFS= read -r F; do fc-match -f '<value name="%{family[0]|xmlescape}" type="string">%{file|xmlescape}</value>\n' "$F"; done; echo '</values>'; } > "$FONTS/values.xml"
+# The video editor's subtitle fonts: Mono's machine registry filled with this machine's fonts.
+export MONO_REGISTRY_PATH="$(sh ../stubs/fonts.sh)"
 xvfb-run -a sh -c 'openbox >/dev/null 2>&1 & MONO_IOMAP=all mono bin/Debug/net48/xunit.console.exe bin/Debug/net48/VideoConverterPro.Tests.dll -noappdomain'
