@@ -249,13 +249,13 @@ Partial Public Class ConverterControl
             Else
                 _Vpre = " -c:v " & _Output_VideoCodec & " -pix_fmt yuv420p"
                 If _Output_VideoBitrate > 0 Then _Vpre &= " -b:v " & _Output_VideoBitrate.ToString & "k"
-                _scale = AddVideoFilter(_vfilter & PostSync & _cropfilter)
-                ' A cropped or turned picture keeps its shape inside the preset's frame size.
+                ' A cropped or turned picture keeps its shape inside the preset's frame size; any other is sized with -s.
+                Dim _fit As String = ""
                 If _Output_VideoWidth > 0 And _Output_VideoHeight > 0 And (_Edit_Crop_Width > 0 Or _Edit_Rotation = RotationDegree.Rotate90 Or _Edit_Rotation = RotationDegree.Rotate270) Then
-                    _scale = AddVideoFilter(_vfilter & PostSync & _cropfilter & PostSync & "scale=" & _Output_VideoWidth.ToString & ":" & _Output_VideoHeight.ToString & ":force_original_aspect_ratio=decrease:force_divisible_by=2")
-                ElseIf _Output_VideoWidth > 0 And _Output_VideoHeight > 0 Then
-                    _scale &= " -s " & _Output_VideoWidth.ToString & "x" & _Output_VideoHeight.ToString
+                    _fit = PostSync & "scale=" & _Output_VideoWidth.ToString & ":" & _Output_VideoHeight.ToString & ":force_original_aspect_ratio=decrease:force_divisible_by=2"
                 End If
+                _scale = AddVideoFilter(_vfilter & PostSync & _cropfilter & _fit)
+                If _fit = "" And _Output_VideoWidth > 0 And _Output_VideoHeight > 0 Then _scale &= " -s " & _Output_VideoWidth.ToString & "x" & _Output_VideoHeight.ToString
                 If _Output_VideoFPS > 0 Then _vrate = " -r " & Trim(Str(_Output_VideoFPS))
             End If
             _Vpre2 = _Vpre

@@ -53,7 +53,7 @@ Public Class FrmEditSlideShow
 
     Private Sub Button_AddImage_Click(sender As Object, e As EventArgs) Handles Button_AddImage.Click
         Using Dialog As New OpenFileDialog
-            Dialog.Filter = "Images|*.jpg;*.jpeg;*.png;*.bmp;*.gif;*.tif;*.tiff|All files|*.*"
+            Dialog.Filter = MediaTools.Photo_Input
             Dialog.Multiselect = True
             If Dialog.ShowDialog(Me) = DialogResult.OK Then ListBox_Images.Items.AddRange(Dialog.FileNames)
         End Using
@@ -84,14 +84,14 @@ Public Class FrmEditSlideShow
 
     Private Sub Button_BackgroundImage_Click(sender As Object, e As EventArgs) Handles Button_BackgroundImage.Click
         Using Dialog As New OpenFileDialog
-            Dialog.Filter = "Images|*.jpg;*.jpeg;*.png;*.bmp;*.gif;*.tif;*.tiff|All files|*.*"
+            Dialog.Filter = MediaTools.Photo_Input
             If Dialog.ShowDialog(Me) = DialogResult.OK Then TextBox_BackgroundImage.Text = Dialog.FileName
         End Using
     End Sub
 
     Private Sub Button_Music_Click(sender As Object, e As EventArgs) Handles Button_Music.Click
         Using Dialog As New OpenFileDialog
-            Dialog.Filter = "Audio|*.mp3;*.wav;*.wma;*.m4a;*.aac;*.ogg;*.flac|All files|*.*"
+            Dialog.Filter = MediaTools.Audio_Input
             If Dialog.ShowDialog(Me) = DialogResult.OK Then TextBox_Music.Text = Dialog.FileName
         End Using
     End Sub

@@ -63,8 +63,9 @@ Partial Module MediaTools
     ''' <summary>
     ''' Each check can only set the flag to True, never back, so the order of checks does not
     ''' matter. Any setting that differs from its default marks the file as edited: what the editor
-    ''' writes for an untouched setting, or "N/A" for a key it clears or never writes. A subtitle's
-    ''' font counts only with a subtitle. An exception gives False.
+    ''' writes for an untouched setting, or "N/A" for a key it clears or never writes. An added
+    ''' subtitle counts whatever its font, so the font settings need no check of their own. An
+    ''' exception gives False.
     ''' </summary>
     Public Function IsFileEdited(ByVal RowIndex As Integer) As Boolean
         Try
@@ -73,10 +74,6 @@ Partial Module MediaTools
             Dim _IsEdited As Boolean = False
             _File = FileList.GetFileData(RowIndex)
 
-            Dim _FontName As String = GlobalString.Default1
-            If My.Computer.FileSystem.FileExists(Environment.GetFolderPath(Environment.SpecialFolder.Fonts) + GlobalString.vFontsDir) Then
-                _FontName = Environment.GetFolderPath(Environment.SpecialFolder.Fonts) + GlobalString.vFontsDir
-            End If
             If GetMediaInfo(_File, MediaInfoType.EDIT_TRIM_START, "") <> "N/A" Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_TRIM_DURATION, "") <> "N/A" Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_ADJUST_BRIGHTNESS, "") <> GlobalString.Default0 Then _IsEdited = True
@@ -95,10 +92,6 @@ Partial Module MediaTools
             If GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_CHANNELS, "") <> "Stereo" Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_EQ_VALUE, "") <> "N/A" Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_VOLUME, "") <> GlobalString.Default0 Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" And GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_FILE, "") <> _FontName Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" And GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_NAME, "") <> GlobalString.vFontName Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" And GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_POS, "") <> GlobalString.Out_Middle Then _IsEdited = True
-            If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" And GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_FONT_SIZE, "") <> GlobalString.Font_DefaultSize Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" Or GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_ADD, "") <> "N/A" Then _IsEdited = True
             If FileList.SelectedAudio(RowIndex) = "" Then _IsEdited = True
             If FileList.SelectedAudio(RowIndex) = "" And GetMediaInfo(_File, MediaInfoType.AUDIO_FORMAT, "") <> "" Then _IsEdited = True

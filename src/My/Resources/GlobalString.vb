@@ -4,12 +4,7 @@ Namespace My.Resources
     Partial Friend Class GlobalString
 
         Friend Shared ReadOnly Property Default0 As String = "0"
-        Friend Shared ReadOnly Property Default1 As String = ""
-        Friend Shared ReadOnly Property vFontsDir As String = "\arial.ttf"
-        Friend Shared ReadOnly Property vFontName As String = "Arial"
         Friend Shared ReadOnly Property vAspect As String = "Auto"
-        Friend Shared ReadOnly Property Out_Middle As String = "100"
-        Friend Shared ReadOnly Property Font_DefaultSize As String = "3"
         Friend Shared ReadOnly Property NoSubtitleItem As String = "None"
         Friend Shared ReadOnly Property VolumeCDName As String = "Title "
         Friend Shared ReadOnly Property FileListControl_AddDefaultIndex As String = " (add row)"
