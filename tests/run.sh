@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Builds the program and its tests, then runs the tests under Xvfb with a window manager, with
 # the web stand-in serving the program's servers on 127.0.0.1:8642 (the port src/app.config names).
+# Arguments go to the xunit runner (e.g. -class VideoConverterPro.Tests.ListTests, -method "*.Name").
 set -e
 cd "$(dirname "$0")"
 dotnet build -nologo -v q
@@ -14,4 +15,4 @@ for i in $(seq 100); do (echo >/dev/tcp/127.0.0.1/8642) 2>/dev/null && break; sl
 export HOME="$(mktemp -d)" && mkdir -p "$HOME/Desktop"
 # The video editor's subtitle fonts: Mono's machine registry filled with this machine's fonts.
 export MONO_REGISTRY_PATH="$(sh ../stubs/fonts.sh)"
-xvfb-run -a sh -c 'openbox >/dev/null 2>&1 & MONO_IOMAP=all mono bin/Debug/net48/xunit.console.exe bin/Debug/net48/VideoConverterPro.Tests.dll -noappdomain'
+xvfb-run -a sh -c 'openbox >/dev/null 2>&1 & MONO_IOMAP=all mono bin/Debug/net48/xunit.console.exe bin/Debug/net48/VideoConverterPro.Tests.dll -noappdomain "$@"' sh "$@"
