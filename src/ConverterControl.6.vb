@@ -106,7 +106,7 @@ Partial Public Class ConverterControl
 
                     Next
 
-                    HTML5Player = Replace(FlashPlayer, "", HTML5Player) & ""
+                    HTML5Player = Replace(FlashPlayer, "[PLAYER_CONTENT]", HTML5Player) & ""
                     WebFile_Writer.WriteLine(HTML5Player)
 
                 Case WebPlayerType.FLV_Player, WebPlayerType.F4V_Player 'Flash Video

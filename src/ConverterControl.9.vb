@@ -123,10 +123,6 @@ Partial Public Class ConverterControl
                     _Vd3dp3 = PostSync & "split[l][r];[l][r]hstack,stereo3d=sbsl:arcd"
             End Select
 
-            ' The order of this concatenation is the filter order, so rotation runs after the
-            ' mapped filter. AddVideoFilter joins it with the picture filters below.
-            _cropfilter = _rotation & _rfilter & _Vaspect_Force & _Vd3dp3 & _Vm2_Bf7 & _add & _Voversample
-
             'Audio Filter (AFilter)
             If _Edit_Audio_Add <> "0" And
                 _Output_FormatType <> "vfw" And
@@ -221,8 +217,15 @@ Partial Public Class ConverterControl
                 _Path_To_File = Replace(_Path_To_File, Quote, EscapeQuote, 1, -1, CompareMethod.Text)
                 _Path_To_File = CType(Quote & _Path_To_File & Quote, String)
 
-                _vfilter &= CType(PostSync & SubtitleEx & _Path_To_File, String)
+                ' The subtitles are read at the source's times: the picture's times are shifted by the
+                ' trim start the input was seeked to, and back after.
+                _Vaspect_Force &= CType(PostSync & "setpts=PTS+" & Trim(Str(Math.Max(_Edit_Trim_Start, 0))) & "/TB" & PostSync & SubtitleEx & _Path_To_File & PostSync & "setpts=PTS-STARTPTS", String)
             End If
+
+            ' The order of this concatenation is the filter order, so rotation runs after the
+            ' mapped filter, and the aspect and subtitles apply to the turned picture.
+            ' AddVideoFilter joins it with the picture filters above.
+            _cropfilter = _rotation & _rfilter & _add & _Vaspect_Force & _Vd3dp3 & _Vm2_Bf7 & _Voversample
 
             ' A zero dimension means keep the input size.
             If _Output_VideoHeight = 0 Then Output_VideoHeight = Input_VideoHeight
@@ -231,6 +234,9 @@ Partial Public Class ConverterControl
             'Input: pass 1 reads the source, trimmed by seeking in it; a later pass reads the
             'previous pass's file
             If _ConvertPassCurrent = 1 Then
+                ' Unlicensed copies convert a third of the input, or of a chosen duration, at least
+                ' 1 s, as Get_MEncoderParameter does.
+                If Activate.App_IsActivated <> Activate.LicenseReportType.Activated Then _Edit_Trim_Duration = Math.Max(CLng(If(_Edit_Trim_Duration > 0, _Edit_Trim_Duration, _Input_Length)) \ 3, 1)
                 If _Edit_Trim_Start > 0 Then _Ass = " -ss " & Trim(Str(_Edit_Trim_Start))
                 If _Edit_Trim_Duration > 0 Then _Ass &= " -t " & Trim(Str(_Edit_Trim_Duration))
                 _Vs = " -i " & Quote & _Input_FileName & Quote

@@ -49,7 +49,8 @@ Partial Public Class FrmMain
                 .Output_AudioSampleRate = Trim(MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_AUDIO_SAMPLE_RATE))
                 .Output_AudioBitrate = CInt(Val(MediaTools.GetPresetInfo(Preset, MediaTools.PresetValue.PRESET_AUDIO_BITRATE)))
                 .Output_FileNameAutoRename = (My.Settings.Setting_OutputFileNameAction <> "Overwrite")
-                .Output_FileName = Path.Combine(My.Settings.History_SaveVideoFolder, FileList.GetTitle(Converter_FileIndex))
+                ' A row without a title (a slideshow's is a hidden text) is named after its input file.
+                .Output_FileName = Path.Combine(My.Settings.History_SaveVideoFolder, If(FileList.GetTitle(Converter_FileIndex) = "", Path.GetFileName(.Input_FileName), FileList.GetTitle(Converter_FileIndex)))
                 .Output_Merge = MainModule.MergeOutputFiles
 
                 ' The row's edits (FrmEditVideo stores them under GetMediaInfo's markers).

@@ -79,6 +79,12 @@ Partial Public Class FrmPlayer
             ' the new track.
             PrevAudio = Player.SelectAudio
             Player.SelectAudio = CType(CType(e.ClickedItem, ToolStripMenuItem).Tag, String)
+            ' The added audio file (the empty ID) plays through -audiofile, a track of the row's own
+            ' without it, so choosing either starts the player again.
+            If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, "") <> "N/A" Then
+                Player.AudioTrack = If(Player.SelectAudio = "", MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, ""), "")
+                Player.Refresh()
+            End If
             ' A refresh happens only when audio is switched to or from "No" or "-1". A change
             ' between two real tracks is left to the SelectAudio setter.
             If Player.SelectAudio = "No" Or PrevAudio = "No" Or Player.SelectAudio = "-1" Or PrevAudio = "-1" Then
@@ -120,11 +126,13 @@ Partial Public Class FrmPlayer
                 MediaAudioID = Replace(MediaAudioID, "A_", "_", 1, -1, CompareMethod.Text)
             End If
             MediaAudioTEXT = MediaTools.GetAudioNameList(MediaAudioID, MediaData)
-            ' The added track's name is put where the "A_" marker stands, or at the front if there
-            ' is none. This keeps the names aligned with the IDs after the split.
+            ' The added track's name is put where the "A_" marker stands, or at the front (with an
+            ' empty ID before the others) if there is none. This keeps the names aligned with the
+            ' IDs after the split.
             If EditAudio <> "N/A" Then
                 If InStr(MediaAudioTEXT, "A_", CompareMethod.Text) = 0 Then
                     MediaAudioTEXT = CStr(EditAudio) & "_" & MediaAudioTEXT
+                    MediaAudioID = "_" & MediaAudioID
                 Else
                     MediaAudioTEXT = Replace(MediaAudioTEXT, "A_", "_" & CStr(EditAudio) & "_", 1, -1, CompareMethod.Text)
                 End If

@@ -189,7 +189,9 @@ Public Class PlayerControl
             Return _AudioEqualizer
         End Get
         Set(ByVal Value As String)
-            ' An empty value removes the equalizer instead of adding an empty one.
+            ' An empty value, or none stored on the row ("N/A"), removes the equalizer instead of
+            ' adding an empty one.
+            If Value = "N/A" Then Value = ""
             If Value = "" Then
                 SendCommand("pausing_keep af_del equalizer")
             Else
@@ -343,7 +345,8 @@ Public Class PlayerControl
             Return _SubtitleFont
         End Get
         Set(ByVal Value As String)
-            If Value = "" Then
+            ' No font stored on the row reads "N/A": no -subfont, as for an empty one.
+            If Value = "" Or Value = "N/A" Then
                 _SubtitleFont = ""
                 Exit Property
             End If

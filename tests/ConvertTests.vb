@@ -66,8 +66,8 @@ Public Class ConvertTests
     ''' <summary>
     ''' Adds a row with the record MediaTools.AddFile makes for a video (GetMediaInfo's markers).
     ''' </summary>
-    Private Shared Sub AddRow(FilePath As String)
-        AddRecord(Path.GetFileName(FilePath), "Opening '" & FilePath & vbCrLf & "Width: 320" & vbCrLf & "Height: 240" & vbCrLf & "Audio channels: 1" & vbCrLf)
+    Private Shared Sub AddRow(FilePath As String, Optional Seconds As Integer = 0)
+        AddRecord(Path.GetFileName(FilePath), "Opening '" & FilePath & vbCrLf & "Width: 320" & vbCrLf & "Height: 240" & vbCrLf & "Audio channels: 1" & vbCrLf & "Duration:" & Seconds & vbCrLf)
     End Sub
 
     Private Shared Sub AddRecord(Title As String, Record As String)
@@ -215,10 +215,13 @@ Public Class ConvertTests
         Assert.Contains("src=""b.mp4""", Page)
     End Sub
 
+    ''' <summary>
+    ''' Not activated, each row gives the trial's third of its length: 6 s and 3 s make 3 s.
+    ''' </summary>
     <Fact>
-    Public Sub Job19_MergeAllIntoOneFileWritesOneFileAsLongAsTheRows()
-        AddRow(MakeClip("a.mp4", 2))
-        AddRow(MakeClip("b.mp4", 1))
+    Public Sub Job19_MergeAllIntoOneFileWritesOneFileOfTheRowsTrialShares()
+        AddRow(MakeClip("a.mp4", 6), 6)
+        AddRow(MakeClip("b.mp4", 3), 3)
 
         StartConverting(Sub() Main.Button_Output5.PerformClick(), Sub(Setting) Setting.CheckBox_Merge.Checked = True)
         WaitForFinish()
@@ -240,16 +243,18 @@ Public Class ConvertTests
         Run("ffmpeg", "-v error -y -f lavfi -i sine=duration=10 """ & Music & """")
         Record &= "AslideTime 2" & vbCrLf & "EnableBackground 0" & vbCrLf & "BackgroundColor 255,0,0,0" & vbCrLf & "ExtraAudioFilename " & Music & vbCrLf &
             "SlideshowVideoWidth 320" & vbCrLf & "SlideshowVideoHeight 240" & vbCrLf & "SlideshowFramerate 25" & vbCrLf
-        AddRecord("Photo slideshow", Record)
+        ' The row's title is a hidden text, blank here: the video is named after the slideshow's.
+        AddRecord("", Record)
 
         StartConverting(Sub() Main.Button_Output5.PerformClick())
         WaitForFinish()
 
-        Dim Output As String = Path.Combine(OutFolder, "Photo slideshow.mp4")
+        Dim Output As String = Directory.GetFiles(OutFolder).Single()
         Dim Info As String = Probe(Output)
         Assert.Contains("codec_name=h264", Info)
         Assert.Contains("codec_name=aac", Info)
-        Assert.InRange(Duration(Output), 5.8, 6.3)
+        ' The trial's third of the pictures' 6 s.
+        Assert.InRange(Duration(Output), 1.8, 2.3)
     End Sub
 
 #End Region
@@ -268,7 +273,7 @@ Public Class ConvertTests
     ''' </summary>
     <Fact>
     Public Sub PausePriorityAndStopActOnTheRunningEncoder()
-        AddRow(MakeClip("long.mp4", 30))
+        AddRow(MakeClip("long.mp4", 90), 90)
         StartConverting(Sub() Main.Button_Output3.PerformClick(), Sub(Setting) Setting.ComboBox_Preset.SelectedItem = "HD TV (MKV H.264 AAC)")
         Dim Encoder As Process = CType(PrivateField(Converter, "PS"), Process)
         WaitUntil(Function() OnUi(Function() Converter.IsBusy()))
@@ -378,7 +383,7 @@ Public Class ConvertTests
         Dim C As New ConverterControl With {.Input_FileName = "/in/clip.mp4", .Input_VideoWidth = 320, .Input_VideoHeight = 240, .Input_AudioChannels = "1", .ConvertPassCurrent = 1, .ConvertPassTotal = 1,
             .Output_FileName = "/out/clip.mp4", .Output_Format = "MP4", .Output_FormatType = "Video", .Output_VideoCodec = "libx264", .Output_VideoWidth = 640, .Output_VideoHeight = 360,
             .Output_VideoFPS = 25, .Output_VideoBitrate = 1000, .Output_AudioCodec = "aac", .Output_AudioBitrate = 128, .Output_AudioSampleRate = "44100", .Output_AudioChannels = "2",
-            .Edit_Trim_Start = 1.5, .Edit_Trim_Duration = 2, .Edit_Crop_Width = 200, .Edit_Crop_Height = 100, .Edit_Crop_Left = 10, .Edit_Crop_Top = 20, .Edit_Rotation = ConverterControl.RotationDegree.Rotate90}
+            .Edit_Trim_Start = 1.5, .Edit_Trim_Duration = 6, .Edit_Crop_Width = 200, .Edit_Crop_Height = 100, .Edit_Crop_Left = 10, .Edit_Crop_Top = 20, .Edit_Rotation = ConverterControl.RotationDegree.Rotate90}
         Dim Arguments As String = CStr(CallPrivate(C, "Get_FFMpegParameter"))
         Assert.StartsWith(" -y -ss 1.5 -t 2 -i ""/in/clip.mp4""", Arguments)
         Assert.Contains(" -c:v libx264 -pix_fmt yuv420p -b:v ", Arguments)
@@ -412,11 +417,30 @@ Public Class ConvertTests
         Assert.Equal(25, Percent("size=  12kB time=00:00:01.00 bitrate=1kbits/s"))
     End Sub
 
+    ''' <summary>
+    ''' Not activated, a conversion gives a third of its input (of a chosen trim: the arguments
+    ''' test above), through MEncoder and FFmpeg alike.
+    ''' </summary>
     <Fact>
-    Public Sub TheTrialCutsAMEncoderPassToAThird()
+    Public Sub TheTrialCutsEveryConversionToAThird()
         Assert.NotEqual(VideoConverterPro.Activate.LicenseReportType.Activated, VideoConverterPro.Activate.App_IsActivated)
         Dim C As New ConverterControl With {.Input_FileName = "/dvd", .Input_FormatType = ConverterControl.InputTypeName.IsDVD, .Input_Length = 90, .Output_FormatType = "MP3", .Edit_Audio_Selected = "-10"}
         Assert.Contains(" -endpos 00:00:30", CStr(CallPrivate(C, "Get_MEncoderParameter")))
+        Dim F As New ConverterControl With {.Input_FileName = "/in/clip.mp4", .Input_Length = 90, .ConvertPassCurrent = 1, .ConvertPassTotal = 1, .Output_Format = "MP4", .Output_FormatType = "Video", .Output_FileName = "/out/clip.mp4"}
+        Assert.StartsWith(" -y -t 30 -i ", CStr(CallPrivate(F, "Get_FFMpegParameter")))
+    End Sub
+
+    ''' <summary>
+    ''' The Flash web page holds one player per video, each naming its file.
+    ''' </summary>
+    <Fact>
+    Public Sub TheFlashPageHoldsAPlayerForEachVideo()
+        Dim Videos As String = Path.Combine(Work, "a.flv") & "°/°" & Path.Combine(Work, "b.flv")
+        Assert.Equal("", New ConverterControl().CreateWebPlayer(Videos, "320°/°320", "240°/°240", ConverterControl.WebPlayerType.SWF_Player))
+        Dim Page As String = File.ReadAllText(Path.Combine(Work, "a.html"))
+        Assert.Contains("src=""a.flv""", Page)
+        Assert.Contains("src=""b.flv""", Page)
+        Assert.DoesNotContain("[PLAYER_CONTENT]", Page)
     End Sub
 
 #End Region

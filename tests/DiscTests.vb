@@ -209,7 +209,8 @@ Public Class DiscTests
             Assert.Contains("ID_DVD_TITLES=2", Played)
             Assert.Contains("ID_VIDEO_WIDTH=720", Played)
             Assert.Contains("ID_AUDIO_CODEC=ffac3", Played)
-            Assert.Contains("ID_LENGTH=3", Played)
+            ' Not activated: a third of each row.
+            Assert.Contains("ID_LENGTH=1.", Played)
         Next
     End Sub
 
@@ -351,8 +352,8 @@ Public Class DiscTests
         Assert.Contains("ID_VIDEO_CODEC=ffh264", Played)
         Assert.Contains("ID_VIDEO_WIDTH=1920", Played)
         Assert.Contains("ID_AUDIO_CODEC=ffac3", Played)
-        ' Both titles, one after the other.
-        Assert.InRange(Val(Run("ffprobe", "-v error -show_entries format=duration -of csv=p=0 """ & Stream & """")), 5.9, 6.5)
+        ' Both titles, one after the other, each the trial's third of its 3 s.
+        Assert.InRange(Val(Run("ffprobe", "-v error -show_entries format=duration -of csv=p=0 """ & Stream & """")), 1.9, 2.5)
     End Sub
 
     <Fact>

@@ -306,10 +306,10 @@ Public Class EditorTests
         Dim Out As String = Path.Combine(Folder, "out")
         If Directory.Exists(Out) Then Directory.Delete(Out, True)
         Directory.CreateDirectory(Out)
-        ' Trimmed to 1-3 s, cropped to the left half, turned 90 degrees, grey, mono, a fifth quieter,
-        ' bass up and treble down, with the tone as its sound.
+        ' Trimmed to 1-7 s (the trial converts a third, 1-3 s), cropped to the left half, turned 90
+        ' degrees, grey, mono, a fifth quieter, bass up and treble down, with the tone as its sound.
         StoreEdits(New Dictionary(Of MediaTools.MediaInfoType, String) From {{MediaTools.MediaInfoType.EDIT_TRIM_START, "1"},
-            {MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "2"}, {MediaTools.MediaInfoType.EDIT_CROP_WIDTH, "320"}, {MediaTools.MediaInfoType.EDIT_CROP_HEIGHT, "480"},
+            {MediaTools.MediaInfoType.EDIT_TRIM_DURATION, "6"}, {MediaTools.MediaInfoType.EDIT_CROP_WIDTH, "320"}, {MediaTools.MediaInfoType.EDIT_CROP_HEIGHT, "480"},
             {MediaTools.MediaInfoType.EDIT_CROP_LEFT, "0"}, {MediaTools.MediaInfoType.EDIT_CROP_TOP, "0"}, {MediaTools.MediaInfoType.EDIT_ROTATION, "90"},
             {MediaTools.MediaInfoType.EDIT_ASPECT_RATIO, "Auto"}, {MediaTools.MediaInfoType.EDIT_VIDEO_FILTER, "GrayScale"}, {MediaTools.MediaInfoType.EDIT_AUDIO_CHANNELS, "Mono"},
             {MediaTools.MediaInfoType.EDIT_AUDIO_VOLUME, "-20"}, {MediaTools.MediaInfoType.EDIT_AUDIO_EQ_VALUE, "6:0:0:0:0:0:0:0:0:-3"}, {MediaTools.MediaInfoType.EDIT_AUDIO_ADD, Tone}})
@@ -344,6 +344,19 @@ Public Class EditorTests
         Assert.Contains("width=640" & vbLf & "height=426", Shown)
         Assert.Contains("channels=1", Shown)
         Assert.InRange(Val(Split(Shown, "duration=")(1)), 1.9, 2.1)
+    End Sub
+
+    ''' <summary>
+    ''' A subtitle burned into a trimmed row keeps the source's times, and the aspect and the
+    ''' subtitles apply to the turned picture.
+    ''' </summary>
+    <Fact>
+    Public Sub BurnedSubtitles_FollowTheTrimAndTheTurnedPicture()
+        Dim C As New ConverterControl With {.Input_FileName = "/in/one.mp4", .ConvertPassCurrent = 1, .ConvertPassTotal = 1, .Output_FileName = "/out/one.mp4", .Output_Format = "MP4",
+            .Output_FormatType = "Video", .Output_VideoCodec = "libx264", .Edit_Trim_Start = 1, .Edit_Rotation = ConverterControl.RotationDegree.Rotate90,
+            .Edit_Aspect_Ratio = ConverterControl.AspectRatioType.Aspect_169, .Edit_Subtitle_Add = "/in/one.srt"}
+        Dim Arguments As String = CStr(GetType(ConverterControl).GetMethod("Get_FFMpegParameter", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(C, Nothing))
+        Assert.Contains("transpose=1,setdar=16/9,setpts=PTS+1/TB,subtitles=""/in/one.srt"",setpts=PTS-STARTPTS", Arguments)
     End Sub
 
 End Class

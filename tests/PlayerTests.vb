@@ -169,6 +169,38 @@ Public Class PlayerTests
         Assert.True(WaitFor(Function() Form.Bounds = Normal, 5), "Escape did not give the window its place back.")
     End Sub
 
+    ''' <summary>
+    ''' A row with an added audio file (the editor's external audio): the audio menu lists it before
+    ''' the row's own track and mplayer plays it; values the row doesn't have ("N/A") reach mplayer
+    ''' as nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub AddedAudio_IsListedWithTheRowsTrack_AndMissingValuesSendNothing()
+        Dim Music As String = MakeClip("music.mp4", 20)
+        AddRows(MakeClip("dubbed.mp4", 20))
+        SetEdit(0, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, Music)
+        Dim Form As FrmPlayer = OpenFromThumbnail(0)
+        Dim Player As PlayerControl = PlayerOf(Form)
+
+        Dim Languages As ToolStripItem() = OnUi(Function() Form.MenuPlayerLanguage.DropDownItems.Cast(Of ToolStripItem).ToArray)
+        Assert.Equal(2, Languages.Length)
+        Assert.Equal(Music, Languages(0).Text)
+        ' Either choice plays: the added file through -audiofile, the row's own track without it.
+        Click(Languages(0))
+        Assert.Contains(" -audiofile """ & Music & """", OnUi(Function() Player.GetParameters()))
+        Click(Languages(1))
+        Assert.DoesNotContain("-audiofile", OnUi(Function() Player.GetParameters()))
+        Assert.Equal("", OnUi(Function() Player.AudioEqualizer))
+        ' A subtitle chosen in the editor's preview, with no font stored on the row.
+        OnUi(Function()
+                 Player.SubtitleFile = Music
+                 Player.SelectSubtitle = "<External Subtitle>"
+                 Player.Refresh()
+                 Return 0
+             End Function)
+        Assert.DoesNotContain("N/A", OnUi(Function() Player.GetParameters()))
+    End Sub
+
     ' ---- helpers ----
 
     Private Function MakeClip(Name As String, Seconds As Integer) As String
