@@ -529,15 +529,14 @@ Partial Public Class FileListControl
             End Try
 
             ' This runs even after the Catch has handled a failure. When Count() is above 1, the
-            ' rename box is offered instead of raising FileRow_Changed.
+            ' rename box is hidden before FileRow_Changed is raised.
             If Count() > 1 Then
                 ShowRenameBox(-1, False)
-            Else
-                ' The event is raised with Nothing as its arguments, so handlers must not read
-                ' them.
-                Dim e As MouseEventArgs = Nothing
-                RaiseEvent FileRow_Changed(Me, e)
             End If
+            ' The event is raised with Nothing as its arguments, so handlers must not read
+            ' them.
+            Dim e As MouseEventArgs = Nothing
+            RaiseEvent FileRow_Changed(Me, e)
         End If
     End Sub
 #End Region

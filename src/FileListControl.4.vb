@@ -73,7 +73,8 @@ Partial Public Class FileListControl
                 'to avoid retain checkbox of last selected rows, for setcheck true the row must selected first, not vice versa!
             Else
                 'SelectAll
-                For RowIndex As Integer = 0 To FilePanelRow.Count
+                Call SelectRow(-1, False)
+                For RowIndex As Integer = 0 To FilePanelRow.Count - 1
                     SelectRow(RowIndex, True)
                 Next
             End If

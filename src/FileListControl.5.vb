@@ -320,7 +320,11 @@ Partial Public Class FileListControl
 
         If CanvasIsLock Then Exit Sub
 
-        Me.Remove(CInt(CallByName(sender, Module1.be(Of String)(2457818055UI), CallType.Get)))
+        Try
+            Me.Remove(CInt(CallByName(sender, Module1.be(Of String)(2457818055UI), CallType.Get)))
+        Catch ex As Exception
+            MainModule.LogsForm_Add(ex.Message & " >> FilePanelRemove_Click", LogsSection.ErrorMsg)
+        End Try
 
     End Sub
 

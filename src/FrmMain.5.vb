@@ -60,7 +60,7 @@ Partial Public Class FrmMain
                     ' Resets every queued title to the file name read from media info, for indices
                     ' 0 to Count - 1. Does nothing on an empty queue.
                     For TitleNumber As Integer = 0 To FileList.Count - 1
-                        FileList.SetTitle(TitleNumber, CStr(MediaTools.GetMediaInfo(FileList.GetFileData(TitleNumber), MediaTools.MediaInfoType.FILENAME_ID, "")))
+                        FileList.SetTitle(TitleNumber, Path.GetFileName(CStr(MediaTools.GetMediaInfo(FileList.GetFileData(TitleNumber), MediaTools.MediaInfoType.FILENAME_ID, ""))))
                     Next
             End Select
         Catch ex As Exception

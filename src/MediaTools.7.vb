@@ -40,8 +40,8 @@ Partial Module MediaTools
         End If
         For Each FilePath As String In FilePathList
             Dim InputFormat As String
-            If File.GetAttributes(FilePath) <> FileAttributes.Directory Then
-                Try
+            Try
+                If File.GetAttributes(FilePath) <> FileAttributes.Directory Then
                     InputFormat = ""
                     ' The extension is lowercased, so the dictionary keys must be lowercase.
                     ' The removal ignores case.
@@ -212,16 +212,16 @@ Partial Module MediaTools
                             MainModule.FileList.Add(Path.GetFileName(FilePath), MediaFileInfo, "N/A", DarkRedTm, DarkRedTm, DarkRedTm,
                                 GetThumbnail(CType(InputType, M_MediaType), GifScreenShot, 250, 250, ImageSizeStyle.AutoResize), MediaData)
                     End Select
-                Catch Ex As System.Security.SecurityException
-                    WaitForm_Hide()
-                    MessageBox.Show(My.Resources.GlobalString.AddFile_SecurityErrorPleaseContactYourAdministratorForDetails + vbCrLf + "Message:" + Ex.Message + vbCrLf + "Stack trace:" + vbCrLf + Ex.StackTrace, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Catch ex As Exception
-                    WaitForm_Hide()
-                    ' The shown name is taken from the last separator, so it keeps that
-                    ' leading separator.
-                    MessageBox.Show(My.Resources.GlobalString.AddFile_CannotReadTheFile + FilePath.Substring(FilePath.LastIndexOf(Path.DirectorySeparatorChar)) + " " + "Because of: " + ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                End Try
-            End If
+                End If
+            Catch Ex As System.Security.SecurityException
+                WaitForm_Hide()
+                MessageBox.Show(My.Resources.GlobalString.AddFile_SecurityErrorPleaseContactYourAdministratorForDetails + vbCrLf + "Message:" + Ex.Message + vbCrLf + "Stack trace:" + vbCrLf + Ex.StackTrace, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Catch ex As Exception
+                WaitForm_Hide()
+                ' The shown name is what follows the last separator (the whole path when it
+                ' holds none, as a name given on the command line may).
+                MessageBox.Show(My.Resources.GlobalString.AddFile_CannotReadTheFile + FilePath.Substring(FilePath.LastIndexOf(Path.DirectorySeparatorChar) + 1) + " " + "Because of: " + ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
         Next
         ' Reached after the loop ends normally, by cancel or by an unsupported file. It is not
         ' reached after the Exit Sub paths.

@@ -38,7 +38,7 @@ Friend Module ListSteps
         OnUi(Function()
                  Main.Button_FileListRemoveAll.PerformClick()
                  For Each File As String In Files
-                     Dim Record As String = "Title: " & Path.GetFileName(File) & vbCrLf & "Media Path: " & File & vbCrLf & "Opening '" & File & vbCrLf &
+                     Dim Record As String = "Title: " & File & vbCrLf & "Media Path: " & File & vbCrLf & "Opening '" & File & vbCrLf &
                          "Duration:3" & vbCrLf & "Width: 320" & vbCrLf & "Height: 240" & vbCrLf & "Video: h264" & vbCrLf & "Audio: aac"
                      MainModule.FileList.Add(Path.GetFileName(File), "00:00:03|320x240", "English_Add...", "1_add_", "Default_None", "1_none", New Bitmap(32, 24), Record)
                  Next
@@ -176,6 +176,7 @@ Public Class ListTests
     Public Sub ManageTheList_SelectMoveAndRemoveTheSelectedRow()
         NewList("Alpha.mp4", "Beta.mp4", "Gamma.mp4")
         Try
+            Assert.StartsWith("3", OnUi(Function() Main.Label_FileListTotal.Text))
             OnUi(Function()
                      Raise(RowPart("FilePanelCenterSide", 1), "OnClick", LeftClick())
                      Return 0
@@ -314,6 +315,11 @@ Public Class ListTests
                      Return 0
                  End Function)
             Assert.Equal({0, 2}, SelectedRows())
+            OnUi(Function()
+                     Main.SelectAllMenuItem.PerformClick()
+                     Return 0
+                 End Function)
+            Assert.Equal({0, 1, 2, 3}, SelectedRows())
             Key(Keys.Escape)
             Assert.Empty(SelectedRows())
             OnUi(Function()
@@ -452,6 +458,25 @@ Public Class ListTests
                      Return 0
                  End Function)
             Assert.Equal({"keep.mp4", "last.mp4"}, Titles())
+        Finally
+            NewList()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The row's remove (X) button takes its row through a hidden member name, so under the string
+    ''' stand-in its click fails: the failure is logged, not thrown at the window, where it left the
+    ''' mouse captured.
+    ''' </summary>
+    <Fact>
+    Public Sub RowRemoveButton_AFailedClickIsLogged()
+        NewList("a.mp4", "b.mp4")
+        Try
+            Dim Log As String = OnUi(Function()
+                                         Raise(RowPart("FilePanelRemove", 0), "OnClick", LeftClick())
+                                         Return Global.VideoConverterPro.My.Forms.frmLogs.TextBox_ErrorMsg.Text
+                                     End Function)
+            Assert.Contains("FilePanelRemove_Click", Log)
         Finally
             NewList()
         End Try

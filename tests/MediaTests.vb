@@ -301,15 +301,18 @@ Public Class MediaTests
 
     <Fact>
     Public Sub CommandLine_FilesNamedAtStartBecomeRows()
-        Dim Named As String = Clip("named.mp4")
+        Dim Named As String = Clip("named.mp4"), Music As String = Song()
         ClearList()
-        ' What FrmMain_Load does with the program's arguments.
+        ' What FrmMain_Load does with the program's arguments; a name of no file among them is
+        ' refused with a message, and the files after it are still added.
         Act(Sub()
-                 MainModule.CommandList.Add(Named)
+                 MainModule.CommandList.AddRange({Named, "nothere.mp4", Music})
                  Main.Timer_CommandLine.Enabled = True
         End Sub)
-        Dim Added = RowsWhenAdded(1)
-        Assert.Equal("named.mp4", Added(0).Title)
+        Assert.Contains("nothere.mp4", CloseMessage())
+        Dim Added = RowsWhenAdded(2)
+        Assert.Equal({"named.mp4", "song.mp3"}, Added.Select(Function(r) r.Title).ToArray)
+        Assert.True(OnUi(Function() Main.Enabled))
         Assert.Empty(MainModule.CommandList)
     End Sub
 
