@@ -66,12 +66,18 @@ Partial Public Class ConverterControl
     Private Const InfoTag_Raw As String = ""
     Private Const InfoTag_RawEnd As String = vbCrLf
     Private Const InfoTag_NoAudioTrack As String = ""
-    Private Const InfoTag_AudioStart As String = ""
-    Private Const InfoTag_AudioSep As String = vbCrLf
+    ''' <summary>
+    ''' The choices a video row's pickers offer after its own tracks, as MPlayer's ID and language
+    ''' lines: no audio ("none", before which FileListControl.AddAudioTrack puts an added track), no
+    ''' subtitle ("-1", MPlayer's sub_select for none) and add a file ("0x1", left out of the
+    ''' player's menus).
+    ''' </summary>
+    Private Const InfoTag_AudioStart As String = "ID_AUDIO_ID=none" & vbCrLf & "ID_AID_none_LANG="
+    Private Const InfoTag_AudioSep As String = vbCrLf & InfoTag_AddAudioStart
     Private Const InfoTag_AudioEnd As String = vbCrLf
-    Private Const InfoTag_AddAudioStart As String = ""
-    Private Const InfoTag_SubtitleStart As String = ""
-    Private Const InfoTag_SubtitleSep As String = vbCrLf
+    Private Const InfoTag_AddAudioStart As String = "ID_AUDIO_ID=0x1" & vbCrLf & "ID_AID_0x1_LANG="
+    Private Const InfoTag_SubtitleStart As String = "ID_SUBTITLE_ID=-1" & vbCrLf & "ID_SID_-1_LANG="
+    Private Const InfoTag_SubtitleSep As String = vbCrLf & "ID_SUBTITLE_ID=0x1" & vbCrLf & "ID_SID_0x1_LANG="
     Private Const InfoTag_ItemEnd As String = vbCrLf
     Private Const GifInfo_Start As String = "Width/Height: "
     Private Const GifInfo_Frames As String = vbCrLf & "Frames: "

@@ -324,13 +324,12 @@ Partial Public Class FileListControl
                 If AudioListID <> GStrSeparatorItemID Then
                     FilePanelAudio(i).Items.Clear()
                     Dim AudioListArray() As String = Split(AudioListID, GStrSeparatorItemID, -1, CompareMethod.Text)
+                    ' A blank title is kept with its own ID: the record's choices (no audio, add)
+                    ' read blank while their texts are hidden strings.
                     For Each AudioTitle As String In AudioListTitleArray
-                        If Trim(AudioTitle) <> "" Then
-                            FilePanelAudio(i).Items.Add(New MyList(AudioTitle, AudioListArray(FilePanelAudio(i).Items.Count).ToString()))
-                        End If
+                        FilePanelAudio(i).Items.Add(New MyList(AudioTitle, AudioListArray(FilePanelAudio(i).Items.Count).ToString()))
                     Next
-                    ' The first audio item is always selected. This needs at least one non-blank
-                    ' audio title, or the empty list throws here.
+                    ' The first audio item is always selected.
                     FilePanelAudio(i).SelectedIndex = 0
                 End If
 

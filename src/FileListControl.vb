@@ -13,10 +13,11 @@ Partial Public Class FileListControl
     Private Const GStrSeparatorItem As String = DarkRedTm
     Private Const GStrSeparatorItemID As String = DarkRedTm
     ''' <summary>
-    ''' ItemData of the entries added to a row's audio and subtitle lists from a file.
+    ''' ItemData of the entries added to a row's audio and subtitle lists from a file, and of the
+    ''' no-subtitle entry (the row's record), before which an added subtitle goes.
     ''' </summary>
     Private Const Audio As String = "-10"
-    Private Const Subtitles As String = "-30"
+    Private Const Subtitles As String = "-1"
 
     Private NotInheritable Class Language
         Public Const DuplicateTitleVideoFilesCurrentlyAddedToList As String = " (duplicate title)"

@@ -153,10 +153,10 @@ Partial Public Class FrmMain
             Dim audioTrackSetting As String
 
             ' sender is typed Object, so Items, SelectedIndex and Tag (the row index) are bound at
-            ' run time; any control raising this handler must expose all three. Choosing the entry
-            ' that reads as Checkbox_Unchecked opens no dialog but still refreshes the edited tag
-            ' below.
-            If sender.Items(sender.SelectedIndex).ToString <> Checkbox_Unchecked Then
+            ' run time; any control raising this handler must expose all three. Only the add entry
+            ' (ItemData "0x1", from the row's record) opens the dialog; any other choice, a track
+            ' or no audio, stays selected and still refreshes the edited tag below.
+            If sender.Items(sender.SelectedIndex).ItemData = "0x1" Then
 
                 'Open audio file
                 openFileAudio = New OpenFileDialog()
@@ -197,7 +197,7 @@ Partial Public Class FrmMain
 
                 ' Moving back to index 0 lets the same entry be picked again later. When index 0
                 ' differs from the current one, this assignment raises this handler again, and
-                ' that nested call opens no dialog only if item 0 reads as Checkbox_Unchecked.
+                ' that nested call opens no dialog, as item 0 is never the add entry.
                 sender.SelectedIndex = 0
                 MainModule.AllowToAddFile = True
             End If

@@ -3,7 +3,8 @@ Partial Public Class FrmMain
 
     Private Sub FileList_Row_Subtitles_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            If sender.Items(sender.SelectedIndex).ToString = "Add..." Then
+            ' The add entry is told by its ItemData ("0x1", from the row's record).
+            If sender.Items(sender.SelectedIndex).ItemData = "0x1" Then
                 Dim FileData As String
 
                 With New OpenFileDialog
@@ -34,14 +35,14 @@ Partial Public Class FrmMain
                     End If
                 End With
 
-                ' Setting the selection back to 0 lets "Add..." be picked again and raise this
+                ' Setting the selection back to 0 lets the add entry be picked again and raise this
                 ' event again, since the event only fires when the index changes.
                 sender.SelectedIndex = 0
                 AllowToAddFile = True
             End If
 
-            ' This runs on every subtitle selection, not only "Add...", so the edited mark follows
-            ' any change.
+            ' This runs on every subtitle selection, not only the add entry, so the edited mark
+            ' follows any change.
             FileList.EditedTag(CInt(sender.Tag), MediaTools.IsFileEdited(CInt(sender.Tag)))
 
         Catch ex As Exception

@@ -45,18 +45,16 @@ Partial Module MediaTools
 
             For Each DarkRedTmAudioID As String In DarkRedTmAudioIDList
 
-                ' The separator is added only once the list is non-empty, so unnamed IDs before
-                ' the first named one are dropped, while later ones leave an empty slot.
                 If AudioNameList <> "" Then AudioNameList += DarkRedTm
 
                 ' GetMediaInfo answers "N/A" for an ID without a language.
                 If GetMediaInfo(FileInfoStr, MediaTools.MediaInfoType.AUDIO_ID_LANG, DarkRedTmAudioID) <> "N/A" Then
                     AudioNameList += GetMediaInfo(FileInfoStr, MediaTools.MediaInfoType.AUDIO_ID_LANG, DarkRedTmAudioID)
                 End If
+                ' A first ID without a name is ByDefault, so each later ID keeps its slot (a
+                ' nameless one an empty slot).
+                If AudioNameList = "" Then AudioNameList = ByDefault
             Next
-            ' Audio falls back to ByDefault when no name resolves, while subtitles return an empty
-            ' string.
-            If AudioNameList = "" Then AudioNameList = ByDefault
             Return AudioNameList
         Catch ex As Exception
             LogsForm_Add(MediaTools.GetErrorString(ex) + GetLanguageTextByName("GetAudioIDListR1"), MainModule.LogsSection.ErrorMsg)

@@ -531,39 +531,46 @@ Public Class ListTests
     End Sub
 
     ''' <summary>
-    ''' A row's combos: "Add..." in the subtitle list and a track in the audio list open a file
-    ''' dialog; the chosen file is stored in that row's data (MediaTools.SetMediaInfo) and listed in
-    ''' its combo.
+    ''' A video row's combos (a row MediaTools.AddFile makes) offer its tracks, then no audio or no
+    ''' subtitle and the add entry, told apart by ItemData (their texts are hidden strings). Another
+    ''' track stays chosen; the add entry opens a file dialog, and the chosen file is stored in the
+    ''' row's data (MediaTools.SetMediaInfo), listed in its combo and marks the row edited.
     ''' </summary>
     <Fact>
     Public Sub RowCombos_AddAnExternalSubtitleAndAudioTrackToTheRow()
-        NewList("first.mp4", "second.mp4")
-        Dim Folder As String = Path.GetDirectoryName(MediaFile("second.mp4"))
+        Dim First As String = MediaFile("first.mp4"), Folder As String = Path.GetDirectoryName(First)
+        Dim Clip As String = Path.Combine(Folder, "two-audio.mkv")
+        Process.Start(New ProcessStartInfo("ffmpeg", "-y -loglevel error -f lavfi -i testsrc=duration=3:size=320x240:rate=25 -f lavfi -i sine=duration=3 -f lavfi -i sine=f=880:duration=3 -map 0 -map 1 -map 2 """ & Clip & """") With {.UseShellExecute = False}).WaitForExit()
         Dim Subtitle As String = Path.Combine(Folder, "words.srt")
         Dim Music As String = MediaFile("music.mp4")
         IO.File.WriteAllText(Subtitle, "1" & vbCrLf & "00:00:00,000 --> 00:00:01,000" & vbCrLf & "hello" & vbCrLf)
+        NewList()
+        Dim Combo = Function(Part As String) CType(RowPart(Part, 1), ComboBox)
+        Dim Data = Function(Part As String) OnUi(Function() Combo(Part).Items.Cast(Of FileListControl.MyList).Select(Function(I) I.ItemData).ToArray())
         Try
-            ' The combos sit on the row, above its bottom edge, where a user can reach them.
-            Assert.True(OnUi(Function() {"FilePanelSubtitle", "FilePanelAudio"}.All(Function(Part) RowPart(Part, 1).Visible AndAlso RowPart(Part, 1).Bottom <= RowPart(Part, 1).Parent.ClientSize.Height)))
-            Start(Sub() CType(RowPart("FilePanelSubtitle", 1), ComboBox).SelectedIndex = 1)
-            AnswerFileDialog(Subtitle)
-            WaitUntil(Function() OnUi(Function() MainModule.FileList.GetFileData(1).Contains(Subtitle)), "The subtitle file was not stored on the row.")
-            Assert.Contains("words.srt", OnUi(Function() CType(RowPart("FilePanelSubtitle", 1), ComboBox).Items.Cast(Of Object).Select(Function(I) I.ToString()).ToArray()))
-
             OnUi(Function()
-                     CType(RowPart("FilePanelAudio", 1), ComboBox).SelectedIndex = 1
+                     MediaTools.AddFile({First, Clip})
                      Return 0
                  End Function)
-            Start(Sub() CType(RowPart("FilePanelAudio", 1), ComboBox).SelectedIndex = 0)
+            ' The combos sit on the row, above its bottom edge, where a user can reach them.
+            Assert.True(OnUi(Function() {"FilePanelSubtitle", "FilePanelAudio"}.All(Function(Part) RowPart(Part, 1).Visible AndAlso RowPart(Part, 1).Bottom <= RowPart(Part, 1).Parent.ClientSize.Height)))
+            Assert.Equal({"0", "1", "none", "0x1"}, Data("FilePanelAudio"))
+            Assert.Equal({"-1", "0x1"}, Data("FilePanelSubtitle"))
+            Start(Sub() Combo("FilePanelAudio").SelectedIndex = 1)
+            Thread.Sleep(1000)
+            Assert.True(NoFileDialog() And OnUi(Function() Combo("FilePanelAudio").SelectedIndex = 1), "Choosing the second track asked for a file.")
+
+            Start(Sub() Combo("FilePanelSubtitle").SelectedIndex = 1)
+            AnswerFileDialog(Subtitle)
+            WaitUntil(Function() OnUi(Function() MainModule.FileList.GetFileData(1).Contains(Subtitle)), "The subtitle file was not stored on the row.")
+            Start(Sub() Combo("FilePanelAudio").SelectedIndex = 3)
             AnswerFileDialog(Music)
             WaitUntil(Function() OnUi(Function() MainModule.FileList.GetFileData(1).Contains(Music)), "The audio file was not stored on the row.")
-            ' Selecting the added entry raises the combo's handler again, which asks again.
-            WaitUntil(Function()
-                          If Not NoFileDialog() Then AnswerFileDialog(Nothing)
-                          Thread.Sleep(300)
-                          Return NoFileDialog()
-                      End Function, "A file dialog stayed open.")
-            Assert.Contains("music.mp4", OnUi(Function() CType(RowPart("FilePanelAudio", 1), ComboBox).Items.Cast(Of Object).Select(Function(I) I.ToString()).ToArray()))
+            Thread.Sleep(1000)
+            Assert.True(NoFileDialog(), "A file dialog stayed open.")
+            Assert.Contains("words.srt", OnUi(Function() Combo("FilePanelSubtitle").Items.Cast(Of Object).Select(Function(I) I.ToString()).ToArray()))
+            Assert.Contains("music.mp4", OnUi(Function() Combo("FilePanelAudio").Items.Cast(Of Object).Select(Function(I) I.ToString()).ToArray()))
+            Assert.True(OnUi(Function() RowPart("FilePanelEditedTag", 1).Visible))
             Assert.DoesNotContain(Music, OnUi(Function() MainModule.FileList.GetFileData(0)))
         Finally
             NewList()

@@ -233,9 +233,10 @@ Public Class MediaTests
             Assert.StartsWith("00:00:04.00|320x240|", R.Info)
             Assert.True(HasPicture(R.Thumbnail), R.Title & " has no thumbnail")
         Next
-        Assert.Equal({"eng", "fre"}, Added(1).Audio)
-        Assert.Equal({"ger"}, Added(1).Subtitles)
-        Assert.Null(Added(0).Subtitles)
+        ' After the tracks, the record's choices (no audio / no subtitle, add), whose texts are hidden.
+        Assert.Equal({"eng", "fre", "", ""}, Added(1).Audio)
+        Assert.Equal({"ger", "N/A", "N/A"}, Added(1).Subtitles)
+        Assert.Equal({"N/A", "N/A"}, Added(0).Subtitles)
     End Sub
 
     <Fact>
@@ -375,9 +376,10 @@ Public Class MediaTests
         Threading.Thread.CurrentThread.CurrentCulture = Culture
         Assert.Equal(0, Val(Read(MediaTools.MediaInfoType.START_TIME)))
         Assert.Equal({"320", "240", "25"}, {Read(MediaTools.MediaInfoType.VIDEO_WIDTH), Read(MediaTools.MediaInfoType.VIDEO_HEIGHT), Read(MediaTools.MediaInfoType.VIDEO_FPS)})
-        Assert.Equal("0_1", Read(MediaTools.MediaInfoType.AUDIO_ID))
-        Assert.Equal("eng_fre", MediaTools.GetAudioNameList(Read(MediaTools.MediaInfoType.AUDIO_ID), Video))
-        Assert.Equal("0", Read(MediaTools.MediaInfoType.SUBTITLE_ID))
+        ' The tracks, then the choices: no audio, no subtitle (MPlayer's -1) and add a file.
+        Assert.Equal("0_1_none_0x1", Read(MediaTools.MediaInfoType.AUDIO_ID))
+        Assert.Equal("eng_fre__", MediaTools.GetAudioNameList(Read(MediaTools.MediaInfoType.AUDIO_ID), Video))
+        Assert.Equal("0_-1_0x1", Read(MediaTools.MediaInfoType.SUBTITLE_ID))
         Assert.Equal("ger", MediaTools.GetMediaInfo(Video, MediaTools.MediaInfoType.SUBTITLE_ID_LANG, "0"))
         Assert.Equal({Tracks, Tracks, Tracks}, {Read(MediaTools.MediaInfoType.SOURCE_MEDIA_PATH), Read(MediaTools.MediaInfoType.ORIGINAL_MEDIA_PATH), Read(MediaTools.MediaInfoType.FILENAME_ID)})
         Assert.Equal({"1", "1"}, {Read(MediaTools.MediaInfoType.AUDIO_NCH), Read(MediaTools.MediaInfoType.SEEKABLE)})

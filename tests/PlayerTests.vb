@@ -91,8 +91,9 @@ Public Class PlayerTests
         Click(Languages(1))
         Assert.Equal(CStr(Languages(1).Tag), Ask(Player, "switch_audio"))
         Dim Subtitles As ToolStripItem() = OnUi(Function() Form.MenuPlayerSubtitle.DropDownItems.Cast(Of ToolStripItem).ToArray)
+        ' The last item, after the clip's one subtitle, turns subtitles off.
         Click(Subtitles.Last)
-        Assert.Equal(CStr(Subtitles.Last.Tag), Ask(Player, "sub"))
+        Assert.Equal("-1", Ask(Player, "sub"))
     End Sub
 
     <Fact>
