@@ -28,8 +28,7 @@ Friend Module ListSteps
     ''' <summary>
     ''' Closes any dialog left open, empties the list through the list's remove-all button, then
     ''' adds one row per file.
-    ''' MediaTools.AddFile does not yet make rows on this branch, so each row is added through
-    ''' FileList.Add with a minimal record (title, original and source path, length, frame size,
+    ''' Each row is added through FileList.Add with a minimal record (title, original and source path, length, frame size,
     ''' codecs), a subtitle list with an "Add..." entry and an audio list ending in "None".
     ''' </summary>
     Public Sub NewList(ParamArray Names As String())
