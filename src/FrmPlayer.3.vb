@@ -81,8 +81,9 @@ Partial Public Class FrmPlayer
             Player.SelectAudio = CType(CType(e.ClickedItem, ToolStripMenuItem).Tag, String)
             ' The added audio file (the empty ID) plays through -audiofile, a track of the row's own
             ' without it, so choosing either starts the player again.
-            If MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, "") <> "N/A" Then
-                Player.AudioTrack = If(Player.SelectAudio = "", MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, ""), "")
+            Dim EditAudio As String = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, "")
+            If EditAudio <> "N/A" Then
+                Player.AudioTrack = If(Player.SelectAudio = "", EditAudio, "")
                 Player.Refresh()
             End If
             ' A refresh happens only when audio is switched to or from "No" or "-1". A change
