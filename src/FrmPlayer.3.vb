@@ -49,8 +49,10 @@ Partial Public Class FrmPlayer
             Next
             CType(e.ClickedItem, ToolStripMenuItem).Checked = True
             Player.SelectSubtitle = CType(CType(e.ClickedItem, ToolStripMenuItem).Tag, String)
-            ' Only the "No" and "Internal" choices force a refresh.
-            If Player.SelectSubtitle = "No" Or Player.SelectSubtitle = "Internal" Then
+            ' The "No" and "Internal" choices force a refresh, and so does any choice on a row with an
+            ' added subtitle file: mplayer is started again with -sub for the file, without it for
+            ' a stream (whose IDs hold only without -sub) or none.
+            If Player.SelectSubtitle = "No" Or Player.SelectSubtitle = "Internal" Or MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" Then
                 Player.Refresh()
             End If
         Catch ex As Exception
@@ -129,13 +131,14 @@ Partial Public Class FrmPlayer
             MediaAudioTEXT = MediaTools.GetAudioNameList(MediaAudioID, MediaData)
             ' The added track's name is put where the "A_" marker stands, or at the front (with an
             ' empty ID before the others) if there is none. This keeps the names aligned with the
-            ' IDs after the split.
+            ' IDs after the split. A "_" of its own stands as vbNullChar until its item is made, so
+            ' the split leaves the name whole.
             If EditAudio <> "N/A" Then
                 If InStr(MediaAudioTEXT, "A_", CompareMethod.Text) = 0 Then
-                    MediaAudioTEXT = CStr(EditAudio) & "_" & MediaAudioTEXT
+                    MediaAudioTEXT = Replace(EditAudio, "_", vbNullChar) & "_" & MediaAudioTEXT
                     MediaAudioID = "_" & MediaAudioID
                 Else
-                    MediaAudioTEXT = Replace(MediaAudioTEXT, "A_", "_" & CStr(EditAudio) & "_", 1, -1, CompareMethod.Text)
+                    MediaAudioTEXT = Replace(MediaAudioTEXT, "A_", "_" & Replace(EditAudio, "_", vbNullChar) & "_", 1, -1, CompareMethod.Text)
                 End If
             End If
 
@@ -156,7 +159,7 @@ Partial Public Class FrmPlayer
                 ' outnumber the IDs, the lookup throws, and the catch below shows and logs the
                 ' error.
                 If AudioTEXT <> "" And FileAudioID(LanguageMenu.DropDownItems.Count) <> "0x1" Then
-                    LanguageMenu.DropDownItems.Add(AudioTEXT)
+                    LanguageMenu.DropDownItems.Add(Replace(AudioTEXT, vbNullChar, "_"))
                     LanguageMenu.DropDownItems(LanguageMenu.DropDownItems.Count - 1).Tag = FileAudioID(LanguageMenu.DropDownItems.Count - 1)
                     ' With no saved audio ID, the first item is checked and Player.SelectAudio is
                     ' left unchanged.
@@ -185,16 +188,17 @@ Partial Public Class FrmPlayer
             MediaSubtitleID = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.SUBTITLE_ID, "")
             EditSubtitle = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_SUBTITLE_ADD, "")
             ' This follows the same slot rule as the audio menu, using the "S_" marker for an
-            ' added subtitle.
+            ' added subtitle. At the front, the added file's ID is the player's own value for it.
             If EditSubtitle <> "N/A" Then
                 MediaSubtitleID = Replace(MediaSubtitleID, "S_", "_", 1, -1, CompareMethod.Text)
             End If
             MediaSubtitleTEXT = MediaTools.GetSubtitleNameList(MediaSubtitleID, MediaData, True)
             If EditSubtitle <> "N/A" Then
                 If InStr(MediaSubtitleTEXT, "S_", CompareMethod.Text) = 0 Then
-                    MediaSubtitleTEXT = CStr(EditSubtitle) & "_" & MediaSubtitleTEXT
+                    MediaSubtitleTEXT = Replace(EditSubtitle, "_", vbNullChar) & "_" & MediaSubtitleTEXT
+                    MediaSubtitleID = "<External Subtitle>_" & MediaSubtitleID
                 Else
-                    MediaSubtitleTEXT = Replace(MediaSubtitleTEXT, "S_", "_" & CStr(EditSubtitle) & "_", 1, -1, CompareMethod.Text)
+                    MediaSubtitleTEXT = Replace(MediaSubtitleTEXT, "S_", "_" & Replace(EditSubtitle, "_", vbNullChar) & "_", 1, -1, CompareMethod.Text)
                 End If
             End If
 
@@ -208,7 +212,7 @@ Partial Public Class FrmPlayer
             SubtitleMenu.DropDownItems.Clear()
             For Each SubtitleTEXT In FileSubTitleTEXT
                 If SubtitleTEXT <> "" And FileSubTitleID(SubtitleMenu.DropDownItems.Count) <> "0x1" Then
-                    SubtitleMenu.DropDownItems.Add(SubtitleTEXT)
+                    SubtitleMenu.DropDownItems.Add(Replace(SubtitleTEXT, vbNullChar, "_"))
                     SubtitleMenu.DropDownItems(SubtitleMenu.DropDownItems.Count - 1).Tag = FileSubTitleID(SubtitleMenu.DropDownItems.Count - 1)
                     ' There is no default subtitle. If the saved ID matches no item, nothing is
                     ' checked.

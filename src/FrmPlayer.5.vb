@@ -219,16 +219,19 @@ Partial Public Class FrmPlayer
                         Player.SelectAudio = FileList.SelectedAudio(FileIndex)
 
                         '---===Update Control Set Audio Track===---
-                        Media_AudioID = FileList.SelectedAudio(FileIndex)
+                        ' An added audio file plays (-audiofile), so its entry, the empty ID, is ticked.
+                        Media_AudioID = If(Player.AudioTrack <> "", "", FileList.SelectedAudio(FileIndex))
 
                         '---===Subtitle===---
                         Player.SubtitleFile = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_SUBTITLE_ADD, "")
                         Player.SubtitleFont = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_FILE, "")
-                        Player.SubtitlePos = Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_POS, ""))
+                        ' A row without a stored position (N/A) keeps mplayer's own place, the bottom (100).
+                        Player.SubtitlePos = Val(Replace(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_POS, ""), "N/A", "100"))
                         Player.SubtitleFontSize = Val(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_SIZE, ""))
 
-                        Player.SelectSubtitle = FileList.SelectedSubtitle(FileIndex)
-                        Media_SubtitleID = FileList.SelectedSubtitle(FileIndex)
+                        ' An added subtitle file is shown (-sub) and ticked, as an added audio file plays.
+                        Media_SubtitleID = If(Player.SubtitleFile <> "", "<External Subtitle>", FileList.SelectedSubtitle(FileIndex))
+                        Player.SelectSubtitle = Media_SubtitleID
                         Button_Setting.Enabled = True
 
                         ' Every menu is enabled here, and the per-type block below turns off what

@@ -303,7 +303,8 @@ Public Class PlayerControl
             Return _SubtitleFile
         End Get
         Set(ByVal Value As String)
-            If Value = "" Then
+            ' No added file: the editor passes "", a row without one reads "N/A".
+            If Value = "" Or Value = "N/A" Then
                 _SubtitleFile = ""
                 Exit Property
             End If

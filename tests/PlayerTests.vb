@@ -171,35 +171,41 @@ Public Class PlayerTests
     End Sub
 
     ''' <summary>
-    ''' A row with an added audio file (the editor's external audio): the audio menu lists it before
-    ''' the row's own track and mplayer plays it; values the row doesn't have ("N/A") reach mplayer
-    ''' as nothing.
+    ''' Files added through a row's pickers (paths holding "_", the lists' separator) are listed
+    ''' whole before the row's own tracks, ticked and played (-audiofile, -sub); choosing a track of
+    ''' the row's own starts mplayer without them. Values the row doesn't have ("N/A") send nothing.
     ''' </summary>
     <Fact>
-    Public Sub AddedAudio_IsListedWithTheRowsTrack_AndMissingValuesSendNothing()
-        Dim Music As String = MakeClip("music.mp4", 20)
-        AddRows(MakeClip("dubbed.mp4", 20))
+    Public Sub AddedAudioAndSubtitle_AreListedTickedAndPlayed_AndMissingValuesSendNothing()
+        Dim Music As String = MakeClip("added_music.mp4", 20)
+        Dim Words As String = Path.Combine(Folder, "added_words.srt")
+        File.WriteAllText(Words, "1" & vbLf & "00:00:00,000 --> 00:00:20,000" & vbLf & "Hello" & vbLf)
+        Dim Clip As String = Path.Combine(Folder, "dubbed.mkv")
+        Process.Start(New ProcessStartInfo("ffmpeg", $"-v error -y -i ""{MakeClip("dubbed.mp4", 20)}"" -i ""{Words}"" -c copy -c:s srt ""{Clip}""") With {.UseShellExecute = False}).WaitForExit()
+        AddRows(Clip)
         SetEdit(0, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, Music)
+        SetEdit(0, MediaTools.MediaInfoType.EDIT_SUBTITLE_ADD, Words)
         Dim Form As FrmPlayer = OpenFromThumbnail(0)
         Dim Player As PlayerControl = PlayerOf(Form)
 
-        Dim Languages As ToolStripItem() = OnUi(Function() Form.MenuPlayerLanguage.DropDownItems.Cast(Of ToolStripItem).ToArray)
-        Assert.Equal(2, Languages.Length)
-        Assert.Equal(Music, Languages(0).Text)
-        ' Either choice plays: the added file through -audiofile, the row's own track without it.
-        Click(Languages(0))
-        Assert.Contains(" -audiofile """ & Music & """", OnUi(Function() Player.GetParameters()))
-        Click(Languages(1))
-        Assert.DoesNotContain("-audiofile", OnUi(Function() Player.GetParameters()))
+        Dim Languages As ToolStripMenuItem() = OnUi(Function() Form.MenuPlayerLanguage.DropDownItems.Cast(Of ToolStripMenuItem).ToArray)
+        Dim Subtitles As ToolStripMenuItem() = OnUi(Function() Form.MenuPlayerSubtitle.DropDownItems.Cast(Of ToolStripMenuItem).ToArray)
+        Assert.Equal({"", "0"}, Languages.Select(Function(Item) CStr(Item.Tag)))
+        Assert.Equal({"<External Subtitle>", "0", "-1"}, Subtitles.Select(Function(Item) CStr(Item.Tag)))
+        Assert.Equal({Music, Words}, {Languages(0).Text, Subtitles(0).Text})
+        Assert.True(Languages(0).Checked And Subtitles(0).Checked, "What plays is not ticked.")
+        Dim Args As String = OnUi(Function() Player.GetParameters())
+        Assert.Contains(" -audiofile """ & Music & """", Args)
+        Assert.Contains(" -subpos 100 -sub """ & Words & """", Args)
+        Assert.DoesNotContain("N/A", Args)
         Assert.Equal("", OnUi(Function() Player.AudioEqualizer))
-        ' A subtitle chosen in the editor's preview, with no font stored on the row.
-        OnUi(Function()
-                 Player.SubtitleFile = Music
-                 Player.SelectSubtitle = "<External Subtitle>"
-                 Player.Refresh()
-                 Return 0
-             End Function)
-        Assert.DoesNotContain("N/A", OnUi(Function() Player.GetParameters()))
+        Assert.Equal("0", Ask(Player, "sub_source"))
+        ' The row's own track and subtitle stream play without the added files.
+        Click(Languages(1))
+        Click(Subtitles(1))
+        Args = OnUi(Function() Player.GetParameters())
+        Assert.DoesNotContain("-audiofile", Args)
+        Assert.DoesNotContain("-sub ", Args)
     End Sub
 
     ' ---- helpers ----
