@@ -124,10 +124,12 @@ Partial Public Class ConverterControl
             '-SET AUDIO CHANNEL CONT
             AudioCmd = ""
 
+            ' The row's audio picker: the record's no-audio entry ("none"), an added file (-10, from
+            ' FileListControl.AddAudioTrack) or a track ID.
             Select Case _Edit_Audio_Selected
+                Case "none"
+                    AudioCmd = " -nosound"
                 Case -10
-                    AudioCmd = " -aid 0"
-                Case -30
                     AudioCmd = " -audiofile """ & _Edit_Audio_Add & """"
                 Case ""
                     ' No track chosen: MEncoder takes the title's first.
@@ -158,6 +160,7 @@ Partial Public Class ConverterControl
 
                     Select Case _Edit_Subtitle_Selected
                         Case -10
+                            ' An added file (FileListControl.AddSubtitle's entry): the FFmpeg pass shows it.
                             SubTitleCmd = " -nosub"
                         Case -30
                             SubTitleCmd = " -sub """ & _Edit_Subtitle_Add & """ -subfont-text-scale " & _Edit_Subtitle_FontSize & " -font " & _Edit_Subtitle_Font & " -subpos " & _Edit_Subtitle_Position

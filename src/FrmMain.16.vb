@@ -81,6 +81,12 @@ Partial Public Class FrmMain
                 .Edit_Subtitle_Font = Edit(MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_FILE)
                 .Edit_Subtitle_FontSize = Edit(MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_SIZE)
                 .Edit_Subtitle_Position = Edit(MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_POS)
+                ' The row's audio and subtitle pickers (MEncoder's track and subtitle for a disc title), read
+                ' unlocked (Form_ElementsStatus below locks them again): from the second row on the list is locked, and a
+                ' locked picker answers "default".
+                FileList.Lock(False)
+                .Edit_Audio_Selected = FileList.SelectedAudio(Converter_FileIndex)
+                .Edit_Subtitle_Selected = FileList.SelectedSubtitle(Converter_FileIndex)
             End With
             FileList.SetStatus(Converter_FileIndex, FileListControl.RowStatus.List_InProgress)
             FileList.SelectRow(Converter_FileIndex, False)

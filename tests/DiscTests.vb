@@ -189,6 +189,24 @@ Public Class DiscTests
         Return WaitLoaded(Of FrmFinished)(False, 120)
     End Function
 
+    ''' <summary>
+    ''' A DVD of two titles, both the same 3-second video with the sound of these ffmpeg inputs, authored by dvdauthor
+    ''' and added through the program's add route: a row per title.
+    ''' </summary>
+    Private Sub AddDvd(Sound As String)
+        Dim Source As String = Path.Combine(Work, "source"), Title As String = Path.Combine(Work, "source", "t.mpg")
+        Directory.CreateDirectory(Source)
+        Run("ffmpeg", "-v error -y -f lavfi -i testsrc=duration=3:size=320x240:rate=25 " & Sound & " -shortest -target ntsc-dvd """ & Title & """")
+        File.WriteAllText(Path.Combine(Source, "dvd.xml"), "<dvdauthor dest=""" & Source & """><vmgm><menus><video format=""ntsc""/></menus></vmgm><titleset><titles><video format=""ntsc""/>" &
+                          "<pgc><vob file=""" & Title & """/></pgc><pgc><vob file=""" & Title & """/></pgc></titles></titleset></dvdauthor>")
+        Run("dvdauthor", "-x """ & Path.Combine(Source, "dvd.xml") & """")
+        OnUi(Function()
+                 MediaTools.AddFile({Path.Combine(Source, "VIDEO_TS", "VIDEO_TS.IFO")})
+                 Return MainModule.FileList.Count()
+             End Function)
+        Assert.Equal(2, OnUi(Function() MainModule.FileList.Count()))
+    End Sub
+
 #End Region
 
     <Fact>
@@ -216,20 +234,7 @@ Public Class DiscTests
 
     <Fact>
     Public Sub Dvd_TitlesOfADvdToAFolder_AreRippedByMEncoderFirstAndCutToTheTrialsThird()
-        ' A DVD of two 3-second titles, added as a row per title.
-        Dim Source As String = Path.Combine(Work, "source")
-        Directory.CreateDirectory(Source)
-        For i As Integer = 1 To 2
-            Run("ffmpeg", "-v error -y -f lavfi -i testsrc=duration=3:size=320x240:rate=25 -f lavfi -i sine=duration=3 -shortest -target ntsc-dvd """ & Path.Combine(Source, "t" & i.ToString & ".mpg") & """")
-        Next
-        File.WriteAllText(Path.Combine(Source, "dvd.xml"), "<dvdauthor dest=""" & Source & """><vmgm><menus><video format=""ntsc""/></menus></vmgm><titleset><titles><video format=""ntsc""/>" &
-                          "<pgc><vob file=""" & Path.Combine(Source, "t1.mpg") & """/></pgc><pgc><vob file=""" & Path.Combine(Source, "t2.mpg") & """/></pgc></titles></titleset></dvdauthor>")
-        Run("dvdauthor", "-x """ & Path.Combine(Source, "dvd.xml") & """")
-        OnUi(Function()
-                 MediaTools.AddFile({Path.Combine(Source, "VIDEO_TS", "VIDEO_TS.IFO")})
-                 Return MainModule.FileList.Count()
-             End Function)
-        Assert.Equal(2, OnUi(Function() MainModule.FileList.Count()))
+        AddDvd("-f lavfi -i sine=duration=3")
 
         Dim Rips As Integer = Directory.GetFiles(Path.GetTempPath(), Global.VideoConverterPro.My.Settings.TempFolder & "*.avi").Length
         Dim Settings As frmDVDFormatSetting = DiscButton(Of frmDVDFormatSetting)(Function(Dialog) Dialog.Button_DVD)
@@ -245,6 +250,27 @@ Public Class DiscTests
             Assert.Contains("ID_AUDIO_CODEC=ffac3", Played)
             ' Not activated: a third of each title.
             Assert.Contains("ID_LENGTH=1.", Played)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Dvd_TitlesToADevicePreset_SoundAsTheAudioTrackChosenInTheirRows()
+        ' Two AC-3 tracks, 440 Hz then 1000 Hz (aid 128 and 129), the second chosen in both rows: the second row is
+        ' converted while the first one's conversion has locked the list.
+        AddDvd("-f lavfi -i sine=f=440:duration=3 -f lavfi -i sine=f=1000:duration=3 -map 0 -map 1 -map 2")
+        OnUi(Function()
+                 MainModule.FileList.AudioComboSelectIndex(0, 1)
+                 MainModule.FileList.AudioComboSelectIndex(1, 1)
+                 Return True
+             End Function)
+        Main.BeginInvoke(New Action(AddressOf Main.Button_Output1.PerformClick))
+        ConvertAndFinish(WaitLoaded(Of FrmFormatSetting)(False).Button_OK)
+
+        Dim Outputs As String() = Directory.GetFiles(Path.Combine(Work, "out"))
+        Assert.Equal(2, Outputs.Length)
+        For Each Output As String In Outputs
+            ' A tone of f Hz crosses zero 2f times a second: at 44.1 or 48 kHz, about 0.045 a sample for 1000 Hz, 0.02 for 440.
+            Assert.InRange(Val(Split(Run("ffmpeg", "-i """ & Output & """ -af astats -f null -"), "Zero crossings rate:")(1)), 0.03, 0.05)
         Next
     End Sub
 
