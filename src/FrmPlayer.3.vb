@@ -121,7 +121,9 @@ Partial Public Class FrmPlayer
             MediaAudioID = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.AUDIO_ID, "")
             Dim MediaAudioTEXT As String
             Dim EditAudio As String
-            EditAudio = CStr(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, ""))
+            ' A "_" of the added file's own (the lists' separator) stands as vbNullChar until its
+            ' item is made, so the split below leaves the name whole.
+            EditAudio = Replace(CStr(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, "")), "_", vbNullChar)
             ' When an added audio track exists, each "A_" marker becomes a bare separator. The
             ' split then yields an empty ID at that slot, and that empty ID is the tag of the
             ' added track's item. CompareMethod.Text makes the match case-insensitive.
@@ -131,14 +133,13 @@ Partial Public Class FrmPlayer
             MediaAudioTEXT = MediaTools.GetAudioNameList(MediaAudioID, MediaData)
             ' The added track's name is put where the "A_" marker stands, or at the front (with an
             ' empty ID before the others) if there is none. This keeps the names aligned with the
-            ' IDs after the split. A "_" of its own stands as vbNullChar until its item is made, so
-            ' the split leaves the name whole.
+            ' IDs after the split.
             If EditAudio <> "N/A" Then
                 If InStr(MediaAudioTEXT, "A_", CompareMethod.Text) = 0 Then
-                    MediaAudioTEXT = Replace(EditAudio, "_", vbNullChar) & "_" & MediaAudioTEXT
+                    MediaAudioTEXT = CStr(EditAudio) & "_" & MediaAudioTEXT
                     MediaAudioID = "_" & MediaAudioID
                 Else
-                    MediaAudioTEXT = Replace(MediaAudioTEXT, "A_", "_" & Replace(EditAudio, "_", vbNullChar) & "_", 1, -1, CompareMethod.Text)
+                    MediaAudioTEXT = Replace(MediaAudioTEXT, "A_", "_" & CStr(EditAudio) & "_", 1, -1, CompareMethod.Text)
                 End If
             End If
 
@@ -186,7 +187,8 @@ Partial Public Class FrmPlayer
             Dim MediaSubtitleTEXT As String
             Dim EditSubtitle As String
             MediaSubtitleID = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.SUBTITLE_ID, "")
-            EditSubtitle = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_SUBTITLE_ADD, "")
+            ' The added file's own "_" stands as vbNullChar, as in the audio menu.
+            EditSubtitle = Replace(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_SUBTITLE_ADD, ""), "_", vbNullChar)
             ' This follows the same slot rule as the audio menu, using the "S_" marker for an
             ' added subtitle. At the front, the added file's ID is the player's own value for it.
             If EditSubtitle <> "N/A" Then
@@ -195,10 +197,10 @@ Partial Public Class FrmPlayer
             MediaSubtitleTEXT = MediaTools.GetSubtitleNameList(MediaSubtitleID, MediaData, True)
             If EditSubtitle <> "N/A" Then
                 If InStr(MediaSubtitleTEXT, "S_", CompareMethod.Text) = 0 Then
-                    MediaSubtitleTEXT = Replace(EditSubtitle, "_", vbNullChar) & "_" & MediaSubtitleTEXT
+                    MediaSubtitleTEXT = CStr(EditSubtitle) & "_" & MediaSubtitleTEXT
                     MediaSubtitleID = "<External Subtitle>_" & MediaSubtitleID
                 Else
-                    MediaSubtitleTEXT = Replace(MediaSubtitleTEXT, "S_", "_" & Replace(EditSubtitle, "_", vbNullChar) & "_", 1, -1, CompareMethod.Text)
+                    MediaSubtitleTEXT = Replace(MediaSubtitleTEXT, "S_", "_" & CStr(EditSubtitle) & "_", 1, -1, CompareMethod.Text)
                 End If
             End If
 
