@@ -126,20 +126,21 @@ Partial Public Class FrmPlayer
             EditAudio = Replace(CStr(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, "")), "_", vbNullChar)
             ' When an added audio track exists, each "A_" marker becomes a bare separator. The
             ' split then yields an empty ID at that slot, and that empty ID is the tag of the
-            ' added track's item. CompareMethod.Text makes the match case-insensitive.
+            ' added track's item. CompareMethod.Text makes the match case-insensitive. A marker is
+            ' a whole entry ("_A_" once a "_" is put in front), not the end of a name like "spa".
             If EditAudio <> "N/A" Then
-                MediaAudioID = Replace(MediaAudioID, "A_", "_", 1, -1, CompareMethod.Text)
+                MediaAudioID = Mid(Replace("_" & MediaAudioID, "_A_", "__", 1, -1, CompareMethod.Text), 2)
             End If
             MediaAudioTEXT = MediaTools.GetAudioNameList(MediaAudioID, MediaData)
             ' The added track's name is put where the "A_" marker stands, or at the front (with an
             ' empty ID before the others) if there is none. This keeps the names aligned with the
             ' IDs after the split.
             If EditAudio <> "N/A" Then
-                If InStr(MediaAudioTEXT, "A_", CompareMethod.Text) = 0 Then
+                If InStr("_" & MediaAudioTEXT, "_A_", CompareMethod.Text) = 0 Then
                     MediaAudioTEXT = CStr(EditAudio) & "_" & MediaAudioTEXT
                     MediaAudioID = "_" & MediaAudioID
                 Else
-                    MediaAudioTEXT = Replace(MediaAudioTEXT, "A_", "_" & CStr(EditAudio) & "_", 1, -1, CompareMethod.Text)
+                    MediaAudioTEXT = Mid(Replace("_" & MediaAudioTEXT, "_A_", "__" & CStr(EditAudio) & "_", 1, -1, CompareMethod.Text), 2)
                 End If
             End If
 
@@ -190,17 +191,18 @@ Partial Public Class FrmPlayer
             ' The added file's own "_" stands as vbNullChar, as in the audio menu.
             EditSubtitle = Replace(MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_SUBTITLE_ADD, ""), "_", vbNullChar)
             ' This follows the same slot rule as the audio menu, using the "S_" marker for an
-            ' added subtitle. At the front, the added file's ID is the player's own value for it.
+            ' added subtitle, a whole entry too. At the front, the added file's ID is the player's
+            ' own value for it.
             If EditSubtitle <> "N/A" Then
-                MediaSubtitleID = Replace(MediaSubtitleID, "S_", "_", 1, -1, CompareMethod.Text)
+                MediaSubtitleID = Mid(Replace("_" & MediaSubtitleID, "_S_", "__", 1, -1, CompareMethod.Text), 2)
             End If
             MediaSubtitleTEXT = MediaTools.GetSubtitleNameList(MediaSubtitleID, MediaData, True)
             If EditSubtitle <> "N/A" Then
-                If InStr(MediaSubtitleTEXT, "S_", CompareMethod.Text) = 0 Then
+                If InStr("_" & MediaSubtitleTEXT, "_S_", CompareMethod.Text) = 0 Then
                     MediaSubtitleTEXT = CStr(EditSubtitle) & "_" & MediaSubtitleTEXT
                     MediaSubtitleID = "<External Subtitle>_" & MediaSubtitleID
                 Else
-                    MediaSubtitleTEXT = Replace(MediaSubtitleTEXT, "S_", "_" & CStr(EditSubtitle) & "_", 1, -1, CompareMethod.Text)
+                    MediaSubtitleTEXT = Mid(Replace("_" & MediaSubtitleTEXT, "_S_", "__" & CStr(EditSubtitle) & "_", 1, -1, CompareMethod.Text), 2)
                 End If
             End If
 

@@ -172,8 +172,9 @@ Public Class PlayerTests
 
     ''' <summary>
     ''' Files added through a row's pickers (paths holding "_", the lists' separator) are listed
-    ''' whole before the row's own tracks, ticked and played (-audiofile, -sub); choosing a track of
-    ''' the row's own starts mplayer without them. Values the row doesn't have ("N/A") send nothing.
+    ''' whole before the row's own tracks (named "spa" and "rus", which end like the menus' "A_"/"S_"
+    ''' markers), ticked and played (-audiofile, -sub); choosing a track of the row's own starts
+    ''' mplayer without them. Values the row doesn't have ("N/A") send nothing.
     ''' </summary>
     <Fact>
     Public Sub AddedAudioAndSubtitle_AreListedTickedAndPlayed_AndMissingValuesSendNothing()
@@ -181,7 +182,7 @@ Public Class PlayerTests
         Dim Words As String = Path.Combine(Folder, "added_words.srt")
         File.WriteAllText(Words, "1" & vbLf & "00:00:00,000 --> 00:00:20,000" & vbLf & "Hello" & vbLf)
         Dim Clip As String = Path.Combine(Folder, "dubbed.mkv")
-        Process.Start(New ProcessStartInfo("ffmpeg", $"-v error -y -i ""{MakeClip("dubbed.mp4", 20)}"" -i ""{Words}"" -c copy -c:s srt ""{Clip}""") With {.UseShellExecute = False}).WaitForExit()
+        Process.Start(New ProcessStartInfo("ffmpeg", $"-v error -y -i ""{MakeClip("dubbed.mp4", 20)}"" -i ""{Words}"" -c copy -c:s srt -metadata:s:a language=spa -metadata:s:s language=rus ""{Clip}""") With {.UseShellExecute = False}).WaitForExit()
         AddRows(Clip)
         SetEdit(0, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, Music)
         SetEdit(0, MediaTools.MediaInfoType.EDIT_SUBTITLE_ADD, Words)
@@ -192,7 +193,7 @@ Public Class PlayerTests
         Dim Subtitles As ToolStripMenuItem() = OnUi(Function() Form.MenuPlayerSubtitle.DropDownItems.Cast(Of ToolStripMenuItem).ToArray)
         Assert.Equal({"", "0"}, Languages.Select(Function(Item) CStr(Item.Tag)))
         Assert.Equal({"<External Subtitle>", "0", "-1"}, Subtitles.Select(Function(Item) CStr(Item.Tag)))
-        Assert.Equal({Music, Words}, {Languages(0).Text, Subtitles(0).Text})
+        Assert.Equal({Music, Words, "spa", "rus"}, {Languages(0).Text, Subtitles(0).Text, Languages(1).Text, Subtitles(1).Text})
         Assert.True(Languages(0).Checked And Subtitles(0).Checked, "What plays is not ticked.")
         Dim Args As String = OnUi(Function() Player.GetParameters())
         Assert.Contains(" -audiofile """ & Music & """", Args)
