@@ -82,15 +82,13 @@ Partial Public Class FrmPlayer
             PrevAudio = Player.SelectAudio
             Player.SelectAudio = CType(CType(e.ClickedItem, ToolStripMenuItem).Tag, String)
             ' The added audio file (the empty ID) plays through -audiofile, a track of the row's own
-            ' without it, so choosing either starts the player again.
+            ' without it.
             Dim EditAudio As String = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.EDIT_AUDIO_ADD, "")
-            If EditAudio <> "N/A" Then
-                Player.AudioTrack = If(Player.SelectAudio = "", EditAudio, "")
-                Player.Refresh()
-            End If
-            ' A refresh happens only when audio is switched to or from "No" or "-1". A change
-            ' between two real tracks is left to the SelectAudio setter.
-            If Player.SelectAudio = "No" Or PrevAudio = "No" Or Player.SelectAudio = "-1" Or PrevAudio = "-1" Then
+            If EditAudio <> "N/A" Then Player.AudioTrack = If(Player.SelectAudio = "", EditAudio, "")
+            ' A refresh happens when audio is switched to or from "No" or "-1", and on any choice on
+            ' a row with an added audio file. Otherwise a change between two real tracks is left to
+            ' the SelectAudio setter.
+            If Player.SelectAudio = "No" Or PrevAudio = "No" Or Player.SelectAudio = "-1" Or PrevAudio = "-1" Or EditAudio <> "N/A" Then
                 Player.Refresh()
             End If
         Catch ex As Exception
