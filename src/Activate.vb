@@ -29,7 +29,8 @@ Module Activate
             Dim Value() As String = Split(Content, bc(Of String)(2810969090))
 
             If Value(0) <> My.Application.Info.Version.ToString Then
-                If Value(0) > My.Application.Info.Version.ToString Then
+                Dim ServerVersion As Version = Nothing
+                If Version.TryParse(Trim(Value(0)), ServerVersion) AndAlso ServerVersion > My.Application.Info.Version Then
 
                     AllowToAddFile = False
                     Dim Answer As DialogResult = MessageBox.Show(My.Resources.GlobalString.CheckUpdate_ThereIsANewVersionOfVideoConverterProAvailable + bf(Of String)(2218066799) + My.Resources.GlobalString.CheckUpdate_WouldYouLikeToDownloadItNow, My.Resources.GlobalString.CheckUpdate_CheckForUpdates, MessageBoxButtons.YesNo, MessageBoxIcon.Information)
@@ -59,6 +60,11 @@ Module Activate
             End If
             Return False
         Catch ex As Exception
+            If ShowMsgWhenIsUpdated = True Then
+                AllowToAddFile = False
+                MessageBox.Show(ex.Message, My.Resources.GlobalString.CheckUpdate_CheckForUpdates, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                AllowToAddFile = True
+            End If
             Return False
         End Try
     End Function
