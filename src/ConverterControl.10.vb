@@ -103,7 +103,6 @@ Partial Public Class ConverterControl
                     data = Replace(Split(Item(i), "P]Q_]", -1, CompareMethod.Text)(0), "<1'Onw", "", 1, -1, CompareMethod.Text)
                     data = Replace(data, "\%+", "", 1, -1, CompareMethod.Text)
                     Item(i) = "B?,9d" & data & "'a 24l"
-                    Item(i) = "\vzu"
 
                 End If
 
