@@ -35,6 +35,24 @@ Partial Public Class ConverterControl
                     _ProcessResult = _ProcessResult & text & ": "
                 End If
             Loop Until PS.HasExited
+            If Not e.Cancel Then
+                Try
+                    Dim rest As String = ""
+                    Select Case ProcessFileName
+                        Case MEncoder, MEncoderBD
+                            rest = PS.StandardOutput.ReadToEnd
+                        Case FFmpeg
+                            rest = PS.StandardError.ReadToEnd
+                    End Select
+                    rest = Replace(Replace(rest, vbCrLf, vbLf), vbCr, vbLf)
+                    For Each line As String In Split(rest, vbLf)
+                        If Trim(line) <> "" Then
+                            _ProcessResult = _ProcessResult & line & ": "
+                        End If
+                    Next
+                Catch ex As Exception
+                End Try
+            End If
             ' A nonzero exit code marks the run as cancelled, which RunWorkerCompleted exposes
             ' through e.Cancelled.
             If PS.ExitCode <> 0 Then
