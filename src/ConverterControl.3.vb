@@ -154,6 +154,9 @@ Partial Public Class ConverterControl
             End If
             Return Trim(PS2_DataString)
         Catch ex As Exception
+            If ShowWaitForm Then
+                MediaTools.WaitForm_Hide()
+            End If
             MainModule.LogsForm_Add(ex.Message & "" & ArgumentsStr & "", MainModule.LogsSection.ErrorMsg)
             Return ""
         End Try
@@ -214,13 +217,14 @@ Partial Public Class ConverterControl
                 If AsktoCancel Then
                     ' Pauses the conversion while the question is on screen so it does not advance
                     ' during the dialog.
+                    Dim WasPaused As Boolean = Paused
                     If Not Paused Then
                         Paused = True
                     End If
                     If MessageBox.Show(My.Resources.GlobalString.ConverterControl_Cancel_ConversionIsNotCompleted & "" & My.Resources.GlobalString.ConverterControl_Cancel_AreYouSureYouWantToTerminateIt, "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then
                         ' The user declined, so the pause taken for the dialog is released and
                         ' work continues.
-                        If Paused Then
+                        If Not WasPaused Then
                             Paused = False
                         End If
                         Return DialogResult.No
