@@ -251,8 +251,10 @@ Partial Public Class ConverterControl
             Dim FPS_Int As Int64
 
             Select Case FPS
-                ' "ntsc" and "film" count as 24 fps.
-                Case "ntsc", "film"
+                ' "ntsc" counts as 30 fps (29.97 rounded) and "film" as 24 fps.
+                Case "ntsc"
+                    FPS_Int = 30
+                Case "film"
                     FPS_Int = 24
                 Case Else
                     ' "i" is removed case-insensitively and the result rounded, e.g. "50i" gives
@@ -265,7 +267,7 @@ Partial Public Class ConverterControl
                     VideoBitrateQualityLevel = QualityLevel
 
                     ' Narrow frames get the quality level raised by 2.
-                    If Width < 500 Then '// If SD, increase one more quality
+                    If Width <= 720 Then '// If SD, increase one more quality
                         VideoBitrateQualityLevel = VideoBitrateQualityLevel + 2
                     End If
             End Select
