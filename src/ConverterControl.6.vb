@@ -9,6 +9,7 @@ Partial Public Class ConverterControl
     ''' parallel lists, so entry i of each describes the same video.
     ''' </summary>
     Public Function CreateWebPlayer(FileListName As String, WidthSizeList As String, HeightSizeList As String, PlayerType As WebPlayerType) As String
+        Dim WebFile_Writer As StreamWriter = Nothing
         Try
             ' The size lists must have at least as many entries as the file list. A shorter one
             ' throws in the loop, and the error message is returned instead.
@@ -22,7 +23,7 @@ Partial Public Class ConverterControl
             ' of files.
             Dim Web_Player_Path As String = Path.Combine(Path.GetDirectoryName(FileTable(0)), Path.GetFileNameWithoutExtension(FileTable(0)) & ".html")
             ' False overwrites any existing page rather than appending to it.
-            Dim WebFile_Writer As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Web_Player_Path, False, System.Text.Encoding.UTF8)
+            WebFile_Writer = My.Computer.FileSystem.OpenTextFileWriter(Web_Player_Path, False, System.Text.Encoding.UTF8)
 
             ' This is the outer page template, and both player types are wrapped in it.
             Dim FlashPlayer As String = CStr(My.Resources.ResourceManager.GetObject("P_HTML5_PlayerCode"))
@@ -118,6 +119,7 @@ Partial Public Class ConverterControl
             Return ""
         Catch ex As Exception
             ' The exception is logged, and its text is also appended to the returned message.
+            If WebFile_Writer IsNot Nothing Then WebFile_Writer.Close()
             LogsForm_Add(ex.Message + vbCrLf, LogsSection.ErrorMsg)
             Return My.Resources.GlobalString.ConverterControl_CreateWebPlayer_CannotCreateWebplayer & "" & ex.Message
         End Try
