@@ -204,7 +204,9 @@ Partial Public Class ConverterControl
                     ' Loading the image checks only that it can be read. A load failure, or a
                     ' format that cannot be cast to Bitmap, leaves the data empty and ends in the
                     ' corrupt-file message.
-                    CType(System.Drawing.Image.FromFile(PathStr, True), System.Drawing.Bitmap).Dispose()
+                    Using the_Image As System.Drawing.Image = System.Drawing.Image.FromFile(PathStr, True)
+                        CType(the_Image, System.Drawing.Bitmap).Dispose()
+                    End Using
                     ' For images the raw data is just the path, so the later checks only need it
                     ' to be non-empty.
                     the_RawData = PathStr
