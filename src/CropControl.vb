@@ -177,9 +177,9 @@ Public Class CropControl
             Crop_XYSelection.X = e.X
             Crop_XYSelection.Y = e.Y
 
-            ' The drag area stays hidden until MouseUp. Both MouseUp handlers make it visible
-            ' again.
-            ResizeBack(0).Visible = False
+            ' The drag area stays visible and keeps the mouse capture until MouseUp. Both MouseUp
+            ' handlers make it visible again.
+            ResizeBack(0).Capture = True
 
             Crop_Back_MouseDown = True
 
@@ -819,9 +819,10 @@ Public Class CropControl
         ' is 4 wide, so on a 1-pixel line only part of the pattern shows.
         If TypeOf sender Is PictureBox Then
             Dim g As Graphics = e.Graphics
-            Dim pn As Pen = New Pen(Color.Red, 4)
-            pn.DashPattern = New Single() {3.0F, 2.0F}
-            g.DrawRectangle(pn, 0, 0, sender.width, sender.height)
+            Using pn As Pen = New Pen(Color.Red, 4)
+                pn.DashPattern = New Single() {3.0F, 2.0F}
+                g.DrawRectangle(pn, 0, 0, sender.width, sender.height)
+            End Using
         End If
     End Sub
 #End Region
