@@ -139,8 +139,9 @@ Partial Public Class FileListControl
 
         End Try
 
-        ' If no rows are left, the list returns to idle here.
+        ' The list returns to idle here whether or not rows are left.
         If Count() > 0 Then
+            HostPanelName.Tag = CanvasStatus.List_Idle
             HostPanelName.Refresh()
             ' Handlers receive Nothing as the event args.
             Dim e As MouseEventArgs = Nothing
