@@ -19,7 +19,9 @@ Partial Public Class FileListControl
                     With g
                         .SmoothingMode = SmoothingMode.AntiAlias
                         ' Alpha 130 of 255 keeps this black fill partly transparent.
-                        .FillRectangle(New SolidBrush(Color.FromArgb(130, 0, 0, 0)), 0, 0, PicBox.Width, PicBox.Height)
+                        Using FillBrush As New SolidBrush(Color.FromArgb(130, 0, 0, 0))
+                            .FillRectangle(FillBrush, 0, 0, PicBox.Width, PicBox.Height)
+                        End Using
 
                         ' The remaining ring is drawn as a full circle first, so the progress arc
                         ' drawn next paints over it. The start angle of -90 is the top, and GDI+
@@ -41,6 +43,7 @@ Partial Public Class FileListControl
 
                 End Using
             End Using
+            g.Dispose()
 
             Dim ptBarPos As New Point(10, 10)
 
@@ -77,7 +80,7 @@ Partial Public Class FileListControl
         Catch ex As Exception
             MainModule.LogsForm_Add(ex.Message & "Can't set background color of row index: " & RowIndex.ToString & " while count is: " & Count.ToString & BlankLine, LogsSection.ErrorMsg)
             ' Falls back to a plain BackColor when the gradient colour cannot be set.
-            FilePanelRow.Item(RowIndex).BackColor = RowBackColor
+            If RowIndex >= 0 AndAlso RowIndex < FilePanelRow.Count Then FilePanelRow.Item(RowIndex).BackColor = RowBackColor
         End Try
     End Sub
 
@@ -91,6 +94,8 @@ Partial Public Class FileListControl
 
             Dim Graphics As Graphics = Graphics.FromImage(aBMP)
             Graphics.FillRectangle(aBrush, New RectangleF(0, 0, aBMP.Width, aBMP.Height))
+            Graphics.Dispose()
+            aBrush.Dispose()
 
             Return aBMP
 
