@@ -39,7 +39,7 @@ Partial Public Class FileListControl
     Sub RenameAll(RenameOpt As Rename_All, Optional Value1 As String = "", Optional Value2 As String = "")
         Try
             ' Returns every row to label mode before titles change.
-            If Count > 1 Then
+            If Count > 0 Then
                 ShowRenameBox(-1, False)
             End If
             If Count = 0 Then
@@ -121,7 +121,7 @@ Partial Public Class FileListControl
 
             If Show Then
                 ' The text box gets the title with its extension removed.
-                FilePanelTitleTextBox(RowIndex).Text = Trim(Microsoft.VisualBasic.Replace(FilePanelTitle(RowIndex).Text, Path.GetExtension(FilePanelTitle(RowIndex).Text), "", , , CompareMethod.Text))
+                FilePanelTitleTextBox(RowIndex).Text = Trim(FilePanelTitle(RowIndex).Text.Substring(0, FilePanelTitle(RowIndex).Text.Length - Path.GetExtension(FilePanelTitle(RowIndex).Text).Length))
                 FilePanelEditTitle(RowIndex).Image = Nothing
                 FilePanelEditTitle(RowIndex).Visible = False
                 FilePanelTitle(RowIndex).Visible = False
