@@ -224,6 +224,9 @@ Public Class FrmDownload
                 FormElementsStatus(FormStatus.Idle)
                 MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 LogsForm_Add(ex.Message & vbNewLine & "Error: Line 221", LogsSection.ErrorMsg)
+                PlayList = ""
+                PlayListTotal = 0
+                PlayListIndex = 0
             End If
         End Try
     End Sub
@@ -311,11 +314,11 @@ Public Class FrmDownload
                     ' The downloaded file may end up with a different extension than requested, so
                     ' each known extension is tried in turn and the first existing file wins;
                     ' clip.webm with .mp4 tried first becomes clip.mp4.
-                    TempFileName = Replace(DownloadFileName, System.IO.Path.GetExtension(DownloadFileName), VideoFormatNearby(i))
+                    TempFileName = System.IO.Path.ChangeExtension(DownloadFileName, VideoFormatNearby(i))
                     If My.Computer.FileSystem.FileExists(TempFileName) = False Then Continue For
-                    ' Splitting on ";" wraps the single path in the string array that AddFile
+                    ' The single path is wrapped in the string array that AddFile
                     ' takes.
-                    MediaTools.AddFile(Split(TempFileName, ";", -1, CompareMethod.Text), True)
+                    MediaTools.AddFile(New String() {TempFileName}, True)
                     Exit For
                 Next
 
