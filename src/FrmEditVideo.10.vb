@@ -187,6 +187,7 @@ Partial Public Class FrmEditVideo
                     Button_Rotation1.BackColor = SkinColors.Color_Button
                     Button_Rotation2.BackColor = SkinColors.Color_Button
                     Button_Rotation3.BackColor = SkinColors.Color_Button
+                    Button_Rotation3.Text = "0°"
 
                     Player.AspectRatio = PlayerControl.AspectRatioType.Aspect_Auto
                     Player.Rotate = PlayerControl.RotationDegree.None
@@ -224,6 +225,8 @@ Partial Public Class FrmEditVideo
             sender.Enabled = True
 
         Catch ex As Exception
+            sender.Enabled = True
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogsForm_Add(ex.Message & " - " & sender.Name, LogsSection.ErrorMsg)
         End Try
     End Sub
