@@ -109,7 +109,7 @@ Partial Public Class FrmEditVideo
             ' The mute state is kept in Button_Mute.Tag. "Button_Mute" means sound on and
             ' "Button_Mute_S" means muted.
             If Button_Mute.Tag = "Button_Mute" Then
-                Player.Mute = False
+                Player.Mute = True
             End If
 
             Player.Seek(CInt(TrackBar_Play.Value))
