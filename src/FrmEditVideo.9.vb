@@ -30,9 +30,9 @@ Partial Public Class FrmEditVideo
                 UpDown_TrimStart.Value = Trim.GetStart
             Else
                 UpDown_TrimStart.Value = UpDown_TrimStart.Maximum
-                TrackBar_Play.Value = Trim.GetStart
-                Play_TempPos = TrackBar_Play.Value
             End If
+            TrackBar_Play.Value = Trim.GetStart
+            Play_TempPos = TrackBar_Play.Value
         Catch exp As Exception
             LogsForm_Add(exp.Message & "50|#L_TrackBar#@82|Value '" & UpDown_TrimStart.Maximum.ToString & "50|#L_TrackBar#@81|' must be between '" & UpDown_TrimStart.Minimum.ToString & "50|#L_TrackBar#@82|Value '" & TrackBar_Play.MinValue.ToString & "50|#L_TrackBar#@82|Value '" & TrackBar_Play.MaxValue.ToString, MainModule.LogsSection.ErrorMsg)
         End Try
