@@ -61,7 +61,7 @@ Public Class FrmFeedback
                         _ProcessorName = ObjMO("Name").ToString
 
                         _ProcessorSpeed = ObjMO("MaxClockSpeed").ToString
-                        _InstalledRAM = ObjMO("SocketDesignation").ToString
+                        _InstalledRAM = My.Computer.Info.TotalPhysicalMemory.ToString
                         _HardDisk = ObjMO("ProcessorId").ToString
                     Next
 
