@@ -25,9 +25,8 @@ Partial Public Class FrmMain
                     ElseIf MainModule.InsertVideoToMyWebPage And
                         (Converter.Output_FormatTitle = OutputFormatTitle_Webserver_FlashPlayer Or
                         Converter.Output_FormatTitle = OutputFormatTitle_Webserver_HTML5) Then
-                        ' The first output file's extension text is swapped for ".html" using a
-                        ' case-sensitive comparison.
-                        CheckPath = Replace(Converter(0, "OutputFile"), New IO.FileInfo(Converter(0, "OutputFile")).Extension, ".html", 1, -1, CompareMethod.Binary)
+                        ' The first output file's extension is changed to ".html".
+                        CheckPath = IO.Path.ChangeExtension(Converter(0, "OutputFile"), ".html")
                     ElseIf Converter.Output_FormatType = MediaTools.OutputFormat_DVD And _
                         MediaTools.GetPresetInfo(MainModule.OutputFormatSetting_Current, MediaTools.PresetValue.PRESET_DVD_OUTPUT_TYPE) = MediaTools.DVD Then
                         ' A burned disc has no output folder, so CheckPath stays empty.
