@@ -30,7 +30,7 @@ Partial Public Class FrmMain
 
             'Output button
             Button_Search.Text = My.Resources.GlobalString.frmMain_frmMain_Load_Search
-            Button_Convert.Text = My.Resources.GlobalString.frmMain_frmMain_Load_Stop
+            Button_Convert.Text = My.Resources.GlobalString.frmMain_frmMain_Load_Convert
             Label_DragInstruction.Text = My.Resources.GlobalString.frmMain_frmMain_Load_DragYourFilesHere
 
             'Toolbar Menu
