@@ -217,6 +217,7 @@ Partial Public Class FrmMain
 
             End Select
         Catch ex As Exception
+            MainModule.LogsForm_Add(ex.ToString & vbNewLine & sender.Tag, LogsSection.ErrorMsg)
         End Try
     End Sub
     Private Sub PlayMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayMenuItem.Click, EditMenuItem.Click, DuplicateMenuItem.Click, RemoveMenuItem.Click, RemoveAllMenuItem.Click, SelectAllMenuItem.Click, SelectNoneMenuItem.Click, RenameMenuItem.Click
