@@ -105,17 +105,17 @@ Partial Public Class FrmMain
                     ' hovered, so its icon is in ButtonIconOriginal. Swapping it back to
                     ' ButtonIcon first lets the later ButtonIcon to ButtonIconSelected swap find
                     ' those pixels. Without this step, the clicked icon would not take the
-                    ' selection colour.
-                    Button_Output1.Image = MediaTools.ReplaceImageColor(Button_Output1.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output2.Image = MediaTools.ReplaceImageColor(Button_Output2.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output3.Image = MediaTools.ReplaceImageColor(Button_Output3.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output4.Image = MediaTools.ReplaceImageColor(Button_Output4.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output5.Image = MediaTools.ReplaceImageColor(Button_Output5.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output6.Image = MediaTools.ReplaceImageColor(Button_Output6.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output7.Image = MediaTools.ReplaceImageColor(Button_Output7.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output8.Image = MediaTools.ReplaceImageColor(Button_Output8.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output9.Image = MediaTools.ReplaceImageColor(Button_Output9.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Search.Image = MediaTools.ReplaceImageColor(Button_Search.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
+                    ' selection colour. An icon left in ButtonIconSelected is also returned to ButtonIcon.
+                    Button_Output1.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output1.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output2.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output2.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output3.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output3.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output4.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output4.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output5.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output5.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output6.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output6.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output7.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output7.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output8.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output8.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output9.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output9.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Search.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Search.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
 
                     ' This is stored before the match below and regardless of it. A name with no
                     ' case still becomes the selection, and every button is left in its plain
@@ -167,18 +167,18 @@ Partial Public Class FrmMain
                         TableLayoutPanel_Output.Controls(i).BackColor = SkinColors.Color_Button
                     Next
 
-                    ' Only icons currently in ButtonIconOriginal are changed here. A button not
-                    ' under the pointer already shows ButtonIcon and is left as it is.
-                    Button_Output1.Image = MediaTools.ReplaceImageColor(Button_Output1.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output2.Image = MediaTools.ReplaceImageColor(Button_Output2.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output3.Image = MediaTools.ReplaceImageColor(Button_Output3.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output4.Image = MediaTools.ReplaceImageColor(Button_Output4.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output5.Image = MediaTools.ReplaceImageColor(Button_Output5.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output6.Image = MediaTools.ReplaceImageColor(Button_Output6.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output7.Image = MediaTools.ReplaceImageColor(Button_Output7.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output8.Image = MediaTools.ReplaceImageColor(Button_Output8.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Output9.Image = MediaTools.ReplaceImageColor(Button_Output9.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
-                    Button_Search.Image = MediaTools.ReplaceImageColor(Button_Search.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0)
+                    ' Only icons currently in ButtonIconOriginal or ButtonIconSelected are changed
+                    ' here. Any other button already shows ButtonIcon and is left as it is.
+                    Button_Output1.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output1.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output2.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output2.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output3.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output3.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output4.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output4.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output5.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output5.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output6.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output6.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output7.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output7.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output8.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output8.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Output9.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Output9.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
+                    Button_Search.Image = MediaTools.ReplaceImageColor(MediaTools.ReplaceImageColor(Button_Search.Image, SkinColors.Color_ButtonIconOriginal, SkinColors.Color_ButtonIcon, 0), SkinColors.Color_ButtonIconSelected, SkinColors.Color_ButtonIcon, 0)
 
                     ' Every button name passed in is non-empty, so after this the MouseLeave check
                     ' is true for all buttons and each one reverts its icon on leave.
