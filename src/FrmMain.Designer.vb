@@ -908,7 +908,7 @@ Partial Class FrmMain
         resources.ApplyResources(Me.TableLayoutPanel_Output, "TableLayoutPanel_Output")
         Me.TableLayoutPanel_Output.Controls.Add(Me.Button_Output7, 7, 0)
         Me.TableLayoutPanel_Output.Controls.Add(Me.Button_Search, 9, 0)
-        Me.TableLayoutPanel_Output.Controls.Add(Me.Button_Output4, 2, 0)
+        Me.TableLayoutPanel_Output.Controls.Add(Me.Button_Output4, 3, 0)
         Me.TableLayoutPanel_Output.Controls.Add(Me.Button_Output3, 2, 0)
         Me.TableLayoutPanel_Output.Controls.Add(Me.Button_Output5, 4, 0)
         Me.TableLayoutPanel_Output.Controls.Add(Me.Button_Output6, 5, 0)
