@@ -129,7 +129,7 @@ Partial Public Class FrmMain
                     Dim LocalFilePath() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
                     ' Only the first dropped path is checked; when it is a folder, any other
                     ' dropped items are ignored.
-                    If File.GetAttributes(LocalFilePath(0)) = FileAttributes.Directory Then
+                    If (File.GetAttributes(LocalFilePath(0)) And FileAttributes.Directory) = FileAttributes.Directory Then
                         Dim InputFiles As String = ""
                         ' Builds a pattern list such as "*.mp4_*.avi_" from the input format keys,
                         ' each followed by the separator AddFolder splits on.
