@@ -141,7 +141,7 @@ Partial Public Class FrmPlayer
                     PlayButtonAction()
                 End If
 
-                If Button_Mute.Tag = "unmute" Then
+                If Button_Mute.Tag = "mute" Then
                     Player.Mute = False
                 End If
 
@@ -156,7 +156,7 @@ Partial Public Class FrmPlayer
 
     Private Sub TrackBar_Play_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TrackBar_Play.MouseUp
         Try
-            If Button_Mute.Tag = "unmute" Then
+            If Button_Mute.Tag = "mute" Then
                 Player.Mute = False
             End If
 
