@@ -23,18 +23,18 @@ Partial Module MediaTools
                 If Val(BytesConvert(CDec(ObjectSize) / _Byte)) < 1000 Then
                     ObjectSize = Val(ObjectSize) / 1 & My.Resources.GlobalString.RoundObjectSize_Bytes
                 Else
-                    ObjectSize = "" & My.Resources.GlobalString.RoundObjectSize_KB
+                    ObjectSize = BytesConvert(CDec(ObjectSize) / _KB) & " " & My.Resources.GlobalString.RoundObjectSize_KB
                 End If
             ElseIf _Bytes >= _KB AndAlso _Bytes <= _MB - 1 Then
                 If Val(BytesConvert(CDec(ObjectSize) / _KB)) >= 1000 Then
-                    ObjectSize = "" & My.Resources.GlobalString.RoundObjectSize_MB
+                    ObjectSize = BytesConvert(CDec(ObjectSize) / _MB) & " " & My.Resources.GlobalString.RoundObjectSize_MB
                 Else
                     ' Example: 1536 falls in the KB range, so 1.5 is passed to BytesConvert.
                     ObjectSize = BytesConvert(CDec(ObjectSize) / _KB) & " " & My.Resources.GlobalString.RoundObjectSize_KB
                 End If
             ElseIf _Bytes >= _MB AndAlso _Bytes <= _GB - 1 Then
                 If Val(BytesConvert(CDec(ObjectSize) / _MB)) >= 1000 Then
-                    ObjectSize = "" & My.Resources.GlobalString.RoundObjectSize_GB
+                    ObjectSize = BytesConvert(CDec(ObjectSize) / _GB) & " " & My.Resources.GlobalString.RoundObjectSize_GB
                 Else
                     ObjectSize = BytesConvert(CDec(ObjectSize) / _MB) & " " & My.Resources.GlobalString.RoundObjectSize_MB
                 End If
@@ -42,13 +42,13 @@ Partial Module MediaTools
                 If Val(BytesConvert(CDec(ObjectSize) / _GB)) < 1000 Then
                     ObjectSize = BytesConvert(CDec(ObjectSize) / _GB) & " " & My.Resources.GlobalString.RoundObjectSize_GB
                 Else
-                    ObjectSize = "" & My.Resources.GlobalString.RoundObjectSize_TB
+                    ObjectSize = BytesConvert(CDec(ObjectSize) / _TB) & " " & My.Resources.GlobalString.RoundObjectSize_TB
                 End If
             ElseIf _Bytes >= _TB AndAlso _Bytes <= _PB - 1 Then
                 If Val(BytesConvert(CDec(ObjectSize) / _TB)) < 1000 Then
                     ObjectSize = BytesConvert(CDec(ObjectSize) / _TB) & " " & My.Resources.GlobalString.RoundObjectSize_TB
                 Else
-                    ObjectSize = "" & My.Resources.GlobalString.RoundObjectSize_PB
+                    ObjectSize = BytesConvert(CDec(ObjectSize) / _PB) & " " & My.Resources.GlobalString.RoundObjectSize_PB
                 End If
             End If
 
@@ -93,7 +93,6 @@ Partial Module MediaTools
             If GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_EQ_VALUE, "") <> "N/A" Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_VOLUME, "") <> GlobalString.Default0 Then _IsEdited = True
             If GetMediaInfo(_File, MediaInfoType.EDIT_SUBTITLE_ADD, "") <> "N/A" Or GetMediaInfo(_File, MediaInfoType.EDIT_AUDIO_ADD, "") <> "N/A" Then _IsEdited = True
-            If FileList.SelectedAudio(RowIndex) = "" Then _IsEdited = True
             If FileList.SelectedAudio(RowIndex) = "" And GetMediaInfo(_File, MediaInfoType.AUDIO_FORMAT, "") <> "" Then _IsEdited = True
             If FileList.SelectedSubtitle(RowIndex) = GlobalString.NoSubtitleItem Then _IsEdited = True
 
@@ -133,14 +132,16 @@ Partial Module MediaTools
         Try
             'Why not initialize Bitmap with CanvasSize: so you can save some decoding time for image resizing
             Dim Canvas As New Bitmap(CanvasSize.Width, CanvasSize.Height)
-            Dim canvasGraphics As Graphics = Graphics.FromImage(Canvas)
-            Dim br As New SolidBrush(CanvasColor)
+            Using canvasGraphics As Graphics = Graphics.FromImage(Canvas)
+            Using br As New SolidBrush(CanvasColor)
             'Fill canvas
             canvasGraphics.FillRectangle(br, 0, 0, CanvasSize.Width, CanvasSize.Height)
             If BackgroundCanvas IsNot Nothing Then canvasGraphics.DrawImage(BackgroundCanvas, 0, 0, CanvasSize.Width, CanvasSize.Height)
             'center the original image in the new canvas and fill
             'the background (still using our initialized BG color)
             canvasGraphics.DrawImage(image, (CanvasSize.Width - image.Width) \ 2, (CanvasSize.Height - image.Height) \ 2, image.Width, image.Height)
+            End Using
+            End Using
             Return Canvas
         Catch ex As Exception
             LogsForm_Add(ex.Message & vbNewLine & "Is image Not nothing: " & IsNothing(image).ToString & vbNewLine & "Canvas size: " & CanvasSize.Width.ToString & "x" & CanvasSize.Height.ToString & vbNewLine & "Canvas color: " & CanvasColor.ToString & vbNewLine & "Is BackgroundCanvas not nothing: " & IsNothing(BackgroundCanvas), LogsSection.ErrorMsg)
