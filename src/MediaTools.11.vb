@@ -141,7 +141,7 @@ Partial Module MediaTools
                 xx += 1
             End While
 
-            Return img.Clone()
+            Return img
 
         Catch ex As Exception
             LogsForm_Add(ex.Message + " - " + ColorOld.ToString + " - " + ColorNew.ToString + " - " + Tolerance.ToString + vbCrLf, LogsSection.ErrorMsg)
