@@ -35,9 +35,8 @@ Partial Module MediaTools
                         End If
                     Case PresetValue.PRESET_FORMAT
                         ' Lines starting with "Format Type" also start with "Format", so they
-                        ' match here too. Whichever of the two lines comes last decides the
-                        ' result.
-                        If line.StartsWith("Format") Then
+                        ' are skipped here and only the format line decides the result.
+                        If line.StartsWith("Format") AndAlso Not line.StartsWith("Format Type") Then
                             info = Replace(line, "Format", "")
                         End If
                     Case PresetValue.PRESET_MAKER
