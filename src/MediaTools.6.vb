@@ -115,7 +115,10 @@ Partial Module MediaTools
                         ' The limit is checked only after a whole pattern's files are added, so
                         ' the list can exceed it: with a limit of 100, 90 files held and 30 more
                         ' found, 120 are returned.
-                        If FileListBuff.Count >= MaxFileNumber Then Return FileListBuff
+                        If FileListBuff.Count >= MaxFileNumber Then
+                            WaitForm_Hide()
+                            Return FileListBuff
+                        End If
                     Next
 
                     subFolders = Directory.GetDirectories(ReturnFolder)
