@@ -26,12 +26,14 @@ Partial Module MediaTools
             If rs = MSG_Error Then
                 ' No message is shown for MSG_Error, unlike an empty result below.
                 WaitForm_Hide()
+                tempConverterCtrl.Dispose()
                 Exit Sub
             End If
 
             If rs = "" Then
                 WaitForm_Hide()
                 MessageBox.Show(My.Resources.GlobalString.ConverterControl_GetMediaInfo_RAW_TheDiscMayBeDirtyOrScratchedOrTheDiscManufacturerMayHaveEncodedTheDiscIncorrectly, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                tempConverterCtrl.Dispose()
                 Exit Sub
             End If
 
@@ -162,7 +164,10 @@ Partial Module MediaTools
             Dim rs As String = tempConverterCtrl.GetMediaInfo_RAW(ConverterControl.InputTypeName.IsBluray, BlurayPath, "")
 
             'If Bluraylib have R6025 Error. it's system-original:See ConverterControl. 2011.06.22
-            If rs = MSG_Error Then Exit Sub
+            If rs = MSG_Error Then
+                tempConverterCtrl.Dispose()
+                Exit Sub
+            End If
 
             'Total Titles
             num_titles = CInt(Val(GetMediaInfo(rs, MediaInfoType.BLURAY_TOTAL_TITLES, "")))
