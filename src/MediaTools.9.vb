@@ -9,8 +9,8 @@ Partial Module MediaTools
             Select Case ShowType
                 Case AspectShow.ModernYes
                     Select Case Ratio
-                        Case "1.777777777777778" : Result = "16:9"
-                        Case "1.333333333333333" : Result = "4:3"
+                        Case "1.78" : Result = "16:9"
+                        Case "1.33" : Result = "4:3"
                         Case "1.85606060606061" : Result = "2.35:1"
                         Case "2.35106060606061" : Result = "2.35:1"
                         Case "2.20" : Result = "2.2:1"
@@ -20,7 +20,7 @@ Partial Module MediaTools
                         Case "1.85" : Result = "1.85:1"
                         Case "2.39" : Result = "2.39:1"
                         Case "1.37" : Result = "1.37:1"
-                        Case "1.60" : Result = "16:10"
+                        Case "1.6" : Result = "16:10"
                         ' Reached by 1280x1024 (1.25), which gives "5:4". Unmatched ratios get
                         ' ":1" appended.
                         Case "1.25" : Result = "5:4"
@@ -39,7 +39,7 @@ Partial Module MediaTools
                         Case "1.85" : Result = "1.85:1"
                         Case "2.39" : Result = "2.39:1"
                         Case "1.37" : Result = "1.37:1"
-                        Case "1.60" : Result = "1.60:1"
+                        Case "1.6" : Result = "1.60:1"
                         Case "1.25" : Result = "1.25:1"
                         Case Else : Result = Ratio & ":1"
                     End Select
