@@ -20,7 +20,7 @@ Public Class TrainingMotionImage
 
     Private MoveDirection As DirectionType = DirectionType.DownUp
     Private Animation_Delay As Long
-    Private TimerAnimation As Timer
+    Private TimerAnimation As New Timer
 
 
     ''' <summary>
@@ -37,8 +37,8 @@ Public Class TrainingMotionImage
             MoveDirection = MovementDirection
             Animation_Delay = AnimationDelay
 
-            TimerAnimation = New Timer With {.Interval = StartDelay}
             AddHandler TimerAnimation.Tick, AddressOf TimerAnimation_Tick
+            TimerAnimation.Interval = StartDelay
         Catch ex As Exception
             LogsForm_Add(ex.Message & " Withing Animation Class", LogsSection.ErrorMsg)
         End Try
