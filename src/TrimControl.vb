@@ -450,8 +450,7 @@ Public Class TrimControl
 
     Private Sub ResizePoint_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
         Try
-            Dim Line_Color As Pen
-            Line_Color = New Pen(Trim_LineColor, Trim_LineSize)
+            Using Line_Color As New Pen(Trim_LineColor, Trim_LineSize)
             Dim Obj As Object
             Obj = sender.Name
             ' Names come from SizableLine.ToString in the constructor. Index 1 and 3 (Left, Right)
@@ -462,6 +461,7 @@ Public Class TrimControl
             If Obj = ResizeLine(0).Name OrElse Obj = ResizeLine(2).Name Then
                 e.Graphics.DrawLine(Line_Color, 0, 0, sender.Width, 0)
             End If
+            End Using
         Catch ex As Exception
             LogsForm_Add(ex.Message & "Cannot Invoke " & sender.Name & "", LogsSection.ErrorMsg)
         End Try
