@@ -74,7 +74,7 @@ Public Class ColorLinearGradientEditor
             Using br As New System.Drawing.Drawing2D.LinearGradientBrush(e.Bounds, grad.ColorA, grad.ColorB, System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
                 e.Graphics.FillRectangle(br, e.Bounds)
             End Using
-            e.Graphics.DrawRectangle(borderPen, 1, 1, e.Bounds.Width - 1, e.Bounds.Height - 1)
+            e.Graphics.DrawRectangle(borderPen, e.Bounds.X, e.Bounds.Y, e.Bounds.Width - 1, e.Bounds.Height - 1)
         End Using
     End Sub
 End Class
