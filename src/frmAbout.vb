@@ -94,8 +94,8 @@ Public Class frmAbout
     End Sub
 
     Private Sub FrmAbout_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        SecondImage.Dispose()
         If e.CloseReason = CloseReason.UserClosing Then
-            SecondImage.Dispose()
             MyBase.Dispose()
         End If
     End Sub
