@@ -201,7 +201,9 @@ Partial Public Class frmDVDSelectMenu
 
                     ' Stretched to 1024x768 whatever the source aspect: a 1920x1080 photo is
                     ' squeezed from 16:9 to 4:3.
-                    Me.UserBackgroundImage = MediaTools.ResizeImage(Image.FromFile(Me.TextBox_Background.Text), New Size(1024, 768), MediaTools.ImageSizeStyle.Stretch)
+                    Using SourceImage As Image = Image.FromFile(Me.TextBox_Background.Text)
+                        Me.UserBackgroundImage = MediaTools.ResizeImage(SourceImage, New Size(1024, 768), MediaTools.ImageSizeStyle.Stretch)
+                    End Using
                     Me.CreateMenuPreview()
                 End If
             End If
