@@ -44,9 +44,9 @@ Partial Public Class frmDVDSelectMenu
 BuildButtonText:
                 buttontext = ""
                 If GetDVDMenuDesignTag(Current_TemplateSource, "Button_Text", "") = "" Then
-                    ' ButtonTextUser is built from the video titles only when empty, so texts
-                    ' already held there are reused instead of being regenerated.
-                    If ButtonTextUser = "" Then
+                    ' ButtonTextUser is built from the video titles when empty or when its count
+                    ' no longer matches the videos; otherwise texts held there are reused.
+                    If ButtonTextUser = "" OrElse UBound(Split(ButtonTextUser, ";")) + 1 <> FileList.Count Then
                         For i As Integer = 0 To FileList.Count - 1
                             If buttontext <> "" Then
                                 buttontext &= ";"
@@ -95,7 +95,9 @@ BuildButtonText:
                         Button_BackgroundBrowse.Image = My.Resources.dvd_menu_remove
                         Button_BackgroundBrowse.BackColor = SkinColors.Color_Button_Remove
                         ' The user picture is stretched to 1024x768 whatever its aspect ratio.
-                        UserBackgroundImage = ResizeImage(Image.FromFile(TextBox_Background.Text), New Size(1024, 768), ImageSizeStyle.Stretch)
+                        Dim sourceimage As Image = Image.FromFile(TextBox_Background.Text)
+                        UserBackgroundImage = ResizeImage(sourceimage, New Size(1024, 768), ImageSizeStyle.Stretch)
+                        If UserBackgroundImage IsNot sourceimage Then sourceimage.Dispose()
                     Else
                         MessageBox.Show(My.Resources.GlobalString.OpenPreset_FileNotFound & ": " & GetDVDMenuDesignTag(Current_TemplateSource, "User_Background", ""), "", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Button_BackgroundBrowse.Tag = "nothing"
@@ -194,7 +196,10 @@ BuildButtonText:
                         screenshotpos = Split(GetDVDMenuDesignTag(Current_TemplateSource, "ScreenShot_" & titlenumber.ToString, ""), ";")
                         ' The screenshot is first fitted into 320x240, then scaled into the
                         ' slot rectangle.
-                        g.DrawImage(ResizeImage(FileList.GetScreenShot(titleindex), New Size(320, 240), ImageSizeStyle.Center), CInt(screenshotpos(0)), CInt(screenshotpos(1)), CInt(screenshotpos(2)), CInt(screenshotpos(3)))
+                        Dim screenshot As Image = FileList.GetScreenShot(titleindex)
+                        Dim resizedshot As Image = ResizeImage(screenshot, New Size(320, 240), ImageSizeStyle.Center)
+                        g.DrawImage(resizedshot, CInt(screenshotpos(0)), CInt(screenshotpos(1)), CInt(screenshotpos(2)), CInt(screenshotpos(3)))
+                        If resizedshot IsNot screenshot Then resizedshot.Dispose()
                         g.DrawImage(MenuImageRes.GetImage(titleImage(4)), CInt(titleImage(0)), CInt(titleImage(1)), CInt(titleImage(2)), CInt(titleImage(3)))
                         AddSelectImage(CInt(Val(titleImage(0))), CInt(Val(titleImage(1))), CInt(Val(titleImage(2))), CInt(Val(titleImage(3))), "Type_Title_Button_Background_" & titlenumber.ToString)
 
@@ -266,6 +271,8 @@ BuildButtonText:
 
                     ' Each pass replaces the previous page, so the panel ends up showing page
                     ' Current_Page.
+                    g.Dispose()
+                    If MenuImage IsNot Nothing Then MenuImage.Dispose()
                     MenuImage = creatingbmp
                 Next
 
