@@ -20,25 +20,25 @@ Public Class frmLogs
         Dim Buf As String = "="
         ' The sliders hold tenths and "/" divides as floating point, so 15 gives "1.5". Gamma, R,
         ' G and B run from 1 to 100, which gives 0.1 to 10.
-        Buf = Buf & (TrackBar_Gamma.Value / 10).ToString
+        Buf = Buf & (TrackBar_Gamma.Value / 10).ToString(System.Globalization.CultureInfo.InvariantCulture)
         Buf = Buf & ":"
         ' Contrast runs from -20 to 20, which gives -2 to 2.
-        Buf = Buf & (TrackBar_Contrast.Value / 10).ToString
+        Buf = Buf & (TrackBar_Contrast.Value / 10).ToString(System.Globalization.CultureInfo.InvariantCulture)
         Buf = Buf & ":"
         ' Brightness runs from -10 to 10, which gives -1 to 1.
-        Buf = Buf & (TrackBar_Brightness.Value / 10).ToString
+        Buf = Buf & (TrackBar_Brightness.Value / 10).ToString(System.Globalization.CultureInfo.InvariantCulture)
         Buf = Buf & ":"
         ' Saturation runs from 0 to 30, which gives 0 to 3.
-        Buf = Buf & (TrackBar_Saturation.Value / 10).ToString
+        Buf = Buf & (TrackBar_Saturation.Value / 10).ToString(System.Globalization.CultureInfo.InvariantCulture)
         Buf = Buf & ":"
-        Buf = Buf & (TrackBar_R.Value / 10).ToString
+        Buf = Buf & (TrackBar_R.Value / 10).ToString(System.Globalization.CultureInfo.InvariantCulture)
         Buf = Buf & ":"
-        Buf = Buf & (TrackBar_G.Value / 10).ToString
+        Buf = Buf & (TrackBar_G.Value / 10).ToString(System.Globalization.CultureInfo.InvariantCulture)
         Buf = Buf & ":"
-        Buf = Buf & (TrackBar_B.Value / 10).ToString
+        Buf = Buf & (TrackBar_B.Value / 10).ToString(System.Globalization.CultureInfo.InvariantCulture)
         Buf = Buf & ":"
         ' Weight runs from 0 to 10, which gives 0 to 1.
-        Buf = Buf & (TrackBar_Weight.Value / 10).ToString
+        Buf = Buf & (TrackBar_Weight.Value / 10).ToString(System.Globalization.CultureInfo.InvariantCulture)
         ' Hue is written in whole degrees from -180 to 180, not divided by ten. At zero it is left
         ' out, so the string keeps eight fields.
         If TrackBar_Hue.Value <> 0 Then Buf = Buf & ":" & TrackBar_Hue.Value.ToString
