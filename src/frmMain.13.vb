@@ -62,7 +62,7 @@ Partial Public Class FrmMain
             Dim FileCount As Integer = MainModule.FileList.Count
 
             'si "créer iso" est sélectionné, mais ne dépend pas du nombre de fichiers
-            If Converter.Output_FormatType = ",ISO" Or Converter.Output_FormatType = ".DCIM" Then
+            If Converter.Output_FormatType = ".ISO" Or Converter.Output_FormatType = ".DCIM" Then
                 ' These output types count one extra 100-unit step on top of the files.
                 FileCount = FileCount + 1
 
