@@ -44,6 +44,6 @@ Public Class frmNewPreset
 
     Private Sub TextBox_Name_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox_Name.KeyPress
         ' Chr(13) is Enter; setting DialogResult closes a modal form with OK.
-        If e.KeyChar = Chr(13) Then Me.DialogResult = DialogResult.OK
+        If e.KeyChar = Chr(13) AndAlso Trim(Me.TextBox_Name.Text) <> "" Then Me.DialogResult = DialogResult.OK
     End Sub
 End Class
