@@ -47,9 +47,9 @@ Public Class FrmRename
                     'Don't allow backslash
                     If CleanInput(CStr(e.KeyChar)) = "" Then e.Handled = True
             End Select
-            ' Setting DialogResult closes the modal dialog with OK. This happens even when the
-            ' text is empty.
-            If e.KeyChar = vbCr Then Me.DialogResult = DialogResult.OK
+            ' Setting DialogResult closes the modal dialog with OK. This happens only when the
+            ' text is not empty.
+            If e.KeyChar = vbCr AndAlso Trim(Txt_Input.Text) <> "" Then Me.DialogResult = DialogResult.OK
         Catch ex As System.Exception
             LogsForm_Add(ex.Message + "Txt_Input_KeyPress: ", LogsSection.ErrorMsg)
         End Try
