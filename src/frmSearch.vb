@@ -11,6 +11,10 @@ Public Class frmSearch
     ''' </summary>
     Dim CancelSearchingDB As Boolean = False
     ''' <summary>
+    ''' The text changed while a search was running, so a new search follows it
+    ''' </summary>
+    Dim SearchPending As Boolean = False
+    ''' <summary>
     ''' The presets are loaded only the first time the form is activated
     ''' </summary>
     Dim FormIsLoaded As Boolean = False
@@ -92,13 +96,16 @@ Public Class frmSearch
 
     ''' <summary>
     ''' A new search starts only when none is running, because DoEvents inside the loop can re-enter
-    ''' this handler. The flag is reset so the KeyDown that preceded does not cut the new search
-    ''' short.
+    ''' this handler; otherwise it is queued to run when the running one ends. The flag is reset so
+    ''' the KeyDown that preceded does not cut the new search short.
     ''' </summary>
     Private Sub TextBox_Search_KeyUp(sender As Object, e As KeyEventArgs) Handles TextBox_Search.KeyUp
         If IsSearchingDB = False Then
+            SearchPending = False
             CancelSearchingDB = False
             SearchDB()
+        Else
+            SearchPending = True
         End If
     End Sub
 
@@ -181,6 +188,14 @@ Public Class frmSearch
             ProgressBar_Search.Visible = False
             IsSearchingDB = False
 
+            ' Keys typed while the loop ran have not been searched yet
+            If SearchPending AndAlso Me.Visible Then
+                SearchPending = False
+                CancelSearchingDB = False
+                SearchDB()
+                Exit Sub
+            End If
+
             If FlowLayoutPanel_Found.Controls.Count = 0 And Trim(TextBox_Search.Text) <> "" Then
                 LogsForm_Add("No preset found for the search: " & TextBox_Search.Text, LogsSection.ErrorMsg)
             End If
@@ -261,6 +276,7 @@ Public Class frmSearch
             ' Stops the current search first
             If IsSearchingDB = True Then
                 CancelSearchingDB = True
+                SearchPending = False
                 My.Application.DoEvents()
             End If
 
