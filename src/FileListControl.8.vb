@@ -60,7 +60,7 @@ Partial Public Class FileListControl
     Public Sub [Lock](Value As Boolean)
         Try
             CanvasIsLock = Value
-            If Count() > 1 Then ShowRenameBox(-1, False)
+            If Count() > 0 Then ShowRenameBox(-1, False)
 
             ' The edit, subtitle and audio collections must hold at least as many items as
             ' FilePanelRow.
