@@ -287,6 +287,17 @@ Public Class ConvertTests
         Dim Size As Long = New FileInfo(Output).Length
         Thread.Sleep(1000)
         Assert.Equal(Size, New FileInfo(Output).Length)
+        ' Asked whether to stop (as when the window closes), No keeps the conversion, still paused.
+        Main.BeginInvoke(New Action(Sub() Converter.Cancel(True)))
+        Dim Question As Form = Nothing
+        WaitUntil(Function()
+                      Question = OnUi(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(Form) Form.GetType.Name = "MessageBoxForm" AndAlso Form.Visible))
+                      Return Question IsNot Nothing
+                  End Function)
+        OnForm(Question, Sub() Question.DialogResult = DialogResult.No)
+        WaitUntil(Function() Not OnUi(Function() Application.OpenForms.Cast(Of Form).Contains(Question)))
+        Thread.Sleep(500)
+        Assert.Equal("T", ProcessStat(Pid)(0))
         OnUi(Function() CallPrivate(Main, "Buttons_ClickAction", Main.Button_Pause, EventArgs.Empty))
         WaitUntil(Function() ProcessStat(Pid)(0) <> "T", 5)
         Assert.NotEqual("T", ProcessStat(Pid)(0))
