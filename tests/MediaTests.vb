@@ -298,6 +298,15 @@ Public Class MediaTests
         End Sub)
         Dim Added = RowsWhenAdded(2)
         Assert.Equal({"dropped.mp4", "song.mp3"}, Added.Select(Function(r) r.Title).ToArray)
+
+        ' A dropped folder is searched for media, a read-only one too.
+        Dim Shelf As String = Directory.CreateDirectory(Path.Combine(Folder, "shelf")).FullName
+        File.Copy(Clip("shelved.mp4"), Path.Combine(Shelf, "shelved.mp4"), True)
+        File.SetAttributes(Shelf, FileAttributes.Directory Or FileAttributes.ReadOnly)
+        ClearList()
+        Later(Sub() GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.Panel_DragFile, {New DragEventArgs(New DataObject(DataFormats.FileDrop, {Shelf}), 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy)}))
+        Assert.Equal("shelved.mp4", RowsWhenAdded(1).Single.Title)
+        File.SetAttributes(Shelf, FileAttributes.Directory)
     End Sub
 
     <Fact>
