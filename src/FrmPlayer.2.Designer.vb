@@ -1,4 +1,0 @@
-Partial Class FrmPlayer
-    Inherits System.Windows.Forms.Form
-
-End Class
