@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
-''' Jobs 16-20: converting the list with a preset (output buttons, Convert menu, Search), the web
+''' Converting the list with a preset (output buttons, Convert menu, Search), the web
 ''' page, merging, and a slideshow row; and the rules they rest on.
 ''' </summary>
 <Collection("Program")>
@@ -149,7 +149,7 @@ Public Class ConvertTests
 #Region "Jobs"
 
     <Fact>
-    Public Sub Job16_TheOutputButtonConvertsEveryRowToThePresetAndShowsTheFinishedDialog()
+    Public Sub TheOutputButtonConvertsEveryRowToThePresetAndShowsTheFinishedDialog()
         AddRow(MakeClip("a.mp4", 2))
         AddRow(MakeClip("b.mp4", 1))
 
@@ -172,7 +172,7 @@ Public Class ConvertTests
     End Sub
 
     <Fact>
-    Public Sub Job17_SearchFindsAPresetByDeviceNameAndConvertsWithIt()
+    Public Sub SearchFindsAPresetByDeviceNameAndConvertsWithIt()
         AddRow(MakeClip("a.mp4", 1))
         Dim Found As String() = {}
         Dim Offered As String = ""
@@ -198,7 +198,7 @@ Public Class ConvertTests
     End Sub
 
     <Fact>
-    Public Sub Job18_AWebPresetWithTheWebPageWritesTheVideosAndAPageThatPlaysThem()
+    Public Sub AWebPresetWithTheWebPageWritesTheVideosAndAPageThatPlaysThem()
         AddRow(MakeClip("a.mp4", 1))
         AddRow(MakeClip("b.mp4", 1))
 
@@ -219,7 +219,7 @@ Public Class ConvertTests
     ''' Not activated, each row gives the trial's third of its length: 6 s and 3 s make 3 s.
     ''' </summary>
     <Fact>
-    Public Sub Job19_MergeAllIntoOneFileWritesOneFileOfTheRowsTrialShares()
+    Public Sub MergeAllIntoOneFileWritesOneFileOfTheRowsTrialShares()
         AddRow(MakeClip("a.mp4", 6), 6)
         AddRow(MakeClip("b.mp4", 3), 3)
 
@@ -232,7 +232,7 @@ Public Class ConvertTests
     End Sub
 
     <Fact>
-    Public Sub Job20_ASlideshowRowConvertsToAVideoOfItsPicturesWithItsMusic()
+    Public Sub ASlideshowRowConvertsToAVideoOfItsPicturesWithItsMusic()
         Dim Record As String = "IMAGESEQUENCE_" & vbCrLf & "SlideshowImageCount_ 3" & vbCrLf
         For Picture As Integer = 1 To 3
             Dim PicturePath As String = Path.Combine(Work, "p" & Picture & ".png")
@@ -269,7 +269,7 @@ Public Class ConvertTests
     ''' <summary>
     ''' Pause holds the encoder and resumes it, the priority menu sets its priority, Stop ends it
     ''' and marks the row failed with no file left. (The bottom buttons' handler,
-    ''' Buttons_ClickAction, is wired by the media work; it is called here as its clicks would.)
+    ''' Buttons_ClickAction, is called here as its clicks would.)
     ''' </summary>
     <Fact>
     Public Sub PausePriorityAndStopActOnTheRunningEncoder()

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
-''' Job 14: the video editor (FrmEditVideo) opened from a row's Edit button, its controls, Apply
+''' The video editor (FrmEditVideo) opened from a row's Edit button, its controls, Apply
 ''' storing the edits on the row, previous/next, and the equaliser presets.
 ''' </summary>
 <Collection("Program")>

@@ -168,7 +168,7 @@ End Module
 Public Class ListTests
 
     ''' <summary>
-    ''' Job 10: a click selects a row, Down moves the selection, the row's up arrow moves it up and
+    ''' A click selects a row, Down moves the selection, the row's up arrow moves it up and
     ''' Edit > Remove removes it; the list shows the order and the count.
     ''' </summary>
     <Fact>
@@ -201,7 +201,7 @@ Public Class ListTests
     End Sub
 
     ''' <summary>
-    ''' Job 11: the list's settings button opens the rename-all menu; "Numbers" asks FrmRename for
+    ''' The list's settings button opens the rename-all menu; "Numbers" asks FrmRename for
     ''' the first number and renames every row, keeping its extension.
     ''' </summary>
     <Fact>
@@ -226,7 +226,7 @@ Public Class ListTests
     End Sub
 
     ''' <summary>
-    ''' Job 12: the row's info line opens FrmProperties for that row: its file's folder, type,
+    ''' The row's info line opens FrmProperties for that row: its file's folder, type,
     ''' size, length, frame size and tracks; Copy all puts them on the clipboard.
     ''' </summary>
     <Fact>
@@ -262,8 +262,7 @@ Public Class ListTests
 
     ''' <summary>
     ''' File > Properties shows the selected row modally; while the window is already open from a
-    ''' row it is not shown again. (The menu item is wired by the adding-media work, so its
-    ''' handler is called here as the item's click would.)
+    ''' row it is not shown again. (The menu item's handler is called here as its click would.)
     ''' </summary>
     <Fact>
     Public Sub FileProperties_ModalOrAlreadyOpenFromARow()

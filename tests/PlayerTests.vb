@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
-''' Job 13: a row's thumbnail opens FrmPlayer, which plays the row with mplayer drawn in its picture
+''' A row's thumbnail opens FrmPlayer, which plays the row with mplayer drawn in its picture
 ''' box; the player's controls reach mplayer.
 ''' </summary>
 <Collection("Program")>

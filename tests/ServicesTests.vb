@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
-''' Jobs 9 and 23-29: add from URL, preferences, activation, trial reminder, updates, feedback,
+''' Add from URL, preferences, activation, trial reminder, updates, feedback,
 ''' about and links, closing; against the web stand-in that tests/run.sh starts.
 ''' </summary>
 <Collection("Program")>
