@@ -135,7 +135,7 @@ Partial Public Class FileListControl
         Catch ex As Exception
             ' On failure this logs the row index and still falls through, so the refresh and event
             ' below run anyway.
-            LogsForm_Add(ex.Message & Text1 & RowIndex.ToString() & Text4, LogsSection.ErrorMsg)
+            LogsForm_Add(ex.Message & LogRowIndex & RowIndex.ToString() & LogRemoveRow, LogsSection.ErrorMsg)
 
         End Try
 
@@ -170,7 +170,7 @@ Partial Public Class FileListControl
             FilePanelEditedTag(RowIndex).Refresh()
 
         Catch ex As Exception
-            LogsForm_Add(ex.Message & Text1 & RowIndex.ToString() & Text3, LogsSection.ErrorMsg)
+            LogsForm_Add(ex.Message & LogRowIndex & RowIndex.ToString() & LogRemove, LogsSection.ErrorMsg)
 
         End Try
 
@@ -237,7 +237,7 @@ Partial Public Class FileListControl
             CurrentSelectedRow = 0
 
         Catch ex As Exception
-            LogsForm_Add(ex.Message & Text5, LogsSection.ErrorMsg)
+            LogsForm_Add(ex.Message & LogRemoveAll, LogsSection.ErrorMsg)
 
         End Try
 
@@ -264,7 +264,7 @@ Partial Public Class FileListControl
             Next
 
         Catch ex As Exception
-            LogsForm_Add(ex.Message & Text6, LogsSection.ErrorMsg)
+            LogsForm_Add(ex.Message & LogSelectAll, LogsSection.ErrorMsg)
 
         End Try
 
@@ -279,7 +279,7 @@ Partial Public Class FileListControl
             Return FilePanelRow.Count
 
         Catch ex As Exception
-            LogsForm_Add(ex.Message & Text7, LogsSection.ErrorMsg)
+            LogsForm_Add(ex.Message & LogSelectNone, LogsSection.ErrorMsg)
 
         End Try
 
@@ -294,7 +294,7 @@ Partial Public Class FileListControl
             Return FilePanelSelect(RowIndex).Checked
 
         Catch ex As Exception
-            LogsForm_Add(ex.Message & Text1 & RowIndex.ToString() & Text8, LogsSection.ErrorMsg)
+            LogsForm_Add(ex.Message & LogRowIndex & RowIndex.ToString() & LogSetTitle, LogsSection.ErrorMsg)
             ' An invalid RowIndex returns False instead of raising an error.
             Return False
 

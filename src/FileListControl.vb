@@ -1,17 +1,17 @@
 Partial Public Class FileListControl
-    Private Const Text1 As String = " Row index: "
-    Private Const Text3 As String = " (remove)"
-    Private Const Text4 As String = " (remove row)"
-    Private Const Text5 As String = " (remove all)"
-    Private Const Text6 As String = " (select all)"
-    Private Const Text7 As String = " (select none)"
-    Private Const Text8 As String = " (set title)"
+    Private Const LogRowIndex As String = " Row index: "
+    Private Const LogRemove As String = " (remove)"
+    Private Const LogRemoveRow As String = " (remove row)"
+    Private Const LogRemoveAll As String = " (remove all)"
+    Private Const LogSelectAll As String = " (select all)"
+    Private Const LogSelectNone As String = " (select none)"
+    Private Const LogSetTitle As String = " (set title)"
     Private Const BlankLine As String = vbCrLf
     ''' <summary>
     ''' Separators of the title and ID lists a row is added with.
     ''' </summary>
-    Private Const GStrSeparatorItem As String = DarkRedTm
-    Private Const GStrSeparatorItemID As String = DarkRedTm
+    Private Const GStrSeparatorItem As String = EntrySeparator
+    Private Const GStrSeparatorItemID As String = EntrySeparator
     ''' <summary>
     ''' ItemData of the entries added to a row's audio and subtitle lists from a file, and of the
     ''' no-subtitle entry (the row's record), before which an added subtitle goes.

@@ -241,7 +241,7 @@ Partial Public Class FrmMain
 
 				For I As Integer = 0 To MediaTools.Dictionary_Input_Format.Count - 1
 
-					UnauthorizedUploader &= "*." & MediaTools.Dictionary_Input_Format.Keys.ElementAtOrDefault(I) & MediaTools.DarkRedTm
+					UnauthorizedUploader &= "*." & MediaTools.Dictionary_Input_Format.Keys.ElementAtOrDefault(I) & MediaTools.EntrySeparator
 
 				Next
 

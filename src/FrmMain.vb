@@ -134,7 +134,7 @@ Partial Public Class FrmMain
                         ' Builds a pattern list such as "*.mp4_*.avi_" from the input format keys,
                         ' each followed by the separator AddFolder splits on.
                         For i = 0 To MediaTools.Dictionary_Input_Format.Count - 1
-                            InputFiles &= "*." & MediaTools.Dictionary_Input_Format.Keys(i) & MediaTools.DarkRedTm
+                            InputFiles &= "*." & MediaTools.Dictionary_Input_Format.Keys(i) & MediaTools.EntrySeparator
                         Next
                         Dim FolderFile As List(Of String) = MediaTools.AddFolder(LocalFilePath(0), 500, InputFiles)
                         If FolderFile.Count > 0 Then MediaTools.AddFile(FolderFile.ToArray, False)

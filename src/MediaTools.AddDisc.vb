@@ -93,7 +93,7 @@ Partial Module MediaTools
                         ' the row's subtitle picker.
                         InStr3 = MSG_Error
                     Else
-                        InStr3 &= DarkRedTm
+                        InStr3 &= EntrySeparator
                     End If
 
                     ShortMovieCount = ShortMovieCount + 1

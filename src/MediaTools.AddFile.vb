@@ -111,7 +111,7 @@ Partial Module MediaTools
                             If SubtitleID = "N/A" Then
                                 SubtitleID = MSG_Error
                             Else
-                                SubtitleID &= DarkRedTm
+                                SubtitleID &= EntrySeparator
                             End If
                             ' The thumbnail is taken at 8 s, or at half the length for shorter
                             ' clips. For example, 5.9 s is rounded by CLng to 6, and 6 \ 2
@@ -142,7 +142,7 @@ Partial Module MediaTools
                             ' Audio and GIF thumbnails use a fixed 250x250 box with AutoResize
                             ' instead of the list's image size. The bare separators leave the row
                             ' without subtitle and audio pickers.
-                            MainModule.FileList.Add(Path.GetFileName(FilePath), MediaFileInfo, DarkRedTm, DarkRedTm, DarkRedTm, DarkRedTm,
+                            MainModule.FileList.Add(Path.GetFileName(FilePath), MediaFileInfo, EntrySeparator, EntrySeparator, EntrySeparator, EntrySeparator,
                                 GetThumbnail(CType(InputType, M_MediaType), AudioScreenShot, 250, 250, ImageSizeStyle.AutoResize), MediaData)
                         ' All still images go into one slideshow entry. The first list entry
                         ' with a slideshow image count is the one to extend.
@@ -160,7 +160,7 @@ Partial Module MediaTools
                                 MediaData = "IMAGESEQUENCE_" & vbCrLf & "SlideshowImageCount_ 1" & vbCrLf & "AslideTime 5" & vbCrLf & "SlideshowType transition " & ImageSizeStyle.AutoResize.ToString() & vbCrLf & "EnableBackground 0" & vbCrLf & "BackgroundColor 255,0,0,0" & vbCrLf & "ExtraAudioFilename " & vbCrLf & "SlideshowVideoWidth 640" & vbCrLf & "SlideshowVideoHeight 480" & vbCrLf & "SlideshowFramerate 25" & vbCrLf & "SlideshowImage_1 " & FilePath & vbCrLf
                                 SlideImage = Image.FromFile(FilePath)
                                 MediaFileInfo = "00:00:05.00|1 " & My.Resources.GlobalString.AddFile_Image
-                                MainModule.FileList.Add(My.Resources.GlobalString.AddFile_PhotoSlideshow, MediaFileInfo, DarkRedTm, DarkRedTm, DarkRedTm, DarkRedTm,
+                                MainModule.FileList.Add(My.Resources.GlobalString.AddFile_PhotoSlideshow, MediaFileInfo, EntrySeparator, EntrySeparator, EntrySeparator, EntrySeparator,
                                     GetThumbnail(CType(InputType, M_MediaType), SlideImage, MainModule.FileList.ImageWidth, MainModule.FileList.ImageHeight, ImageSizeStyle.AutoCropping), MediaData)
                             Else
                                 SlideShowData = MainModule.FileList.GetFileData(SlideShowIndex)
@@ -209,7 +209,7 @@ Partial Module MediaTools
                             ' count.
                             MediaFileInfo = GIF_FrameCount(FilePath).ToString() & My.Resources.GlobalString.AddFile_Frames & "|" & GifSize & "|" & RoundObjectSize(BytesConvert(CStr(FileData.Length)))
                             GifScreenShot = Converter.GetScreenShot(ConverterControl.InputTypeName.IsAnimatedGIF, FilePath, 1, 0, 0)
-                            MainModule.FileList.Add(Path.GetFileName(FilePath), MediaFileInfo, "N/A", DarkRedTm, DarkRedTm, DarkRedTm,
+                            MainModule.FileList.Add(Path.GetFileName(FilePath), MediaFileInfo, "N/A", EntrySeparator, EntrySeparator, EntrySeparator,
                                 GetThumbnail(CType(InputType, M_MediaType), GifScreenShot, 250, 250, ImageSizeStyle.AutoResize), MediaData)
                     End Select
                 End If

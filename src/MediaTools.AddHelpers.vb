@@ -40,16 +40,16 @@ Partial Module MediaTools
     ''' <param name="FileInfoStr">媒体信息包</param>
     Public Function GetAudioNameList(ByVal AudioIDList As String, ByVal FileInfoStr As String) As String
         Try
-            Dim DarkRedTmAudioIDList As String() = Split(AudioIDList, DarkRedTm, -1, CompareMethod.Text)
+            Dim AudioIDs As String() = Split(AudioIDList, EntrySeparator, -1, CompareMethod.Text)
             Dim AudioNameList As String = ""
 
-            For Each DarkRedTmAudioID As String In DarkRedTmAudioIDList
+            For Each AudioID As String In AudioIDs
 
-                If AudioNameList <> "" Then AudioNameList += DarkRedTm
+                If AudioNameList <> "" Then AudioNameList += EntrySeparator
 
                 ' GetMediaInfo answers "N/A" for an ID without a language.
-                If GetMediaInfo(FileInfoStr, MediaTools.MediaInfoType.AUDIO_ID_LANG, DarkRedTmAudioID) <> "N/A" Then
-                    AudioNameList += GetMediaInfo(FileInfoStr, MediaTools.MediaInfoType.AUDIO_ID_LANG, DarkRedTmAudioID)
+                If GetMediaInfo(FileInfoStr, MediaTools.MediaInfoType.AUDIO_ID_LANG, AudioID) <> "N/A" Then
+                    AudioNameList += GetMediaInfo(FileInfoStr, MediaTools.MediaInfoType.AUDIO_ID_LANG, AudioID)
                 End If
                 ' A first ID without a name is ByDefault, so each later ID keeps its slot (a
                 ' nameless one an empty slot).
@@ -68,12 +68,12 @@ Partial Module MediaTools
     ''' <param name="AddNoneItem">增加“ＮＯＮＥ”项</param>
     Public Function GetSubtitleNameList(ByVal SubtitleIDList As String, ByVal FileInfoStr As String, Optional ByVal AddNoneItem As Boolean = True) As String
         Try
-            Dim DarkRedTmSubtitleIDList As String() = Split(SubtitleIDList, DarkRedTm, -1, CompareMethod.Text)
+            Dim SubtitleIDs As String() = Split(SubtitleIDList, EntrySeparator, -1, CompareMethod.Text)
             Dim SubtitleNameList As String = ""
 
-            For Each DarkRedTmSubtitleID As String In DarkRedTmSubtitleIDList
-                If SubtitleNameList <> "" Then SubtitleNameList += DarkRedTm
-                Dim SubtitleName As String = GetMediaInfo(FileInfoStr, MediaTools.MediaInfoType.SUBTITLE_ID_LANG, DarkRedTmSubtitleID)
+            For Each SubtitleID As String In SubtitleIDs
+                If SubtitleNameList <> "" Then SubtitleNameList += EntrySeparator
+                Dim SubtitleName As String = GetMediaInfo(FileInfoStr, MediaTools.MediaInfoType.SUBTITLE_ID_LANG, SubtitleID)
                 If SubtitleName <> "" Then
                     SubtitleNameList += SubtitleName
                 End If
@@ -106,7 +106,7 @@ Partial Module MediaTools
                     Dim subFolders() As String            'Enumerate folders
                     ' Each pattern is searched separately, so a file matching two patterns is
                     ' listed twice.
-                    Dim PatternSplit As String() = Split(FilePattern, DarkRedTm, -1, CompareMethod.Text)
+                    Dim PatternSplit As String() = Split(FilePattern, EntrySeparator, -1, CompareMethod.Text)
 
                     For pj As Integer = 0 To PatternSplit.Length - 1
                         ' The list ends with a separator. Mono refuses the empty pattern after it,

@@ -84,7 +84,7 @@ Partial Module MediaTools
                         ' The ID lines are MPlayer's own, kept in the probe data.
                         If t.Contains("ID_AUDIO_ID=") Then
                             ' The first stream number replaces "N/A"; later ones are added after a
-                            ' DarkRedTm only if InStr finds no copy of them in Result. InStr matches
+                            ' EntrySeparator only if InStr finds no copy of them in Result. InStr matches
                             ' substrings, ignoring case, so a number is skipped when it is part of
                             ' one already kept. For example, with Result "0:11", a later "1" is
                             ' dropped.
@@ -95,9 +95,9 @@ Partial Module MediaTools
                                 ' Result cannot be "N/A" at this point, so a "0" after any real
                                 ' entry is never added.
                                 If t.Replace("ID_AUDIO_ID=", "") = "0" Then
-                                    If Trim(Result) = "" Then Result &= DarkRedTm & t.Replace("ID_AUDIO_ID=", "")
+                                    If Trim(Result) = "" Then Result &= EntrySeparator & t.Replace("ID_AUDIO_ID=", "")
                                 Else
-                                    Result &= DarkRedTm & t.Replace("ID_AUDIO_ID=", "")
+                                    Result &= EntrySeparator & t.Replace("ID_AUDIO_ID=", "")
                                 End If
                             End If
                         End If
@@ -121,7 +121,7 @@ Partial Module MediaTools
                             If Result = "N/A" Then
                                 Result = t.Replace("ID_SUBTITLE_ID=", "")
                             Else
-                                Result &= DarkRedTm & t.Replace("ID_SUBTITLE_ID=", "")
+                                Result &= EntrySeparator & t.Replace("ID_SUBTITLE_ID=", "")
                             End If
                         End If
                     Case MediaInfoType.SUBTITLE_ID_LANG

@@ -13,7 +13,7 @@ Partial Module MediaTools
         ' stops at the first other character: "12abc" gives 12, "abc" gives 0, no exception.
         Return Val(text)
     End Function
-    Function ech(description As String, pattern As String) As String
+    Function FilterEntry(description As String, pattern As String) As String
         Return description & pattern
     End Function
     Function ecv(first As String, second As String, third As String) As String

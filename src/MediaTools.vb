@@ -32,13 +32,13 @@ Partial Module MediaTools
     ''' Separates the entries of the audio and subtitle lists and of AddFolder's file patterns. A row's
     ''' list that is just this separator has no entries: FileListControl.Add hides its picker.
     ''' </summary>
-    Friend Const DarkRedTm As String = "_"
+    Friend Const EntrySeparator As String = "_"
     Friend Const ByDefault As String = "Default"
     ''' <summary>
     ''' What GetMediaInfo_RAW answers when a file or disc can't be read, and the ID list of a title
     ''' without subtitles.
     ''' </summary>
-    Friend Const MSG_Error As String = DarkRedTm
+    Friend Const MSG_Error As String = EntrySeparator
     Friend Const FrameSize_Unknown As String = "N/A×N/A"
     Friend Const AllString As String = "N/A"
     Public Const OutputFormat_DVD As String = "DVD"
@@ -53,10 +53,10 @@ Partial Module MediaTools
     ''' These run once, when the module is first used, so the resource text stays in that moment's
     ''' UI culture.
     ''' </summary>
-    Public AudioTrack_Input As String = ech(My.Resources.GlobalString.AudioFiles, Module1.bf(Of String)(3847762133UI))
-    Public Audio_Input As String = ech(My.Resources.GlobalString.AudioFiles, Module1.bf(Of String)(3203076129UI))
-    Public Photo_Input As String = ech(My.Resources.GlobalString.AllPhotoFiles, Module1.bf(Of String)(3594853164UI))
-    Public Format_Input As String = ech(My.Resources.GlobalString.AllSupportedVideoFiles, Module1.bf(Of String)(3035047885UI))
+    Public AudioTrack_Input As String = FilterEntry(My.Resources.GlobalString.AudioFiles, Module1.bf(Of String)(3847762133UI))
+    Public Audio_Input As String = FilterEntry(My.Resources.GlobalString.AudioFiles, Module1.bf(Of String)(3203076129UI))
+    Public Photo_Input As String = FilterEntry(My.Resources.GlobalString.AllPhotoFiles, Module1.bf(Of String)(3594853164UI))
+    Public Format_Input As String = FilterEntry(My.Resources.GlobalString.AllSupportedVideoFiles, Module1.bf(Of String)(3035047885UI))
 
 #End Region
 
