@@ -180,11 +180,11 @@ Partial Module MediaTools
     ''' "hh" holds only the hours within a day, so whole days are dropped. For example, 90061.5
     ''' seconds gives "01:01:01.50".
     ''' </summary>
-    Public Function Convert_TimeSecToHHMMSS(ByVal TimeInSeconds As Double, Optional ByVal ShowMilisecound As Boolean = False) As String
+    Public Function Convert_TimeSecToHHMMSS(ByVal TimeInSeconds As Double, Optional ByVal HideMilliseconds As Boolean = False) As String
         Dim TS3 As String
 
 
-        If ShowMilisecound = False Then
+        If HideMilliseconds = False Then
             TS3 = "hh\:mm\:ss\.ff"
         Else
             TS3 = "hh\:mm\:ss"
@@ -195,7 +195,7 @@ Partial Module MediaTools
             If TimeInSeconds >= 0 Then
                 ' "ff" cuts to hundredths without rounding. For example, 3.456 seconds gives
                 ' "00:00:03.45".
-                If ShowMilisecound = False Then
+                If HideMilliseconds = False Then
                     Dim t2 As TimeSpan = TimeSpan.FromSeconds(TimeInSeconds)
 
                     TS3 = t2.ToString("hh\:mm\:ss\.ff")
