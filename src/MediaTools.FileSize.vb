@@ -9,7 +9,6 @@ Partial Module MediaTools
     ''' </summary>
     Public Function RoundObjectSize(ByVal ObjectSize As String) As String
         Try
-            Dim _Return As String
             Dim _Byte As Integer = 1
             Dim _KB As Integer = 1024
             Dim _MB As Integer = 1048576
@@ -52,8 +51,7 @@ Partial Module MediaTools
                 End If
             End If
 
-            _Return = ObjectSize
-            Return _Return
+            Return ObjectSize
         Catch ex As Exception
             LogsForm_Add(ex.Message & " -> " & ObjectSize.ToString & "!", LogsSection.ErrorMsg)
             Return ObjectSize
@@ -70,7 +68,6 @@ Partial Module MediaTools
     Public Function IsFileEdited(ByVal RowIndex As Integer) As Boolean
         Try
             Dim _File As String
-            Dim _Return As Boolean
             Dim _IsEdited As Boolean = False
             _File = FileList.GetFileData(RowIndex)
 
@@ -96,8 +93,7 @@ Partial Module MediaTools
             If FileList.SelectedAudio(RowIndex) = "" And GetMediaInfo(_File, MediaInfoType.AUDIO_FORMAT, "") <> "" Then _IsEdited = True
             If FileList.SelectedSubtitle(RowIndex) = GlobalString.NoSubtitleItem Then _IsEdited = True
 
-            _Return = _IsEdited
-            Return _Return
+            Return _IsEdited
         Catch ex As Exception
             LogsForm_Add(ex.Message & " (File Index = " & RowIndex.ToString & ")", LogsSection.ErrorMsg)
             Return False
