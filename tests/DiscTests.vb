@@ -402,6 +402,9 @@ Public Class DiscTests
 
         ' The final action that follows: a burned disc has no output folder to open.
         Dim OpenFolder As Boolean = Within(Function()
+                                               ' Merging and the web page are earlier conversions' choices that stay set.
+                                               MainModule.MergeOutputFiles = False
+                                               MainModule.InsertVideoToMyWebPage = False
                                                GetType(FrmMain).GetMethod("FinalAction", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, {""})
                                                Return Application.OpenForms.OfType(Of FrmFinished).Single().Button_OpenFolder.Visible
                                            End Function)
