@@ -95,9 +95,9 @@ BuildButtonText:
                         Button_BackgroundBrowse.Image = My.Resources.dvd_menu_remove
                         Button_BackgroundBrowse.BackColor = SkinColors.Color_Button_Remove
                         ' The user picture is stretched to 1024x768 whatever its aspect ratio.
-                        Dim sourceimage As Image = Image.FromFile(TextBox_Background.Text)
-                        UserBackgroundImage = ResizeImage(sourceimage, New Size(1024, 768), ImageSizeStyle.Stretch)
-                        If UserBackgroundImage IsNot sourceimage Then sourceimage.Dispose()
+                        Using SourceImage As Image = Image.FromFile(TextBox_Background.Text)
+                            UserBackgroundImage = ResizeImage(SourceImage, New Size(1024, 768), ImageSizeStyle.Stretch)
+                        End Using
                     Else
                         MessageBox.Show(My.Resources.GlobalString.OpenPreset_FileNotFound & ": " & GetDVDMenuDesignTag(Current_TemplateSource, "User_Background", ""), "", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Button_BackgroundBrowse.Tag = "nothing"
@@ -196,10 +196,9 @@ BuildButtonText:
                         screenshotpos = Split(GetDVDMenuDesignTag(Current_TemplateSource, "ScreenShot_" & titlenumber.ToString, ""), ";")
                         ' The screenshot is first fitted into 320x240, then scaled into the
                         ' slot rectangle.
-                        Dim screenshot As Image = FileList.GetScreenShot(titleindex)
-                        Dim resizedshot As Image = ResizeImage(screenshot, New Size(320, 240), ImageSizeStyle.Center)
-                        g.DrawImage(resizedshot, CInt(screenshotpos(0)), CInt(screenshotpos(1)), CInt(screenshotpos(2)), CInt(screenshotpos(3)))
-                        If resizedshot IsNot screenshot Then resizedshot.Dispose()
+                        Using ResizedShot As Image = ResizeImage(FileList.GetScreenShot(titleindex), New Size(320, 240), ImageSizeStyle.Center)
+                            g.DrawImage(ResizedShot, CInt(screenshotpos(0)), CInt(screenshotpos(1)), CInt(screenshotpos(2)), CInt(screenshotpos(3)))
+                        End Using
                         g.DrawImage(MenuImageRes.GetImage(titleImage(4)), CInt(titleImage(0)), CInt(titleImage(1)), CInt(titleImage(2)), CInt(titleImage(3)))
                         AddSelectImage(CInt(Val(titleImage(0))), CInt(Val(titleImage(1))), CInt(Val(titleImage(2))), CInt(Val(titleImage(3))), "Type_Title_Button_Background_" & titlenumber.ToString)
 
