@@ -289,13 +289,16 @@ Public Class MediaTests
     <Fact>
     Public Sub DropFiles_OnTheListAddsARowForEachFile()
         Dim Dropped() As String = {Clip("dropped.mp4"), Song()}
-        ClearList()
-        Later(Sub()
-                  Dim Target As Control = Main.Panel_DragFile
-                  Assert.True(Target.AllowDrop)
-                  Dim Data As New DataObject(DataFormats.FileDrop, Dropped)
-                  GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Target, {New DragEventArgs(Data, 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy)})
-        End Sub)
+        Dim Drop = Sub(Paths() As String)
+                       ClearList()
+                       Later(Sub()
+                                 Dim Target As Control = Main.Panel_DragFile
+                                 Assert.True(Target.AllowDrop)
+                                 Dim Data As New DataObject(DataFormats.FileDrop, Paths)
+                                 GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Target, {New DragEventArgs(Data, 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy)})
+                             End Sub)
+                   End Sub
+        Drop(Dropped)
         Dim Added = RowsWhenAdded(2)
         Assert.Equal({"dropped.mp4", "song.mp3"}, Added.Select(Function(r) r.Title).ToArray)
 
@@ -303,8 +306,7 @@ Public Class MediaTests
         Dim Shelf As String = Directory.CreateDirectory(Path.Combine(Folder, "shelf")).FullName
         File.Copy(Clip("shelved.mp4"), Path.Combine(Shelf, "shelved.mp4"), True)
         File.SetAttributes(Shelf, FileAttributes.Directory Or FileAttributes.ReadOnly)
-        ClearList()
-        Later(Sub() GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.Panel_DragFile, {New DragEventArgs(New DataObject(DataFormats.FileDrop, {Shelf}), 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy)}))
+        Drop({Shelf})
         Assert.Equal("shelved.mp4", RowsWhenAdded(1).Single.Title)
         File.SetAttributes(Shelf, FileAttributes.Directory)
     End Sub
