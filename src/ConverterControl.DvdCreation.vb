@@ -25,9 +25,9 @@ Partial Public Class ConverterControl
             Dim tilevel2 = ""
 
 
-            ' Passing False overwrites any earlier script. Encoding.Default is the system ANSI
-            ' code page, so the file paths in the script are written in that encoding.
-            Dim outFile As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(AuthorScriptFilename, False, System.Text.Encoding.Default)
+            ' Passing False overwrites any earlier script. It is written as UTF-8 without a
+            ' byte-order mark, the encoding dvdauthor reads, so any path in it stays intact.
+            Dim outFile As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(AuthorScriptFilename, False, New System.Text.UTF8Encoding(False))
 
             tilevel = "end"
             If TotalTitle = 1 Then

@@ -49,9 +49,10 @@ Partial Public Class ConverterControl
             End If
         Catch ex As Exception
             LogsForm_Add(ex.Message & "Create Temp Foldler Error  : ", LogsSection.ErrorMsg)
-            ' On any failure the base directory itself is used, so callers still get a path.
-            TempFolder = InitDirectory
-            Return TempFolder
+            ' On any failure the base directory is returned, so callers still get a path. It is not
+            ' kept as TempFolder, which the cleanups delete with all its contents.
+            TempFolder = ""
+            Return InitDirectory
         End Try
 
     End Function
@@ -200,7 +201,7 @@ Partial Public Class ConverterControl
 
                     Run_PS2(MPlayerBD, "" & Temp_PathStr & "" & TitleNo.ToString & "" & TotalFrame.ToString & "" & FrameSecond.ToString & "" & MPlayer_CMD_String, ProcessReadLineMethod.ReadLine, False, True)
                     ' "00000" pads to five digits, so 1 becomes "00001".
-                    Collectins = Path.Combine(TempFolder, String.Format("\BDMV\STREAM\{0:00000}", TotalFrame) + ".m2ts")
+                    Collectins = Path.Combine(TempFolder, String.Format("BDMV\STREAM\{0:00000}", TotalFrame) + ".m2ts")
 
                 Case InputTypeName.IsSlideShow
 
@@ -292,9 +293,8 @@ Partial Public Class ConverterControl
                 My.Computer.FileSystem.DeleteFile(InputFileName)
             End If
 
-            ' Inputs are deleted before the output is checked, so they are removed even when no
-            ' output appears.
-            If DeleteInputFile = True Then
+            ' Inputs are deleted only once the merged output exists.
+            If DeleteInputFile = True And My.Computer.FileSystem.FileExists(Temp_OutputFileName) Then
 
                 If My.Computer.FileSystem.FileExists(InputFile_1) Then
                     My.Computer.FileSystem.DeleteFile(InputFile_1)

@@ -87,8 +87,8 @@ CancelProcess:
             End If
 
             ' Loops one line at a time and checks for cancellation on each pass until the process
-            ' has exited.
-            If Not PS.HasExited Then GoTo CancelProcess
+            ' has exited and its output is read to the end.
+            If Not PS.HasExited OrElse Not PS.StandardOutput.EndOfStream Then GoTo CancelProcess
 
 Process_Exited:
             ' A non-zero exit code also marks the run as cancelled, including a process killed by
@@ -429,6 +429,7 @@ EXIT_LOOP:
 
             RES = _ProcessResult
         Catch ex As Exception
+            _DisableCompleteEvent = False
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             MainModule.LogsForm_Add(ex.Message & "InfoProcess Error" & Param & vbCrLf, LogsSection.ErrorMsg)
             InfoProcess = ""

@@ -523,9 +523,9 @@ Partial Module MediaTools
             Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_Old, "colorchannelmixer=.393:.769:.189:0:.349:.686:.168:0:.272:.543:.131")
             ' A box blur of radius 2, applied once; the editor's Blur effect.
             Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_Blur, "boxblur=2:1")
-            ' The three numbers are the luma matrix width, the luma matrix height and the luma
-            ' amount.
-            Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_Sharpen, "unsharp=18:18:1.0")
+            ' The three numbers are the luma matrix width, the luma matrix height (odd, 3 to 23)
+            ' and the luma amount.
+            Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_Sharpen, "unsharp=17:17:1.0")
             ' negval replaces each red, green and blue value with the channel maximum minus the
             ' value. For 8-bit video, 200 becomes 55 and 0 becomes 255.
             Dictionary_FilterValue.Add(My.Resources.GlobalString.Setup_DataDictionary_FastNegate, "lutrgb=r=negval:g=negval:b=negval")

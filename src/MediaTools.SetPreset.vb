@@ -184,12 +184,13 @@ Partial Module MediaTools
         Dim GIFCount As Integer
 
         Try
-            Dim loGIF As Image = Image.FromFile(FileName) ' load an animated gif in to an img object
+            Using loGIF As Image = Image.FromFile(FileName) ' load an animated gif in to an img object
 
-            ' Frames are counted along the first dimension the image reports.
-            Dim foGFD As FrameDimension = New FrameDimension(loGIF.FrameDimensionsList(0)) ' create a frame dimensions object
+                ' Frames are counted along the first dimension the image reports.
+                Dim foGFD As FrameDimension = New FrameDimension(loGIF.FrameDimensionsList(0)) ' create a frame dimensions object
 
-            GIFCount = loGIF.GetFrameCount(foGFD) ' get the frame count for your frame dimensions object
+                GIFCount = loGIF.GetFrameCount(foGFD) ' get the frame count for your frame dimensions object
+            End Using
 
         Catch ex As Exception
             Return 0
@@ -205,11 +206,12 @@ Partial Module MediaTools
         Dim GIFSize As Size
 
         Try
-            Dim loGIF As Image = Image.FromFile(FileName) ' load an animated gif in to an img object
+            Using loGIF As Image = Image.FromFile(FileName) ' load an animated gif in to an img object
 
-            Dim foGFD As FrameDimension = New FrameDimension(loGIF.FrameDimensionsList(0)) ' create a frame dimensions object
+                Dim foGFD As FrameDimension = New FrameDimension(loGIF.FrameDimensionsList(0)) ' create a frame dimensions object
 
-            GIFSize = loGIF.Size()
+                GIFSize = loGIF.Size()
+            End Using
 
         Catch ex As Exception
             Return New Size(0, 0)

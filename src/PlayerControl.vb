@@ -947,9 +947,8 @@ Public Class PlayerControl
                 ExtraArg = ExtraArg & " -loop " & PlayLoop.ToString
             End If
             If StartTime <> "" Then
-                ' An empty DurationTime counts as 0, so StartTime survives only when it does not
-                ' exceed the given duration.
-                If Val(StartTime) > Val(DurationTime) Then
+                ' With a duration given, StartTime survives only when it does not exceed it.
+                If DurationTime <> "" And Val(StartTime) > Val(DurationTime) Then
                     StartTime = "0"
                 End If
                 ExtraArg = ExtraArg & " -ss " & StartTime
@@ -1309,10 +1308,10 @@ Public Class PlayerControl
             Return TempFolder
         Catch ex As Exception
             LogsForm_Add(ex.Message & ",Temp folder cache set:" & TempFolder & " cannot write", LogsSection.ErrorMsg)
-            ' After a failure the root itself becomes TempFolder. Since it is no longer empty,
-            ' later calls return it without retrying.
-            TempFolder = Root
-            Return TempFolder
+            ' After a failure the root is returned but not kept as TempFolder, which closing the
+            ' player deletes with all its contents; a later call tries again.
+            TempFolder = ""
+            Return Root
 
         End Try
 

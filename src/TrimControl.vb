@@ -246,10 +246,10 @@ Public Class TrimControl
         Try
             Dim CanvasHeight As Integer = MainCanvas.Height
             If CanvasSize = False Then
-                ' With CanvasSize False, Left and Width arrive as times, and both are scaled by
-                ' the full canvas width. Example: total 60000, canvas 600 and Left 15000 give 150
-                ' pixels.
-                Left = CInt(Math.Round(Left / Trim_Total_Time * MainCanvas.Width))
+                ' With CanvasSize False, Left and Width arrive as times. Left is scaled as GetStart
+                ' reads it back, by the canvas width minus Trim_MinWidth, and Width by the full
+                ' width. Example: total 60000, canvas 634, minimum 34 and Left 15000 give 150 pixels.
+                Left = CInt(Math.Round(Left / Trim_Total_Time * (MainCanvas.Width - Trim_MinWidth)))
                 Width = CInt(Math.Round(Width / Trim_Total_Time * MainCanvas.Width))
             End If
             ' Width is raised to the minimum before any layout. Left is not clamped here, so

@@ -229,6 +229,10 @@ Public Class ConvertTests
         Dim Files As String() = Directory.GetFiles(OutFolder)
         Assert.Equal({Path.Combine(OutFolder, "a.mp4")}, Files)
         Assert.InRange(Duration(Files(0)), 2.8, 3.3)
+
+        ' A merge that writes nothing (its first file is gone) keeps the other.
+        OnUi(Function() Converter.MergeMedia(Path.Combine(Work, "gone.mp4"), Files(0), Path.Combine(OutFolder, "ab.mp4"), True))
+        Assert.True(File.Exists(Files(0)))
     End Sub
 
     <Fact>
