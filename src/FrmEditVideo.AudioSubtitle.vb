@@ -48,9 +48,9 @@ Partial Public Class FrmEditVideo
                         Dim V9 As String = TrackBar_EQ_9.Value.ToString
                         Dim V10 As String = TrackBar_EQ_10.Value.ToString
 
-                        ' FindString returns the first item that begins with PresetName, ignoring
-                        ' case, or -1. That index is also used as the table row index.
-                        Dim ExistsRowIndex As Integer = ComboBox_EQ_Preset.FindString(PresetName, 0)
+                        ' FindStringExact returns the first item named PresetName, ignoring case,
+                        ' or -1. That index is also used as the table row index.
+                        Dim ExistsRowIndex As Integer = ComboBox_EQ_Preset.FindStringExact(PresetName, 0)
                         If ExistsRowIndex <> -1 Then
                             ' Built-in presets, whose "Default Preset" is "Yes", can never be
                             ' overwritten. The handler exits before anything is saved.

@@ -384,7 +384,7 @@ Partial Public Class FrmEditVideo
             Player.SubtitlePos = MyTrackBar_Subtitle_Position.Value
             Player.SubtitleFontSize = MyTrackBar_Subtitle_FontSize.Value
 
-            'FONTS ARE LOADED ONLY ONCE
+            'FONTS ARE LOADED ONLY ONCE; each file still selects its own saved font below
             If ComboBox_Subtitle_FontName.Items.Count >= 1 Then GoTo jump5
 
             Dim xi As Integer = 0
@@ -424,6 +424,7 @@ Partial Public Class FrmEditVideo
 
             ComboBox_Subtitle_FontName.DropDownStyle = ComboBoxStyle.DropDownList
 
+jump5:
             ' If the saved font name is not found, the first font in the list is selected.
             xi = ComboBox_Subtitle_FontName.FindString(GetMediaInfo(MediaData, MediaInfoType.EDIT_SUBTITLE_FONT_NAME))
             If xi >= 0 Then GoTo yes ' AFTER LOAD ALL FONTS, SET SELECTED FONT
@@ -433,7 +434,6 @@ yes:
 
             Label_SubtitleFontName.Text = My.Resources.GlobalString.frmEditVideo_ReadFileInfo_FontName & ": " & Replace(ComboBox_Subtitle_FontName.Text, "font://", "", 1, -1, CompareMethod.Text) & ""
 
-jump5:
             ' The font, position and size controls are shown only for DVD and Blu-ray. Other media
             ' jump to the code that hides them.
             If Not (MediaType = M_MediaType.MediaType_DVD Or MediaType = M_MediaType.MediaType_BD) Then GoTo jump3

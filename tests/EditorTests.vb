@@ -111,6 +111,19 @@ Public Class EditorTests
         Dim Form As FrmEditVideo = OpenEditor(1)
         Try
             Assert.Equal("two.mp4", OnUi(Function() Form.Text))
+            ' Once the preview has played a second, an effect goes on from where it is.
+            Dim Until As Date = Now.AddSeconds(30)
+            Dim Resumed As String = ""
+            Do Until Resumed <> "" OrElse Now > Until
+                Thread.Sleep(200)
+                Resumed = OnUi(Function()
+                                   If CDbl(PrivateField(Player(Form), "MediaInfo_PlayCurrentPosition")) < 1 Then Return ""
+                                   Form.Button_TabEffect.PerformClick()
+                                   CType(Form.FlowLayoutPanel_Effects.Controls(1), Button).PerformClick()
+                                   Return Player(Form).GetParameters()
+                               End Function)
+            Loop
+            Assert.Matches(" -ss [1-9]", Resumed)
             OnUi(Function()
                      Form.UpDown_TrimStart.Value = 1
                      Form.UpDown_TrimEnd.Value = 3
@@ -227,21 +240,22 @@ Public Class EditorTests
                      Return True
                  End Function)
             AnswerDialog("frmNewPreset", Sub(Dialog)
-                                             CType(Dialog, frmNewPreset).TextBox_Name.Text = "My test preset"
+                                             ' A name that begins a shipped one (Full Bass) is a new preset.
+                                             CType(Dialog, frmNewPreset).TextBox_Name.Text = "Full"
                                              CType(Dialog, frmNewPreset).Button_OK.PerformClick()
                                          End Sub)
             Thread.Sleep(500)
             Dim Saved As String = File.ReadAllText(UserFile)
-            Assert.Contains("<Name>My test preset</Name>", Saved)
+            Assert.Contains("<Name>Full</Name>", Saved)
             Assert.Contains("<_x0032_>7</_x0032_>", Saved)
-            Assert.Equal("My test preset", OnUi(Function() Form.ComboBox_EQ_Preset.Text))
+            Assert.Equal("Full", OnUi(Function() Form.ComboBox_EQ_Preset.Text))
 
             ' A new editor lists the user's preset again, and Remove deletes it from the file.
             CloseEditor(Form, False)
             Form = OpenEditor(0)
             OnUi(Function()
                      Form.Button_TabAudio.PerformClick()
-                     Form.ComboBox_EQ_Preset.SelectedIndex = Form.ComboBox_EQ_Preset.FindStringExact("My test preset")
+                     Form.ComboBox_EQ_Preset.SelectedIndex = Form.ComboBox_EQ_Preset.FindStringExact("Full")
                      Return True
                  End Function)
             Assert.Equal(7, OnUi(Function() Form.TrackBar_EQ_2.Value))
@@ -251,8 +265,8 @@ Public Class EditorTests
                  End Function)
             AnswerDialog("MessageBoxForm", Sub(Dialog) Dialog.DialogResult = DialogResult.Yes)
             Thread.Sleep(500)
-            Assert.DoesNotContain("My test preset", File.ReadAllText(UserFile))
-            Assert.Equal(-1, OnUi(Function() Form.ComboBox_EQ_Preset.FindStringExact("My test preset")))
+            Assert.DoesNotContain("<Name>Full</Name>", File.ReadAllText(UserFile))
+            Assert.Equal(-1, OnUi(Function() Form.ComboBox_EQ_Preset.FindStringExact("Full")))
         Finally
             CloseEditor(Form)
         End Try
@@ -272,6 +286,9 @@ Public Class EditorTests
             Assert.True(Seek.WhileDragging)
             Assert.False(Seek.After)
 
+            ' The first row has a subtitle font of its own, which shows once the editor steps to it.
+            Dim SavedFont As String = OnUi(Function() CType(Form.ComboBox_Subtitle_FontName.Items(Form.ComboBox_Subtitle_FontName.Items.Count - 1), Font).Name)
+            StoreEdits(New Dictionary(Of MediaTools.MediaInfoType, String) From {{MediaTools.MediaInfoType.EDIT_SUBTITLE_FONT_NAME, SavedFont}})
             OnUi(Function()
                      Form.Button_TabAdjust.PerformClick()
                      Form.Button_Rotation1.PerformClick()
@@ -279,6 +296,7 @@ Public Class EditorTests
                      Return True
                  End Function)
             Assert.Equal("one.mp4", OnUi(Function() Form.Text))
+            Assert.Equal(SavedFont, OnUi(Function() Form.ComboBox_Subtitle_FontName.Text))
             Assert.Equal("Mirror", Edit(1, MediaTools.MediaInfoType.EDIT_ROTATION))
             Assert.True(OnUi(Function() Form.Button_Rotation1.BackColor = SkinColors.Color_Button))
             OnUi(Function()
