@@ -55,8 +55,8 @@ Partial Public Class FileListControl
     End Function
     Private Sub FilePanelTitleTextBox_KeyPress(sender As Object, e As KeyPressEventArgs)
         Try
-            ' Any typed character outside a-z, A-Z and 0-9 is discarded.
-            If CleanInput(e.KeyChar) = String.Empty Then e.Handled = True
+            ' Any typed character outside a-z, A-Z and 0-9 is discarded; Backspace still deletes.
+            If CleanInput(e.KeyChar) = String.Empty And e.KeyChar <> ControlChars.Back Then e.Handled = True
         Catch ex As Exception
             LogsForm_Add(ex.Message & " >> FilePanelTitleTextBox_KeyPress Error", LogsSection.ErrorMsg)
         End Try

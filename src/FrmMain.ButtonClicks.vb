@@ -67,6 +67,8 @@ Partial Public Class FrmMain
 
 				Catch ex As Exception
 
+					AllowToAddFile = True
+
 					'returns the error message
 
 					MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -109,6 +111,8 @@ Partial Public Class FrmMain
 					AllowToAddFile = True
 
 				Catch ex As Exception
+
+					AllowToAddFile = True
 
 					'returns the error message
 
@@ -174,6 +178,8 @@ Partial Public Class FrmMain
 
 				Catch ex As Exception
 
+					AllowToAddFile = True
+
 					'returns the error message
 
 					MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -228,6 +234,8 @@ Partial Public Class FrmMain
 					End If
 
 				Catch ex As Exception
+
+					AllowToAddFile = True
 
 					' An error here is only logged, with no message box, and no folder is scanned.
 					LogsForm_Add(ex.Message & My.Resources.GlobalString.frmMain_Result_ & sender.Name, LogsSection.ErrorMsg)

@@ -41,7 +41,7 @@ Partial Module MediaTools
         For Each FilePath As String In FilePathList
             Dim InputFormat As String
             Try
-                If File.GetAttributes(FilePath) <> FileAttributes.Directory Then
+                If (File.GetAttributes(FilePath) And FileAttributes.Directory) <> FileAttributes.Directory Then
                     InputFormat = ""
                     ' The extension is lowercased, so the dictionary keys must be lowercase.
                     ' The removal ignores case.

@@ -494,6 +494,15 @@ Public Class ListTests
                                       End Function)
             Assert.True(OnUi(Function() Box.Visible))
             Assert.Equal("old name", OnUi(Function() Box.Text))
+            ' Typing keeps letters and digits only; Backspace still deletes.
+            Dim Handled As Boolean() = OnUi(Function()
+                                                Dim Typed = {New KeyPressEventArgs("-"c), New KeyPressEventArgs(ControlChars.Back)}
+                                                For Each Press In Typed
+                                                    Raise(Box, "OnKeyPress", Press)
+                                                Next
+                                                Return Typed.Select(Function(Press) Press.Handled).ToArray
+                                            End Function)
+            Assert.Equal({True, False}, Handled)
             OnUi(Function()
                      Box.Text = "NewName"
                      Raise(Box, "OnKeyDown", New KeyEventArgs(Keys.Return))

@@ -314,11 +314,14 @@ Public Class MediaTests
     <Fact>
     Public Sub CommandLine_FilesNamedAtStartBecomeRows()
         Dim Named As String = Clip("named.mp4"), Music As String = Song()
+        Dim Shelf As String = Directory.CreateDirectory(Path.Combine(Folder, "named-shelf")).FullName
+        File.SetAttributes(Shelf, FileAttributes.Directory Or FileAttributes.ReadOnly)
         ClearList()
         ' What FrmMain_Load does with the program's arguments; a name of no file among them is
-        ' refused with a message, and the files after it are still added.
+        ' refused with a message, a folder (read-only here) is passed over, and the files after
+        ' them are still added.
         Act(Sub()
-                 MainModule.CommandList.AddRange({Named, "nothere.mp4", Music})
+                 MainModule.CommandList.AddRange({Named, "nothere.mp4", Shelf, Music})
                  Main.Timer_CommandLine.Enabled = True
         End Sub)
         Assert.Contains("nothere.mp4", CloseMessage())
@@ -326,6 +329,7 @@ Public Class MediaTests
         Assert.Equal({"named.mp4", "song.mp3"}, Added.Select(Function(r) r.Title).ToArray)
         Assert.True(OnUi(Function() Main.Enabled))
         Assert.Empty(MainModule.CommandList)
+        File.SetAttributes(Shelf, FileAttributes.Directory)
     End Sub
 
     <Fact>
