@@ -179,9 +179,10 @@ Partial Public Class ConverterControl
 
             End If
 
-            'Picture Filters: deinterlace and crop (input pixels) first, then the adjustments
+            'Picture Filters: deinterlace and crop (input pixels) first, then the adjustments; a
+            'later pass reads a disc title's rip, which MEncoder has cropped
             If _Edit_Deinterlace Then _vfilter1 = PostSync & "yadif"
-            If _Edit_Crop_Width > 0 And _Edit_Crop_Height > 0 Then
+            If _Edit_Crop_Width > 0 And _Edit_Crop_Height > 0 And _ConvertPassCurrent = 1 Then
                 _vfilter1 &= PostSync & "crop=" & _Edit_Crop_Width.ToString & ":" & _Edit_Crop_Height.ToString & ":" & _Edit_Crop_Left.ToString & ":" & _Edit_Crop_Top.ToString
             End If
             ' The editor's -100..100 scales: brightness 10 gives 0.1, contrast 20 gives 1.2.

@@ -90,12 +90,18 @@ Partial Public Class ConverterControl : Inherits System.EventArgs : Implements I
             For ImageID As Integer = 1 To ImageCount
                 ''''''''''''''''''''''''''''''''''''''''''''''''''
                 ''''''''''''' Create Background Image ''''''''''''''''
-                Dim ActualImage As Image = MediaTools.ExpandImageCanvas(MediaTools.ResizeImage(GetImage_Path(GetMediaInfo(InputSlideshowData_FilePath, MediaTools.MediaInfoType.SLIDESHOW_IMAGE_FILE, ImageID)), New Size(SlideshowWidth, SlideshowHeight), SlideshowBackgroundImageStyle), New Size(SlideshowWidth, SlideshowHeight), SlideshowBackgroundColor, SlideshowBackgroundImage)
+                ' The loaded image and its resized copy are released once the canvas is drawn.
+                Dim LoadedImage As Image = GetImage_Path(GetMediaInfo(InputSlideshowData_FilePath, MediaTools.MediaInfoType.SLIDESHOW_IMAGE_FILE, ImageID))
+                Dim ResizedImage As Image = MediaTools.ResizeImage(LoadedImage, New Size(SlideshowWidth, SlideshowHeight), SlideshowBackgroundImageStyle)
+                Dim ActualImage As Image = MediaTools.ExpandImageCanvas(ResizedImage, New Size(SlideshowWidth, SlideshowHeight), SlideshowBackgroundColor, SlideshowBackgroundImage)
+                LoadedImage.Dispose()
+                If ActualImage IsNot ResizedImage Then ResizedImage.Dispose()
 
                 _CurrentString = "Save Image"
                 ' The ID is zero-padded to five digits, e.g. 7 gives slideimage_00007.png.
                 Dim SlideImagePath As String = Path.Combine(TempFolder, "slideimage_" + Format(ImageID, "00000") + ".png")
                 ActualImage.Save(SlideImagePath, System.Drawing.Imaging.ImageFormat.Png)
+                ActualImage.Dispose()
 
                 ''''''''''''''''''''''''''''''''''''''''''''''''''
 

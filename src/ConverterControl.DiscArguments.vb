@@ -175,7 +175,7 @@ Partial Public Class ConverterControl
                     ' When no output width is set, the recorded output size falls back to the
                     ' input size and no scaling is added.
                     If (_Output_VideoWidth <> "0") Then
-                        ScaleCmd = " -vf scale=" & _Output_VideoWidth.ToString & ":" & _Output_VideoHeight.ToString
+                        ScaleCmd = " -vf-add scale=" & _Output_VideoWidth.ToString & ":" & _Output_VideoHeight.ToString
                         Me(-1, "Output_VideoWidth") = _Output_VideoWidth.ToString
                         Me(-1, "Output_VideoHeight") = _Output_VideoHeight.ToString
                     Else

@@ -31,6 +31,7 @@ Public Class DownloadControl
 
     Private _ProcessPriority As ProcessPriorityClass = ProcessPriorityClass.Normal
     Private _ProcessResult As String = ""
+    Private _ProcessErrors As String = ""
     Private _ProcessErrorMessage As String = ""
     Private _ProcessParameters As String = ""
     Private _DownloadCompleted As Boolean = False
@@ -65,6 +66,9 @@ Public Class DownloadControl
             ' cleared here.
             _ProcessErrorMessage = ""
             _ProcessResult = ""
+            _ProcessErrors = ""
+            ' The error stream is read alongside the output, so a full pipe cannot stall the tool.
+            Dim ErrorOutput As Threading.Tasks.Task(Of String) = PS.StandardError.ReadToEndAsync()
 
 CancelProcess:
             If BW.CancellationPending Then
@@ -91,6 +95,7 @@ CancelProcess:
             If Not PS.HasExited OrElse Not PS.StandardOutput.EndOfStream Then GoTo CancelProcess
 
 Process_Exited:
+            _ProcessErrors = ErrorOutput.Result
             ' A non-zero exit code also marks the run as cancelled, including a process killed by
             ' Cancel.
             If PS.ExitCode <> 0 Then
@@ -151,14 +156,14 @@ Process_Exited:
 
         CheckProcessErrorResult()
 
-        RaiseEvent Download_Log(_ProcessResult & PS.StandardError.ReadToEnd)
+        RaiseEvent Download_Log(_ProcessResult & _ProcessErrors)
         ' Suppressed while InfoProcess runs, so only real downloads raise Download_Completed.
         If Not _DisableCompleteEvent Then RaiseEvent Download_Completed(sender, e)
     End Sub
 
     Private Sub CheckProcessErrorResult()
         Try
-            Dim sArray() As String = Split(_ProcessResult, vbCrLf, -1, CompareMethod.Text)
+            Dim sArray() As String = Split(_ProcessResult & _ProcessErrors, vbCrLf, -1, CompareMethod.Text)
             Dim iCount As Integer = UBound(sArray, 1)
             Dim sLine As String
             ' Index 0 is never inspected. Split leaves an empty last element when the output ends

@@ -1036,7 +1036,7 @@ Public Class PlayerControl
                 Case MediaTools.M_MediaType.MediaType_VIDEO
                     Arguments = "-hr-mp3-seek -stop-xscreensaver" & VideoDriverStr & AudioDriverStr & OutputStr & CanvasWnd & ExtraArg & VideoFilterStr & AudioFilterStr & " """ & MediaFile & """"
                 Case MediaTools.M_MediaType.MediaType_AUDIO
-                    Arguments = "-hr-mp3-seek -novideo" & AudioDriverStr & OutputStr & AudioFilterStr & " """ & MediaFile & """"
+                    Arguments = "-hr-mp3-seek -novideo" & AudioDriverStr & OutputStr & ExtraArg & AudioFilterStr & " """ & MediaFile & """"
                 ' Images and animated GIFs are drawn by the picture box itself, and Arguments
                 ' stays empty for them.
                 Case MediaTools.M_MediaType.MediaType_IMAGE
@@ -1241,13 +1241,17 @@ Public Class PlayerControl
                 Dim ImageInfo As Image
                 ImageInfo = Image.FromFile(MediaTools.GetMediaInfo(SlideshowData, MediaTools.MediaInfoType.SLIDESHOW_IMAGE_FILE, CStr(i)))
                 Text = "Image resizing"
-                ImageInfo = MediaTools.ResizeImage(ImageInfo, New Size(Width, Height), Style)
+                ' Each image and its resized copy are released once the next one is made.
+                Dim Resized As Image = MediaTools.ResizeImage(ImageInfo, New Size(Width, Height), Style)
+                ImageInfo.Dispose()
                 Text = "Background filling"
-                ImageInfo = MediaTools.ExpandImageCanvas(ImageInfo, New Size(Width, Height), BackColor, BackgroundImage)
+                ImageInfo = MediaTools.ExpandImageCanvas(Resized, New Size(Width, Height), BackColor, BackgroundImage)
+                If ImageInfo IsNot Resized Then Resized.Dispose()
                 Text = "Image saving"
                 ' Five-digit numbering keeps file names in order for up to 99999 images.
                 ImageFile = System.IO.Path.Combine(TempFolder, "Slideshow_Image_" & Format(i, "00000") & ".png")
                 ImageInfo.Save(ImageFile, ImageFormat.Png)
+                ImageInfo.Dispose()
 
                 ' Frames per image are seconds times fps: 3 s at 25 fps writes 75 lines. A
                 ' fractional product is cut down, so 7.5 gives 7.

@@ -257,10 +257,14 @@ Public Class DiscTests
     Public Sub Dvd_TitlesToADevicePreset_SoundAsTheAudioTrackChosenInTheirRows()
         ' Two AC-3 tracks, 440 Hz then 1000 Hz (aid 128 and 129), the second chosen in both rows: the second row is
         ' converted while the first one's conversion has locked the list.
-        AddDvd("-f lavfi -i sine=f=440:duration=3 -f lavfi -i sine=f=1000:duration=3 -map 0 -map 1 -map 2")
+        ' The picture's left half is red, and the rows are cropped to it.
+        AddDvd("-f lavfi -i sine=f=440:duration=3 -f lavfi -i sine=f=1000:duration=3 -map 0 -map 1 -map 2 -vf drawbox=w=iw/2:h=ih:color=red:t=fill")
         OnUi(Function()
                  MainModule.FileList.AudioComboSelectIndex(0, 1)
                  MainModule.FileList.AudioComboSelectIndex(1, 1)
+                 For Row As Integer = 0 To 1
+                     MainModule.FileList.SetFileData(Row, MediaTools.SetMediaInfo(MediaTools.SetMediaInfo(MainModule.FileList.GetFileData(Row), MediaTools.MediaInfoType.EDIT_CROP_WIDTH, "360"), MediaTools.MediaInfoType.EDIT_CROP_HEIGHT, "480"))
+                 Next
                  Return True
              End Function)
         Main.BeginInvoke(New Action(AddressOf Main.Button_Output1.PerformClick))
@@ -271,6 +275,10 @@ Public Class DiscTests
         For Each Output As String In Outputs
             ' A tone of f Hz crosses zero 2f times a second: at 44.1 or 48 kHz, about 0.045 a sample for 1000 Hz, 0.02 for 440.
             Assert.InRange(Val(Split(Run("ffmpeg", "-i """ & Output & """ -af astats -f null -"), "Zero crossings rate:")(1)), 0.03, 0.05)
+            ' Cropped once, to the red half: both halves of the output are red.
+            Run("ffmpeg", "-v error -y -i """ & Output & """ -vf scale=2:1 -frames:v 1 -f rawvideo -pix_fmt rgb24 """ & Output & ".rgb""")
+            Dim Pixels As Byte() = File.ReadAllBytes(Output & ".rgb")
+            Assert.True(Pixels(0) > 200 And Pixels(1) < 60 And Pixels(3) > 200 And Pixels(4) < 60, String.Join(",", Pixels))
         Next
     End Sub
 

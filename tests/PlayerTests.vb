@@ -128,6 +128,19 @@ Public Class PlayerTests
 
         Assert.True(WaitFor(Function() PrivateField(PlayerOf(Form), "ps") IsNot FirstRun, 20), "The player did not start over after the trim end.")
         Assert.Equal(PlayerControl.PlayStatus.Playing, OnUi(Function() PlayerOf(Form).Status))
+
+        ' A trimmed audio row starts at its trim start too.
+        Dim Tone As String = Path.Combine(Folder, "tone.mp3")
+        Process.Start(New ProcessStartInfo("ffmpeg", "-v error -y -f lavfi -i sine=duration=8 """ & Tone & """") With {.UseShellExecute = False}).WaitForExit()
+        OnUi(Function()
+                 Form.Close()
+                 MainModule.FileList.RemoveAll()
+                 Return 0
+             End Function)
+        AddRows(Tone)
+        SetEdit(0, MediaTools.MediaInfoType.EDIT_TRIM_START, "3")
+        Dim Player As PlayerControl = PlayerOf(OpenFromThumbnail(0))
+        Assert.Contains(" -ss 3 ", OnUi(Function() Player.GetParameters()))
     End Sub
 
     <Fact>
