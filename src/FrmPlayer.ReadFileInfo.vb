@@ -61,9 +61,9 @@ Partial Public Class FrmPlayer
                                     MediaTrim_Start = MediaTools.GetMediaInfo(MediaData, MediaTools.MediaInfoType.START_TIME, "")
                                 Case M_MediaType.MediaType_IMAGE, M_MediaType.MediaType_SlideShow
                                 Case M_MediaType.MediaType_DVD
-                                    MediaTrim_Start = ""
+                                    MediaTrim_Start = "0"
                                 Case M_MediaType.MediaType_BD
-                                    MediaTrim_Start = ""
+                                    MediaTrim_Start = "0"
                                 Case M_MediaType.MediaType_AnimatedGIF
                                     MediaTrim_Start = ""
                             End Select

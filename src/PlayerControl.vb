@@ -777,7 +777,7 @@ Public Class PlayerControl
                 Case MediaTools.M_MediaType.MediaType_DVD
                     ' The DVD length is that of the current title, looked up by its title id.
                     MediaInfo_Length = Val(MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.DVD_TITLE_LENGTH, MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.DVD_CURRENT_TITLE)))
-                    MediaFile = MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.FILENAME_ID)
+                    MediaFile = MediaTools.GetMediaInfo(MediaInfo_Data, MediaTools.MediaInfoType.DVD_CURRENT_TITLE)
                     PlayCanvas.BackColor = Color.Black
                     PlayCanvas.Image = My.Resources.player_sign_dvd
                 Case MediaTools.M_MediaType.MediaType_BD

@@ -144,6 +144,22 @@ Public Class PlayerTests
     End Sub
 
     <Fact>
+    Public Sub DvdTitleRow_PlaysItsTitleFromTheDisc()
+        Dim Title As String = Path.Combine(Folder, "t.mpg")
+        Process.Start(New ProcessStartInfo("ffmpeg", "-v error -y -f lavfi -i testsrc=duration=8:size=320x240:rate=25 -f lavfi -i sine=duration=8 -shortest -target ntsc-dvd """ & Title & """") With {.UseShellExecute = False}).WaitForExit()
+        For Each Stage As String In {"-t """ & Title & """", "-T"}
+            Dim Author As New ProcessStartInfo("dvdauthor", "-o """ & Folder & """ " & Stage) With {.UseShellExecute = False}
+            Author.EnvironmentVariables("VIDEO_FORMAT") = "NTSC"
+            Process.Start(Author).WaitForExit()
+        Next
+        AddRows(Path.Combine(Folder, "VIDEO_TS", "VIDEO_TS.IFO"))
+        Dim Form As FrmPlayer = OpenFromThumbnail(0)
+
+        Assert.Contains(" dvd://1 ", OnUi(Function() PlayerOf(Form).GetParameters()))
+        Assert.True(WaitFor(Function() Form.TrackBar_Play.Value >= 2, 20), "The title did not play.")
+    End Sub
+
+    <Fact>
     Public Sub SlideshowRow_PlaysItsImagesAndClosingRemovesTheTemporaryFiles()
         Dim Red As String = Path.Combine(Folder, "red.png")
         Dim Blue As String = Path.Combine(Folder, "blue.png")
